@@ -1,0 +1,47 @@
+Option Explicit On 
+
+Module GeneralFunctions
+
+    Function ParseArgument(ByVal argument As String) As Integer
+
+        Dim iWkflow As Integer = 1
+        Dim iArg As Integer
+        Dim sServer As String = String.Empty
+        Dim sDatabase As String = String.Empty
+
+        ' -1 is returned when the argument is neither an integer nor an existing .ftr shortcut.
+        iArg = -1
+
+        Try
+            iWkflow = Convert.ToInt32(argument)
+            If IsNumeric(iWkflow) Then
+                iArg = iWkflow
+                Exit Try
+            End If
+        Catch
+            ' A non-integer argument is tried as a shortcut path; the extension check is
+            ' case-sensitive.
+            Dim rToolShortCut As New System.IO.FileInfo(argument)
+
+            If rToolShortCut.Exists Then
+                If rToolShortCut.Extension = ".ftr" Then
+                    Dim txtRegIn As System.IO.StreamReader = rToolShortCut.OpenText
+                    sServer = txtRegIn.ReadLine  'read server name from shortcut abd store it in the profile
+                    UserProfile.Server = sServer
+                    sDatabase = txtRegIn.ReadLine  'read database name from shortcut abd store it in the profile
+                    UserProfile.Database = sDatabase
+                    ' Server and database are already stored here; a non-numeric third line throws
+                    ' to the caller.
+                    iWkflow = Convert.ToInt32(txtRegIn.ReadLine)  'read workflow from shortcut abd store it in the profile
+                    iArg = iWkflow
+                    Exit Try
+                End If
+            End If
+        End Try
+
+        Return iArg
+
+    End Function
+
+
+End Module

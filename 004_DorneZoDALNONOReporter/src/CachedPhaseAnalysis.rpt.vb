@@ -1,0 +1,59 @@
+Option Explicit On
+Option Strict On
+
+Imports System.ComponentModel
+Imports CrystalDecisions.ReportSource
+Imports CrystalDecisions.CrystalReports.Engine
+Imports CrystalDecisions.Shared
+
+''' <summary>
+''' Cache wrapper for PhaseAnalysis. Each setter drops its value, so only an override in a
+''' subclass changes the caching behaviour.
+''' </summary>
+<ToolboxBitmap(GetType(ExportOptions), "report.bmp")> Public Class CachedPhaseAnalysis
+	Inherits Component
+
+	Implements ICachedReport
+
+	Public Sub New()
+		MyBase.New()
+	End Sub
+
+	Public Overridable Property IsCacheable() As Boolean Implements ICachedReport.IsCacheable
+		Get
+			Return True
+		End Get
+		Set(ByVal Value As Boolean)
+		End Set
+	End Property
+
+	Public Overridable Property ShareDBLogonInfo() As Boolean Implements ICachedReport.ShareDBLogonInfo
+		Get
+			Return False
+		End Get
+		Set(ByVal Value As Boolean)
+		End Set
+	End Property
+
+	Public Overridable Property CacheTimeOut() As TimeSpan Implements ICachedReport.CacheTimeOut
+		Get
+			Return CachedReportConstants.DEFAULT_TIMEOUT
+		End Get
+		Set(ByVal Value As TimeSpan)
+		End Set
+	End Property
+
+	Public Overridable Function CreateReport() As ReportDocument Implements ICachedReport.CreateReport
+		Dim rpt As New PhaseAnalysis
+		' Hands this component's Site to the report so both share one container.
+		rpt.Site = Site
+		Return rpt
+	End Function
+
+	Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
+		' Nothing means no customized cache key is supplied.
+		Dim key As String = Nothing
+		Return key
+	End Function
+
+End Class

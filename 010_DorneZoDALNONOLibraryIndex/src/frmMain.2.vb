@@ -1,0 +1,11 @@
+Imports DorneZo.DALNONO
+Imports SourceOffSafeAccess = SourceSafeTypeLib
+
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows Form Designer generated code "
+
+#End Region
+
+End Class
