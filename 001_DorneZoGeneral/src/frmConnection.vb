@@ -21,7 +21,7 @@ Public Class frmConnection
         Call UserProfile.RegistryRead(Server, "DALNONO", "Server", "Access")
         Call UserProfile.RegistryRead(Provider, "DALNONO", "Provider", "Microsoft.Jet.OLEDB.4.0")
         UpdateStatuBar()
-        gsconnection = UserProfile.BuildConnection(Provider, Database, Server)
+        gsconnection = UserProfile.BuildConnection(Provider, Server, Database)
         Cursor.Current = Cursors.Default
     End Sub
 

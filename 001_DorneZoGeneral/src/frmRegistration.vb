@@ -65,7 +65,7 @@ Partial Public Class frmRegistration
 
 #End Region
 
-   Private Function verify(ByVal serial1 As String, ByVal serial2 As String, ByVal serial3 As String, ByVal serial4 As String) As Boolean
+   Friend Function verify(ByVal serial1 As String, ByVal serial2 As String, ByVal serial3 As String, ByVal serial4 As String) As Boolean
       Dim inputserial As String
       Dim VersionTrial As String = String.Empty
       ' The parts are joined with no separator and no trimming. Each box takes at most 5

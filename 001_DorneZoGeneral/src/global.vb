@@ -6,6 +6,12 @@ Imports Microsoft.Win32
 
 
 Module [global]
+    ' Shared by the dialogs of this library: the dalnono strings, the help provider and the
+    ' trial flag that frmRegistration.verify sets.
+    Public ResTxt As System.Resources.ResourceManager
+    Public hpDALNONO As New HelpProvider
+    Public Trial As Boolean = False
+
     ''' <summary>
     ''' Method to open the online store page
     ''' </summary>
