@@ -24,7 +24,15 @@ Public Module Harness
     Public Sub Setup()
         If ready Then Return
         ready = True
-        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", NewFolder())
+        ' Mono keeps the registry in files: the user's under $HOME/.mono/registry, the machine's
+        ' under MONO_REGISTRY_PATH. Both go to a temporary home, for this process and the programs
+        ' it starts.
+        Dim home As String = NewFolder()
+        Environment.SetEnvironmentVariable("HOME", home)
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(home, "machine"))
+        Dim store As Type = GetType(Microsoft.Win32.RegistryKey).Assembly.GetType("Microsoft.Win32.KeyHandler")
+        store.GetField("user_store", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Path.Combine(home, ".mono", "registry"))
+        store.GetField("machine_store", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Path.Combine(home, "machine"))
         For Each entry As String In Directory.GetFileSystemEntries(BinFolder)
             Dim name As String = Path.GetFileName(entry)
             Dim target As String = Path.Combine(Application.StartupPath, name)
@@ -156,6 +164,16 @@ Public Class Dialogs
             End If
         Next
     End Sub
+
+    ''' <summary>An answer for a file dialog: types the path and presses Open (or Save).</summary>
+    Public Shared Function ChooseFile(ByVal path As String) As Action(Of Form)
+        Return Sub(form)
+                   Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+                   Dim dialog As Object = form.GetType.GetField("owner", flags).GetValue(form)
+                   DirectCast(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = path
+                   DirectCast(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
+               End Sub
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         timer.Stop()

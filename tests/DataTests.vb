@@ -1,0 +1,217 @@
+Imports System.IO
+Imports DorneZo.General
+
+''' <summary>Part 001's database jobs, on databases made from the schema.</summary>
+Public Class DataTests
+
+    ''' <summary>Two projects, their attributes and staff, and a 3-state workflow in 'Default'.</summary>
+    Public Shared ReadOnly Standing() As String = {
+        "INSERT INTO TBL_PROJECT VALUES ('Apollo', 1)",
+        "INSERT INTO TBL_COMPONENT VALUES ('Apollo', 'Engine', 1)",
+        "INSERT INTO TBL_SEVERITY VALUES ('Default', 'High', 1)",
+        "INSERT INTO TBL_PHASE VALUES ('Default', 'Design', 1)",
+        "INSERT INTO TBL_PLATFORM VALUES ('Default', 'Linux', 1)",
+        "INSERT INTO TBL_CHANGE_TYPE VALUES ('Default', 'Bug', 1)",
+        "INSERT INTO TBL_RELEASE VALUES ('Apollo', '1.0', 'First', 1)",
+        "INSERT INTO TBL_RELEASE VALUES ('Apollo', '0.9', 'Beta', 0)",
+        "INSERT INTO TBL_STAFF VALUES ('Default', 'boss', 'The Boss', 'Administrator', 'boss@example.com', 1)",
+        "INSERT INTO TBL_STAFF VALUES ('Apollo', 'alice', 'Alice', 'User', 'alice@example.com', 1)",
+        "INSERT INTO TBL_STATUS VALUES ('Default', 'Bug', 'Raised', 1, '', 'Describe it')",
+        "INSERT INTO TBL_STATUS VALUES ('Default', 'Bug', 'Review', 2, 'alice', 'Review it')",
+        "INSERT INTO TBL_STATUS VALUES ('Default', 'Bug', 'Closed', 3, '', '')"}
+
+    Public Sub New()
+        Setup()
+    End Sub
+
+    Private Shared Function Attached(ByVal folder As String) As String
+        Return "INSERT INTO TBL_GLOBALS VALUES ('Attachment', '" & folder & "'); DELETE FROM TBL_GLOBALS WHERE AttributeValue = '.'"
+    End Function
+
+    <Fact>
+    Public Sub ConnectVerifiesAndSavesAFileOrAServerDatabase()
+        Dim folder As String = NewFolder()
+        Dim file As String = NewDatabase(Attached(folder))
+        Dim connection As New frmConnection
+        Using answers As New Dialogs(Dialogs.ChooseFile(file), DialogResult.OK)
+            Invoke(connection, "MenuAccess_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("The connection has been verified and saved.", answers.Seen(1))
+        End Using
+        Assert.True(Directory.Exists(Path.Combine(folder, "attach", "dalnono.mdb")))
+        Dim settings As New dalnonoUserSettings("4.0.0")
+        Assert.Equal("Access", settings.Server)
+        Assert.Equal(1, New DALNONOProject("Default", settings.Connection, "boss").standing.TBL_PROJECT.Rows.Count)
+
+        Dim logon As Action(Of Form) = Sub(form)
+                                           Dim dialog = DirectCast(form, sqlLogon)
+                                           dialog.textServer.Text = "SRV1"
+                                           dialog.textDatabase.Text = file
+                                           dialog.cmdOK.PerformClick()
+                                       End Sub
+        Using answers As New Dialogs(logon, DialogResult.OK)
+            Invoke(connection, "MenuSQL_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("The connection has been verified and saved.", answers.Seen(1))
+        End Using
+        settings.Refresh()
+        Assert.Contains("Initial Catalog=" & file & ";", settings.Connection)
+        Assert.Equal(1, New DALNONOProject("Default", settings.Connection, "boss").standing.TBL_PROJECT.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ConnectRefusesADatabaseOfAnotherVersion()
+        Dim file As String = NewDatabase("UPDATE TBL_VERIFY SET verify = '3'")
+        UseDatabase("/nowhere.mdb")
+        Using answers As New Dialogs(Dialogs.ChooseFile(file), DialogResult.OK)
+            Invoke(New frmConnection, "MenuAccess_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("Verifying: ERR1001: The database version does not match the version of this program.", answers.Seen(1))
+        End Using
+        Assert.Equal("/nowhere.mdb", New dalnonoUserSettings("4.0.0").Database)
+    End Sub
+
+    <Fact>
+    Public Sub ProjectLoadsStandingDataAndAnswersTheWorkflow()
+        Dim project As New DALNONOProject("Apollo", Connection(NewDatabase(Standing)), "alice")
+        Assert.Equal(2, project.standing.TBL_PROJECT.Rows.Count)
+        Assert.Equal(2, project.standing.TBL_RELEASE.Rows.Count)
+        Assert.Equal(2, project.standing.Tables("tbl_all_Releases").Rows.Count)
+        Assert.Equal(3, project.standing.TBL_STATUS.Rows.Count)
+        Assert.Equal("User", project.UserRole)
+        Assert.Equal("alice@example.com", project.UserEmail)
+        Assert.Equal("boss", project.Administrator)
+
+        Dim initial, assignee, email, prompt As String
+        initial = String.Empty : assignee = String.Empty : email = String.Empty : prompt = String.Empty
+        project.get_initial("Bug", initial, assignee, email, "alice", prompt)
+        Assert.Equal({"Raised", "boss", "boss@example.com", "Describe it"}, {initial, assignee, email, prompt})
+
+        Dim state As New DALNONOProject.c_state With {.project = "Apollo", .type = "Bug", .currentstate = "Review"}
+        project.GetStatus(state)
+        Assert.Equal({"Closed", "Raised", "alice", "Review it", "alice@example.com"}, {state.nextstate, state.previousstate, state.autoassignee, state.autoprompt, state.assigneemail})
+        state.currentstate = "Closed"
+        project.GetStatus(state)
+        Assert.Equal({"", "Review"}, {state.nextstate, state.previousstate})
+        state.currentstate = "Review-Hold"
+        project.GetStatus(state)
+        Assert.Equal("Review", state.nextstate)
+        Assert.Equal("alice@example.com", project.GetEmail("alice", "Default"))
+    End Sub
+
+    <Fact>
+    Public Sub ProjectFallsBackToDefaultAndToRaisedWithoutAWorkflow()
+        Dim project As New DALNONOProject("Zeus", Connection(NewDatabase(Standing)), "boss")
+        Assert.Equal("Administrator", project.UserRole)
+        Assert.Equal("boss", project.Administrator)
+        Dim initial, assignee, email As String
+        initial = String.Empty : assignee = String.Empty : email = String.Empty
+        Using answers As New Dialogs(DialogResult.OK)
+            project.get_initial("Feature", initial, assignee, email, "boss")
+            Assert.StartsWith("Current request type has no workflow", answers.Seen(0))
+        End Using
+        Assert.Equal("Raised", initial)
+        Dim state As New DALNONOProject.c_state With {.project = "Zeus", .type = "Feature", .currentstate = "Open"}
+        Using answers As New Dialogs(DialogResult.OK)
+            project.GetStatus(state)
+            Assert.StartsWith("Unable to find workflow", answers.Seen(0))
+        End Using
+        Assert.Equal({"Open", "Open"}, {state.nextstate, state.previousstate})
+    End Sub
+
+    <Fact>
+    Public Sub ProjectReadsAndWritesTheGlobals()
+        Dim file As String = NewDatabase(Standing)
+        Dim project As New DALNONOProject("Apollo", Connection(file), "alice")
+        Assert.Equal(".", project.Attachment)
+        project.SetSMTP("localhost")
+        project.SetTaskAutomation(True)
+        project.SetHistoryAutomation(True)
+        Dim again As New DALNONOProject("Apollo", Connection(file), "alice")
+        Assert.Equal("localhost", again.SMTP)
+        Assert.True(again.TaskAutomation)
+        Assert.True(again.HistoryAutomation)
+        Assert.Equal(4, Query(file, "SELECT * FROM TBL_GLOBALS").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub RequestsAreSavedAndChangedInTheDatabase()
+        Dim file As String = NewDatabase(Standing)
+        Dim requests As New MaintainRequest("Apollo", Connection(file))
+        Dim first As Integer = requests.SaveRequests("Apollo", "Engine", "boss", "Design", "High", "Linux", #1/2/2024#, "Leak", "Bug", "1.0", "Drips", "Raised", 0, "alice")
+        Dim second As Integer = requests.SaveRequests("Apollo", "Engine", "boss", "Design", "High", "Linux", #1/3/2024#, "Crack", "Bug", "1.0", "Splits", "Raised", 0, "alice")
+        Assert.Equal({1, 2}, {first, second})
+        Dim row As DataRow = Query(file, "SELECT * FROM TBL_CHANGE WHERE ID = 2").Rows(0)
+        Assert.Equal({"Crack", "alice", "Raised"}, {row("Title"), row("Initiator"), row("Status")})
+
+        requests.LoadRequests(first)
+        Assert.Equal(1, requests.Requests.TBL_CHANGE.Rows.Count)
+        requests.UpdateAttribute(first, "Title", "Big leak", "alice")
+        requests.CommitRequest()
+        requests.UpdateAssignee(first, "alice", "Over to you", "boss")
+        requests.UpdateAttachment(first, True, "boss")
+        requests.ProgressRequest(first, "alice", "Raised", "Review", "alice", "", "Looked")
+        row = Query(file, "SELECT * FROM TBL_CHANGE WHERE ID = 1").Rows(0)
+        Assert.Equal({"Big leak", "alice", "Review", "1"}, {row("Title"), row("Assignee"), row("Status"), row("Attachment").ToString})
+        Assert.Contains("Action Progress", row("Description").ToString)
+
+        requests.RegressRequest(first, "Review", "Raised", "boss", "Back", "alice")
+        Assert.Equal("Raised", Query(file, "SELECT Status FROM TBL_CHANGE WHERE ID = 1").Rows(0)(0))
+        Dim note As Action(Of Form) = Sub(form)
+                                          DirectCast(form, frmNotes).txtNote.Text = "Waiting"
+                                          DirectCast(form, frmNotes).cmdAccept.PerformClick()
+                                      End Sub
+        Using answers As New Dialogs(note, note, note, note)
+            requests.HoldRequest(first, "boss", "alice")
+            Assert.Equal("Raised-Hold", Query(file, "SELECT Status FROM TBL_CHANGE WHERE ID = 1").Rows(0)(0))
+            requests.UnholdRequest(first, "boss", "alice")
+            requests.RejectRequest(first, "boss", "alice")
+            Assert.Equal("Raised-Rejected", Query(file, "SELECT Status FROM TBL_CHANGE WHERE ID = 1").Rows(0)(0))
+            requests.UnrejectRequest(first, "boss", "alice")
+            Dim comment As String = String.Empty
+            requests.UpdateDescription(first, comment, "alice")
+            requests.CommitRequest()
+        End Using
+        requests.CloseRequest(first, "boss", "alice")
+        row = Query(file, "SELECT * FROM TBL_CHANGE WHERE ID = 1").Rows(0)
+        Assert.Equal({"Closed", ""}, {row("Status"), row("Assignee").ToString})
+        Assert.False(IsDBNull(row("ClosedDate")))
+        Assert.Contains("Waiting", row("Description").ToString)
+        requests.LoadRequests("Apollo")
+        Assert.Equal(2, requests.dvRequests.Count)
+        Assert.Equal(2, requests.dvRequests(0)("ID"))
+    End Sub
+
+    <Fact>
+    Public Sub LibraryCopiesAttachmentsMailsEditsAndOpensLinks()
+        Dim folder As String = NewFolder()
+        Dim source As String = Path.Combine(NewFolder(), "log.txt")
+        File.WriteAllText(source, "trace")
+        Dim library As New dalnonoLibrary
+        library.CopyAttachment(7, {source}, folder)
+        Assert.Equal("trace", File.ReadAllText(Path.Combine(folder, "7", "log.txt")))
+
+        Using sink As New SmtpSink
+            library.Notify("Apollo", "boss@example.com", "Leak", "dalnono.mdb", 7, "alice@example.com", "localhost")
+            Dim mail As String = sink.Wait(1)(0)
+            Assert.Contains("Request ID: 7", mail)
+            Assert.Contains("Title: Leak", mail)
+        End Using
+
+        ' The stand-ins come first on PATH; the editor appends a line, explorer.exe is recorded.
+        Dim tools As String = NewFolder()
+        Dim record As String = Path.Combine(tools, "explorer.log")
+        File.WriteAllText(Path.Combine(tools, "editor"), "#!/bin/sh" & vbLf & "echo edited >> ""$1""" & vbLf)
+        File.WriteAllText(Path.Combine(tools, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" >> " & record & vbLf)
+        Process.Start("chmod", "+x " & tools & "/editor " & tools & "/xdg-open").WaitForExit()
+        Environment.SetEnvironmentVariable("EDITOR", Path.Combine(tools, "editor"))
+        Environment.SetEnvironmentVariable("PATH", Path.Combine(RootFolder, "stubs", "bin") & ":" & tools & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Dim description As String = "Drips"
+        library.EditDescription(description)
+        Assert.Equal("Dripsedited", description.Replace(vbLf, ""))
+        library.CmsOnTheWeb()
+        Dim deadline As Date = Date.Now.AddSeconds(10)
+        Do Until File.Exists(record) OrElse Date.Now > deadline
+            Threading.Thread.Sleep(50)
+        Loop
+        Assert.Equal("http://www.productsite.example", File.ReadAllText(record).Trim)
+    End Sub
+
+End Class
