@@ -30,15 +30,18 @@ Public Module Harness
         Dim home As String = NewFolder()
         Environment.SetEnvironmentVariable("HOME", home)
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(home, "machine"))
+        ' As in the start commands: a program started as StartupPath & "\X.exe" finds its libraries.
+        Environment.SetEnvironmentVariable("MONO_PATH", BinFolder)
         Dim store As Type = GetType(Microsoft.Win32.RegistryKey).Assembly.GetType("Microsoft.Win32.KeyHandler")
         store.GetField("user_store", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Path.Combine(home, ".mono", "registry"))
         store.GetField("machine_store", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Path.Combine(home, "machine"))
         For Each entry As String In Directory.GetFileSystemEntries(BinFolder)
             Dim name As String = Path.GetFileName(entry)
-            Dim target As String = Path.Combine(Application.StartupPath, name)
-            If (name = "Resources" Or name = "help" Or name.EndsWith(".exe")) AndAlso Not File.Exists(target) AndAlso Not Directory.Exists(target) Then
-                Mono.Unix.UnixFileSystemInfo.GetFileSystemEntry(entry).CreateSymbolicLink(target)
-            End If
+            If Not (name = "Resources" Or name = "help" Or name.EndsWith(".exe")) Then Continue For
+            Dim link As New Mono.Unix.UnixSymbolicLinkInfo(Path.Combine(Application.StartupPath, name))
+            If link.Exists AndAlso Not link.IsSymbolicLink Then Continue For
+            If link.Exists Then link.Delete()
+            link.CreateSymbolicLinkTo(entry)
         Next
     End Sub
 
@@ -91,6 +94,18 @@ Public Module Harness
     Public Function Connection(ByVal file As String) As String
         Return "Persist Security Info=False;Data Source=" & file & ";Provider=Microsoft.Jet.OLEDB.4.0"
     End Function
+
+    ''' <summary>
+    ''' A Load that stopped at its licence check called Application.Exit, whose quit message would
+    ''' end the next modal loop at once: this loop takes it (or is closed when there is none).
+    ''' </summary>
+    Public Sub AbsorbExit()
+        Using New Dialogs(DialogResult.Cancel)
+            Dim absorber As New Form
+            absorber.ShowDialog()
+            absorber.Dispose()
+        End Using
+    End Sub
 
     ''' <summary>Calls a handler or method by name, private ones included.</summary>
     Public Function Invoke(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
@@ -149,6 +164,8 @@ Public Class Dialogs
     End Sub
 
     Private Sub timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timer.Tick
+        ' A dialog that closed may open again (a file dialog keeps its form): answer it anew.
+        handled.RemoveAll(Function(shown) Not shown.Visible)
         For Each form As Form In New ArrayList(Application.OpenForms)
             If Not form.Modal OrElse handled.Contains(form) OrElse Not form.Visible Then Continue For
             handled.Add(form)

@@ -280,6 +280,8 @@ Public Class dalnonoLibrary
             subKey = subKey.CreateSubKey(skey)
             ' A String is stored as REG_SZ.
             subKey.SetValue(sSubKey, svalue)
+            ' Written through at once, so a program started next reads the new value.
+            subKey.Flush()
         Catch ex As Exception
             MessageBox.Show(MethodInfo.GetCurrentMethod.Name & ": " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -295,6 +297,7 @@ Public Class dalnonoLibrary
             ' An Integer is stored as REG_DWORD, which the Integer overload of RegistryRead
             ' converts back.
             subKey.SetValue(sSubKey, ivalue)
+            subKey.Flush()
         Catch ex As Exception
             MessageBox.Show(MethodInfo.GetCurrentMethod.Name & ": " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -43,10 +43,16 @@ Partial Public Class frmAdministration
             For Each row In DalnonoProjects.standing.TBL_STATUS.Rows
                 row.Delete()
             Next
-            ' The deletions queued above for every table except TBL_PROJECT are not sent by
-            ' any adapter here. AcceptChanges then drops all deleted rows from memory, so
-            ' those deletions cannot be written later.
+            ' Every table's deletions are sent before AcceptChanges drops the deleted rows.
             DaProject.Update(DalnonoProjects.standing.TBL_PROJECT)
+            DaComponent.Update(DalnonoProjects.standing.TBL_COMPONENT)
+            daChangeType.Update(DalnonoProjects.standing.TBL_CHANGE_TYPE)
+            DaPhase.Update(DalnonoProjects.standing.TBL_PHASE)
+            DaPlatform.Update(DalnonoProjects.standing.TBL_PLATFORM)
+            DaRelease.Update(DalnonoProjects.standing.TBL_RELEASE)
+            daSeverity.Update(DalnonoProjects.standing.TBL_SEVERITY)
+            DaStaff.Update(DalnonoProjects.standing.TBL_STAFF)
+            DaStatus.Update(DalnonoProjects.standing.TBL_STATUS)
             DalnonoProjects.standing.AcceptChanges()
         Catch ex As Exception
             ' GetCurrentMethod().Name prefixes the message with "ClearStanding", so the
@@ -77,9 +83,9 @@ Partial Public Class frmAdministration
             Case "Project"
                 CurrentView = "Project"
                 hlpcmw.SetHelpKeyword(Me, "Maintain Projects")
-                ' TopNode is the database node added first in LoadTree, so the caption names
+                ' Nodes(0) is the database node added first in LoadTree, so the caption names
                 ' the database.
-                lblCaption.Text = "List of projects in " & TreeView1.TopNode.Text
+                lblCaption.Text = "List of projects in " & TreeView1.Nodes(0).Text
                 loadProjects()
             Case "Severity"
                 CurrentView = viewname
@@ -140,6 +146,7 @@ Partial Public Class frmAdministration
             For Each row As DataRow In DalnonoProjects.standing.TBL_CHANGE_TYPE.Select("project = '" & Replace(CurrentProject, "'", "''") & "'")
                 commontype = row
                 _item = ListView1.Items.Add(commontype.Type)
+                _item.Tag = commontype.Type
                 If commontype.Active Then
                     _item.SubItems.Add("Active")
                     _item.ImageIndex = TYPE
@@ -165,6 +172,7 @@ Partial Public Class frmAdministration
             For Each row As DataRow In DalnonoProjects.standing.TBL_SEVERITY.Select("project = '" & Replace(CurrentProject, "'", "''") & "'")
                 severity = row
                 _item = ListView1.Items.Add(severity.Severity)
+                _item.Tag = severity.Severity
                 If severity.Active Then
                     _item.SubItems.Add("Active")
                     _item.ImageIndex = 3
@@ -194,6 +202,7 @@ Partial Public Class frmAdministration
             For Each row As DataRow In DalnonoProjects.standing.TBL_STAFF.Select("project like '" & Replace(CurrentProject, "'", "''") & "'")
                 user = row
                 _item = ListView1.Items.Add(user.Id)
+                _item.Tag = user.Id
                 _item.SubItems.Add(user.Name)
                 _item.SubItems.Add(user.Role)
                 _item.SubItems.Add(user.EMail)
@@ -220,6 +229,7 @@ Partial Public Class frmAdministration
             For Each row As DataRow In DalnonoProjects.standing.TBL_PHASE.Select("project = '" & Replace(CurrentProject, "'", "''") & "'")
                 phase = row
                 _item = ListView1.Items.Add(phase.Phase)
+                _item.Tag = phase.Phase
                 If phase.Active Then
                     _item.SubItems.Add("Active")
                     _item.ImageIndex = 5
@@ -243,6 +253,7 @@ Partial Public Class frmAdministration
             For Each row As DataRow In DalnonoProjects.standing.TBL_PLATFORM.Select("project = '" & Replace(CurrentProject, "'", "''") & "'")
                 platform = row
                 _item = ListView1.Items.Add(platform.Platform)
+                _item.Tag = platform.Platform
                 ' This index is always replaced by one of the two branches below.
                 _item.ImageIndex = 0
                 If platform.Active Then
@@ -269,6 +280,7 @@ Partial Public Class frmAdministration
             For Each row As DataRow In DalnonoProjects.standing.TBL_RELEASE.Select("project = '" & Replace(CurrentProject, "'", "''") & "'")
                 releaseRow = row
                 _item = ListView1.Items.Add(releaseRow.Release)
+                _item.Tag = releaseRow.Release
                 _item.SubItems.Add(releaseRow.Title)
                 If releaseRow.Active Then
                     _item.SubItems.Add("Active")
@@ -318,6 +330,7 @@ Partial Public Class frmAdministration
             For Each row As DataRow In DalnonoProjects.standing.TBL_COMPONENT.Select("project like '" & Replace(CurrentProject, "'", "''") & "'")
                 component = row
                 _item = ListView1.Items.Add(component.Component)
+                _item.Tag = component.Component
                 If component.Active Then
                     _item.SubItems.Add("Active")
                     _item.ImageIndex = 9
@@ -442,9 +455,9 @@ Partial Public Class frmAdministration
     ''' SelectedNode raises AfterSelect, which reloads the list for that view.
     ''' </summary>
     Private Sub ExpandTree()
-        TreeView1.TopNode.Expand()
+        TreeView1.Nodes(0).Expand()
         If Not CurrentProject Is Nothing AndAlso (CurrentProject.Trim <> String.Empty And CurrentView.Trim <> String.Empty) Then
-            For Each pnode As TreeNode In TreeView1.TopNode.Nodes
+            For Each pnode As TreeNode In TreeView1.Nodes(0).Nodes
                 If pnode.Text = CurrentProject Then
                     pnode.Expand()
                     For Each cnode As TreeNode In pnode.Nodes
@@ -475,19 +488,19 @@ Partial Public Class frmAdministration
         stbStatus.Text = String.Empty
         Try
             Cursor.Current = Cursors.WaitCursor
-            If TreeView1.SelectedNode Is Nothing Then TreeView1.SelectedNode = TreeView1.TopNode
+            If TreeView1.SelectedNode Is Nothing Then TreeView1.SelectedNode = TreeView1.Nodes(0)
             CurrentView = TreeView1.SelectedNode.Text
             ' The tree has three levels. The root lists the projects, a project node lists its
             ' attributes, and an attribute node lists that attribute's entries for the parent
             ' project.
-            If e.Node.FullPath = TreeView1.TopNode.FullPath Then
+            If e.Node.FullPath = TreeView1.Nodes(0).FullPath Then
                 Reload("Project")
                 UpdateMenu("Repository")
                 EnableMenus(True)
             Else
                 ' A project node has no entries of its own. It sets UserProfile.Project and
                 ' shows the fixed attribute list, so this branch never leaves the list empty.
-                If e.Node.Parent.FullPath = TreeView1.TopNode.FullPath Then
+                If e.Node.Parent.FullPath = TreeView1.Nodes(0).FullPath Then
                     hlpcmw.SetHelpKeyword(Me, "Maintain Project Attributes")
                     UserProfile.Project = e.Node.Text
                     LoadAttributes()

@@ -66,14 +66,14 @@ Partial Public Class frmAdministration
    Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
      ' With nothing selected, the search starts from the top node.
      If TreeView1.SelectedNode Is Nothing Then
-       TreeView1.SelectedNode = TreeView1.TopNode
+       TreeView1.SelectedNode = TreeView1.Nodes(0)
      End If
      Try
        ' At the top node, a match is looked for among its children, and the found node is
        ' selected, expanded and has its attributes loaded. At any lower level, a match is looked
        ' for among the selected node's children and is only selected.
-       If TreeView1.SelectedNode.FullPath = TreeView1.TopNode.FullPath Then
-         For Each tnS As TreeNode In TreeView1.TopNode.Nodes
+       If TreeView1.SelectedNode.FullPath = TreeView1.Nodes(0).FullPath Then
+         For Each tnS As TreeNode In TreeView1.Nodes(0).Nodes
            For Each chosen As ListViewItem In ListView1.SelectedItems
              If tnS.Text = chosen.Text Then
                If Not tnS.IsVisible Then
@@ -87,7 +87,7 @@ Partial Public Class frmAdministration
              End If
            Next
          Next
-       ElseIf TreeView1.SelectedNode.Parent.FullPath = TreeView1.TopNode.FullPath Then
+       ElseIf TreeView1.SelectedNode.Parent.FullPath = TreeView1.Nodes(0).FullPath Then
          For Each tnS As TreeNode In TreeView1.SelectedNode.Nodes
            For Each chosen As ListViewItem In ListView1.SelectedItems
              If tnS.Text = chosen.Text Then
@@ -128,7 +128,7 @@ Partial Public Class frmAdministration
    ''' selection is left as it was.
    ''' </summary>
    Private Sub expand(ByVal NodeName As String)
-     For Each tnS As TreeNode In TreeView1.TopNode.Nodes
+     For Each tnS As TreeNode In TreeView1.Nodes(0).Nodes
        If tnS.Text = NodeName Then
          TreeView1.SelectedNode = tnS
          Exit For

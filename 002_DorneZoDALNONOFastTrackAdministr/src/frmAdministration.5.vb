@@ -432,7 +432,7 @@ Partial Public Class frmAdministration
             IsDirty = False
             ' The tree is rebuilt so it shows the renamed, added and deleted projects.
             LoadTree()
-            TreeView1.TopNode.Expand()
+            TreeView1.Nodes(0).Expand()
         Catch ex As Exception
             ' The method name is prefixed so the message shows which step failed.
             MessageBox.Show(System.Reflection.MethodBase.GetCurrentMethod.Name & ": " & ex.Message, _
@@ -489,7 +489,7 @@ Partial Public Class frmAdministration
                     ExpandTree()
                     TreeView1.EndUpdate()
                 End If
-                TreeView1.SelectedNode = TreeView1.TopNode
+                TreeView1.SelectedNode = TreeView1.Nodes(0)
                 UpdateStatusBar()
                 DaWorkflow = DaStatus
                 TreeView1.Enabled = True

@@ -265,7 +265,7 @@ Partial Public Class frmAdministration
 
     Private Sub MenuNewProject_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        TreeView1.TopNode.Nodes.Add("New Project")
+        TreeView1.Nodes(0).Nodes.Add("New Project")
 
     End Sub
 
@@ -281,7 +281,7 @@ Partial Public Class frmAdministration
         Try
             ' The default name is the top tree node text, an underscore, then day, month and
             ' four-digit year, an underscore, and the 24-hour hour and minute.
-            Dim strfilename As String = TreeView1.TopNode.Text & "_" & Format(Now, "ddMMyyyy_HHmm") & ".xsd"
+            Dim strfilename As String = TreeView1.Nodes(0).Text & "_" & Format(Now, "ddMMyyyy_HHmm") & ".xsd"
             SaveFileDialog1.Title = "Export XML data"
             SaveFileDialog1.Filter = "XML Schema files (*.xsd)|*.xsd"
             SaveFileDialog1.DefaultExt = "*.xsd"
@@ -489,29 +489,27 @@ Partial Public Class frmAdministration
     End Sub
 
     ''' <summary>
-    ''' Flips each selected item between "Active" and "Not Active". The status is always held in
+    ''' Flips the item between "Active" and "Not Active". The status is always held in
     ''' the last sub-item. Any text other than "Active" counts as inactive and becomes "Active".
     ''' </summary>
-    Private Sub DoToggle()
+    Private Sub DoToggle(ByVal item As ListViewItem)
         Dim imgIndex, colCount As Integer
         imgIndex = 1
         colCount = 1
         Try
-            For Each item As ListViewItem In ListView1.SelectedItems
-                colCount = item.SubItems.Count
-                If item.SubItems(colCount - 1).Text = "Active" Then
-                    item.SubItems(colCount - 1).Text = "Not Active"
-                    ' The inactive image is assumed to sit directly after the active one in
-                    ' the image list. For example, an active item on image 4 moves to image 5,
-                    ' and back to 4 when toggled again.
-                    imgIndex = item.ImageIndex
-                    item.ImageIndex = imgIndex + 1
-                Else
-                    item.SubItems(colCount - 1).Text = "Active"
-                    imgIndex = item.ImageIndex
-                    item.ImageIndex = imgIndex - 1
-                End If
-            Next
+            colCount = item.SubItems.Count
+            If item.SubItems(colCount - 1).Text = "Active" Then
+                item.SubItems(colCount - 1).Text = "Not Active"
+                ' The inactive image is assumed to sit directly after the active one in
+                ' the image list. For example, an active item on image 4 moves to image 5,
+                ' and back to 4 when toggled again.
+                imgIndex = item.ImageIndex
+                item.ImageIndex = imgIndex + 1
+            Else
+                item.SubItems(colCount - 1).Text = "Active"
+                imgIndex = item.ImageIndex
+                item.ImageIndex = imgIndex - 1
+            End If
         Catch ex As Exception
             MessageBox.Show(System.Reflection.MethodInfo.GetCurrentMethod.Name & ": " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

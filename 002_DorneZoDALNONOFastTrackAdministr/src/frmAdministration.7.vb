@@ -31,7 +31,7 @@ Partial Public Class frmAdministration
 
             ' Items added while the tree's top node is selected always get the Project icon,
             ' whatever CurrentView holds.
-            If TreeView1.SelectedNode.FullPath = TreeView1.TopNode.FullPath Then
+            If TreeView1.SelectedNode.FullPath = TreeView1.Nodes(0).FullPath Then
                 SetIcon(objItem, "Project", 1)
             Else
                 SetIcon(objItem, CurrentView, 1)
@@ -100,14 +100,14 @@ Partial Public Class frmAdministration
         Dim objItem As ListViewItem
         Try
             For Each objItem In ListView1.SelectedItems
-                ' This uses the same "Default" text check as deletion. DoToggle runs once for each
+                ' This uses the same "Default" text check as deletion. DoToggle flips each
                 ' other selected item.
                 If objItem.Text = "Default" Then
                     MessageBox.Show("Default project may not be set to Not Active.  Please select another project and try again.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
                     IsDirty = True
                     SaveStatus(False)
-                    DoToggle()
+                    DoToggle(objItem)
                 End If
             Next
         Catch ex As Exception

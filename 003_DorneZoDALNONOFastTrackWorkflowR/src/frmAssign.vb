@@ -9,7 +9,7 @@ Public Class frmAssign
     ''' Handover note built on Accept. It is cleared to empty when the user discards.
     ''' </summary>
     Public comment As String = String.Empty
-    Public cancel As Boolean = False
+    Public cancel As Boolean = True
     Dim _mandatorycomment As Boolean = False
     Dim _prompt As String = String.Empty
     Dim _autoassign As Boolean = False
@@ -141,7 +141,7 @@ Public Class frmAssign
         SendKeys.Send("{F1}")
     End Sub
 
-    Private Sub TextComment_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextComment.DoubleClick
+    Private Sub TextComment_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextComment.DoubleClick, MenuEditComment.Click
         Dim Ex As Exception
         Dim commentText As String = String.Empty
         Try

@@ -134,7 +134,7 @@ Public Class frmRequest
                 EnableAll(False)
             End If
 
-        Catch exp As SystemException
+        Catch exp As Exception
             MessageBox.Show(exp.Message)
 
         Finally
@@ -287,7 +287,7 @@ Public Class frmRequest
 
         ' Converting through Int32 drops leading zeros, so "007" opens folder "7", the same name
         ' LoadAttachments builds from RequestID.
-        PID = Shell("explorer """ + DALNONOProj.Attachment + "\" + Convert.ToInt32(txtID.Text).ToString + """", AppWinStyle.NormalFocus)
+        PID = Shell("explorer.exe """ + DALNONOProj.Attachment + "\" + Convert.ToInt32(txtID.Text).ToString + """", AppWinStyle.NormalFocus)
 
 
     End Sub

@@ -18,6 +18,7 @@ Partial Class frmMain
     Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents MenuRefresh As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuConnection As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
 
     Friend WithEvents hpDALNONO As System.Windows.Forms.HelpProvider
@@ -32,6 +33,7 @@ Partial Class frmMain
         Me.MenuTodo = New System.Windows.Forms.MenuItem
         Me.MenuItem2 = New System.Windows.Forms.MenuItem
         Me.MenuRefresh = New System.Windows.Forms.MenuItem
+        Me.MenuConnection = New System.Windows.Forms.MenuItem
         Me.MenuItem3 = New System.Windows.Forms.MenuItem
         Me.MenuExit = New System.Windows.Forms.MenuItem
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
@@ -39,7 +41,7 @@ Partial Class frmMain
         '
         'NotifyMenu
         '
-        Me.NotifyMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuNewRequest, Me.MenuTodo, Me.MenuItem2, Me.MenuRefresh, Me.MenuItem3, Me.MenuExit})
+        Me.NotifyMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuNewRequest, Me.MenuTodo, Me.MenuItem2, Me.MenuRefresh, Me.MenuConnection, Me.MenuItem3, Me.MenuExit})
         '
         'MenuNewRequest
         '
@@ -62,14 +64,19 @@ Partial Class frmMain
         Me.MenuRefresh.Index = 3
         Me.MenuRefresh.Text = "Refresh"
         '
+        'MenuConnection
+        '
+        Me.MenuConnection.Index = 4
+        Me.MenuConnection.Text = "DALNONO Connection"
+        '
         'MenuItem3
         '
-        Me.MenuItem3.Index = 4
+        Me.MenuItem3.Index = 5
         Me.MenuItem3.Text = "-"
         '
         'MenuExit
         '
-        Me.MenuExit.Index = 5
+        Me.MenuExit.Index = 6
         Me.MenuExit.Text = "Exit"
         '
         'Timer1

@@ -184,7 +184,7 @@ Public Class frmMain
     ''' ShowDialog blocks until the dialog closes. The connection is then checked again, and the
     ''' library and to-do form are rebuilt for it.
     ''' </summary>
-    Private Sub MenuConnection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuConnection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuConnection.Click
         Try
 			Dim DalnonoConn As New General.frmConnection
 

@@ -88,7 +88,8 @@ Public Class frmTodo
                     p = New Process()
                     p.StartInfo.FileName = sProcess
                     p.StartInfo.Arguments = requestNo.ToString
-                    p.EnableRaisingEvents = False
+                    p.EnableRaisingEvents = True
+                    p.SynchronizingObject = Me
                     AddHandler p.Exited, AddressOf OnProcessExit
                     p.Start()
                 Next

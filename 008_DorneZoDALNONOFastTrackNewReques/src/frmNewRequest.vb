@@ -129,6 +129,7 @@ Public Class frmNewRequest
             ' attachment list is emptied, so the next request starts with no files.
             If Not DalnonoConn.State = ConnectionState.Closed Then DalnonoConn.Close()
             If Not AttachmentForm Is Nothing Then AttachmentForm.ListView1.Items.Clear()
+            Attachment = 0
             Cursor.Current = Cursors.Default
         End Try
     End Sub

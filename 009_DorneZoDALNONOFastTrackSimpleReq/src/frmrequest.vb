@@ -336,9 +336,9 @@ Public Class frmRequest
                     i = i + 1
                 Next Item
                 DalnonoLib.CopyAttachment(RequestID, attachments, DalnonoProject.Attachment)
-                ' The list is cleared so the next Attach dialog starts empty. Reloading then shows
-                ' the copied files in txtAttach.
-                attach.ListView1.Clear()
+                ' The items are cleared so the next Attach dialog starts empty; its columns stay.
+                ' Reloading then shows the copied files in txtAttach.
+                attach.ListView1.Items.Clear()
                 LoadAttachments(RequestID)
             End If
         Catch ex As Exception
@@ -349,7 +349,7 @@ Public Class frmRequest
     Private Sub cmdBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowse.Click
         Dim Pid As Integer
         ' The folder path is quoted so that paths with spaces reach explorer as a single argument.
-        Pid = Shell("explorer """ & DalnonoProject.Attachment & "\" & RequestID.ToString & """", AppWinStyle.NormalFocus, False)
+        Pid = Shell("explorer.exe """ & DalnonoProject.Attachment & "\" & RequestID.ToString & """", AppWinStyle.NormalFocus, False)
     End Sub
 
     ''' <summary>
@@ -437,6 +437,13 @@ Public Class frmRequest
                 Exit Sub
             End If
 
+            'see if the process command line passed an argument to the program: a .ftr file names
+            'the server and database, so it is read before the connection is checked and used
+            allargs = Environment.GetCommandLineArgs
+            ' Index 0 holds the program path, so an upper bound above 0 means at least one
+            ' argument was passed.
+            If allargs.GetUpperBound(0) > 0 Then RequestID = ParseArgument(allargs(1))
+
             ' A blank or whitespace-only connection string closes the form before any data object
             ' is created.
             If UserProfile.Connection.Trim = String.Empty Then
@@ -455,13 +462,8 @@ Public Class frmRequest
             'localize application
             Call localize()
 
-            'see if the process command line passed an argument to the program
             'load the request based on the argument from the command line
-            allargs = Environment.GetCommandLineArgs
-            ' Index 0 holds the program path, so an upper bound above 0 means at least one
-            ' argument was passed.
             If allargs.GetUpperBound(0) > 0 Then
-                RequestID = ParseArgument(allargs(1))
                 If Not RequestID = -1 Then
                     'if everything is valid, try to load the request data to the form
                     If Not BuildForm(RequestID) Then

@@ -78,8 +78,9 @@ Public Class frmMain
             logpath = datafolder & "\backup." & timestamp & "\analyze.log"
             log = New FileInfo(logpath)
             If log.Exists Then
-                myprocess.StartInfo.FileName = "notepad.exe"
-                myprocess.StartInfo.Arguments = logpath
+                myprocess.StartInfo.FileName = "notepad"
+                ' Quoted like the data folder in AnalyzeDB, so the path reaches the editor whole.
+                myprocess.StartInfo.Arguments = """" & logpath & """"
                 myprocess.Start()
                 myprocess.WaitForExit()
             Else
@@ -239,6 +240,8 @@ Public Class frmMain
     End Sub
 
     Private Sub txtDataFolder_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDataFolder.Validated
+        datafolder = txtDataFolder.Text
+        cmwlib.RegistryWrite(datafolder, Application.ProductName, "DataFolder")
         If txtDataFolder.Text.Trim <> String.Empty Then
             cmdAccept.Enabled = True
         Else
@@ -286,13 +289,22 @@ Public Class frmMain
                 Application.Exit()
                 Exit Sub
             End If
+            StartAnalyzer()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ' The rest of Load, behind the trial check: finds analyze.exe and, unattended, runs it.
+    Private Sub StartAnalyzer()
+        Try
             vsspath = cmwlib.GetSourceSafe()
             If vsspath.Trim = String.Empty Then
                 MessageBox.Show("Could not determine the SourceSafe installation folder.  Please manually select the Analyze.exe path.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 OpenFileDialog1.Title = "Select analyze.exe file"
                 OpenFileDialog1.CheckPathExists = True
                 OpenFileDialog1.FileName = "analyze.exe"
-                OpenFileDialog1.Filter = "*.exe|(*.exe)"
+                OpenFileDialog1.Filter = "(*.exe)|*.exe"
                 If OpenFileDialog1.ShowDialog = DialogResult.OK Then
                     ' The match is case-sensitive, so a name such as "ANALYZE.EXE" is rejected. A
                     ' result of 0 is also rejected; a full path always has a drive prefix, so a
@@ -337,7 +349,7 @@ Public Class frmMain
                     MessageBox.Show("Could not determine the SourceSafe installation folder.  Please manually select the Analyze.exe path.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     OpenFileDialog1.Title = "Select analyze.exe file"
                     OpenFileDialog1.CheckPathExists = True
-                    OpenFileDialog1.Filter = "Analyze.exe (Analyze.exe)"
+                    OpenFileDialog1.Filter = "Analyze.exe (analyze.exe)|analyze.exe"
                     If OpenFileDialog1.ShowDialog = DialogResult.OK Then
                         If OpenFileDialog1.FileName.IndexOf("analyze.exe") > 0 Then
                             analyzecommand = OpenFileDialog1.FileName

@@ -1,0 +1,16 @@
+Partial Public Class frmSplash
+
+    ''' <summary>
+    ''' Borderless, centred splash whose look comes entirely from InitializeComponent.
+    ''' </summary>
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
+End Class
