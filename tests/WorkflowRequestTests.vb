@@ -248,7 +248,7 @@ Public Class WorkflowRequestTests
         Do Until IO.File.Exists(tools & "/opened") Or Date.Now > deadline
             Threading.Thread.Sleep(50)
         Loop
-        Assert.Equal(folder & "\1", IO.File.ReadAllText(tools & "/opened").Trim)
+        Assert.Equal(folder & "/1", IO.File.ReadAllText(tools & "/opened").Trim)
     End Sub
 
     <Fact>
