@@ -97,6 +97,15 @@ Partial Class frmcmw
     Friend WithEvents MenuItem11 As System.Windows.Forms.MenuItem
     Friend WithEvents ColProject As System.Windows.Forms.ColumnHeader
     Friend WithEvents MenuEdit As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuHold As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuReject As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuProgress As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuComment As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuAssignUser As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuReporter As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuTodo As System.Windows.Forms.MenuItem
+    Friend WithEvents btnReporter As System.Windows.Forms.ToolBarButton
 
     'Required by the Windows Form Designer
     Friend WithEvents MenuFile As System.Windows.Forms.MenuItem
@@ -160,6 +169,7 @@ Partial Class frmcmw
         Me.btnRefresh = New System.Windows.Forms.ToolBarButton
         Me.ToolBarButton11 = New System.Windows.Forms.ToolBarButton
         Me.btnLibraryIndex = New System.Windows.Forms.ToolBarButton
+        Me.btnReporter = New System.Windows.Forms.ToolBarButton
         Me.MainMenu1 = New System.Windows.Forms.MainMenu
         Me.MenuFile = New System.Windows.Forms.MenuItem
         Me.MenuConnection = New System.Windows.Forms.MenuItem
@@ -169,9 +179,17 @@ Partial Class frmcmw
         Me.MenuNew = New System.Windows.Forms.MenuItem
         Me.MenuOpen = New System.Windows.Forms.MenuItem
         Me.MenuPrint = New System.Windows.Forms.MenuItem
+        Me.MenuItem5 = New System.Windows.Forms.MenuItem
+        Me.MenuHold = New System.Windows.Forms.MenuItem
+        Me.MenuReject = New System.Windows.Forms.MenuItem
+        Me.MenuProgress = New System.Windows.Forms.MenuItem
+        Me.MenuComment = New System.Windows.Forms.MenuItem
+        Me.MenuAssignUser = New System.Windows.Forms.MenuItem
         Me.MenuTools = New System.Windows.Forms.MenuItem
         Me.MenuLibraryIndex = New System.Windows.Forms.MenuItem
         Me.MenuAdministration = New System.Windows.Forms.MenuItem
+        Me.MenuReporter = New System.Windows.Forms.MenuItem
+        Me.MenuTodo = New System.Windows.Forms.MenuItem
         Me.MenuItem11 = New System.Windows.Forms.MenuItem
         Me.MenuItem7 = New System.Windows.Forms.MenuItem
         Me.MenuSimpleRequest = New System.Windows.Forms.MenuItem
@@ -514,7 +532,7 @@ Partial Class frmcmw
         'ToolBar1
         '
         Me.ToolBar1.Appearance = System.Windows.Forms.ToolBarAppearance.Flat
-        Me.ToolBar1.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.btnClose, Me.ToolBarButton9, Me.btnPreview, Me.btnnew, Me.btnEdit, Me.ToolBarButton10, Me.btnPreviewPane, Me.btnRefresh, Me.ToolBarButton11, Me.btnLibraryIndex})
+        Me.ToolBar1.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.btnClose, Me.ToolBarButton9, Me.btnPreview, Me.btnnew, Me.btnEdit, Me.ToolBarButton10, Me.btnPreviewPane, Me.btnRefresh, Me.ToolBarButton11, Me.btnLibraryIndex, Me.btnReporter})
         Me.ToolBar1.ButtonSize = New System.Drawing.Size(16, 16)
         Me.ToolBar1.DropDownArrows = True
         Me.ToolBar1.ImageList = Me.ImageList1
@@ -578,6 +596,12 @@ Partial Class frmcmw
         Me.btnLibraryIndex.Tag = "LibraryIndex"
         Me.btnLibraryIndex.ToolTipText = "Library Index"
         '
+        'btnReporter
+        '
+        Me.btnReporter.ImageIndex = 7
+        Me.btnReporter.Tag = "DALNONOReporter"
+        Me.btnReporter.ToolTipText = "Reporter"
+        '
         'MainMenu1
         '
         Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuFile, Me.MenuEdit, Me.MenuTools, Me.MenuHelp})
@@ -606,7 +630,7 @@ Partial Class frmcmw
         'MenuEdit
         '
         Me.MenuEdit.Index = 1
-        Me.MenuEdit.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuNew, Me.MenuOpen, Me.MenuPrint})
+        Me.MenuEdit.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuNew, Me.MenuOpen, Me.MenuPrint, Me.MenuItem5, Me.MenuHold, Me.MenuReject, Me.MenuProgress, Me.MenuComment, Me.MenuAssignUser})
         Me.MenuEdit.Text = "Edit"
         '
         'MenuNew
@@ -626,10 +650,40 @@ Partial Class frmcmw
         Me.MenuPrint.Index = 2
         Me.MenuPrint.Text = "Print"
         '
+        'MenuItem5
+        '
+        Me.MenuItem5.Index = 3
+        Me.MenuItem5.Text = "-"
+        '
+        'MenuHold
+        '
+        Me.MenuHold.Index = 4
+        Me.MenuHold.Text = "Hold"
+        '
+        'MenuReject
+        '
+        Me.MenuReject.Index = 5
+        Me.MenuReject.Text = "Reject"
+        '
+        'MenuProgress
+        '
+        Me.MenuProgress.Index = 6
+        Me.MenuProgress.Text = "Progress"
+        '
+        'MenuComment
+        '
+        Me.MenuComment.Index = 7
+        Me.MenuComment.Text = "Comment"
+        '
+        'MenuAssignUser
+        '
+        Me.MenuAssignUser.Index = 8
+        Me.MenuAssignUser.Text = "Assign User"
+        '
         'MenuTools
         '
         Me.MenuTools.Index = 2
-        Me.MenuTools.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuLibraryIndex, Me.MenuAdministration, Me.MenuItem11, Me.MenuItem7, Me.MenuItem1, Me.MenuRefresh})
+        Me.MenuTools.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuLibraryIndex, Me.MenuAdministration, Me.MenuReporter, Me.MenuTodo, Me.MenuItem11, Me.MenuItem7, Me.MenuItem1, Me.MenuRefresh})
         Me.MenuTools.Text = "Tools"
         '
         'MenuLibraryIndex
@@ -642,14 +696,24 @@ Partial Class frmcmw
         Me.MenuAdministration.Index = 1
         Me.MenuAdministration.Text = "Administration"
         '
+        'MenuReporter
+        '
+        Me.MenuReporter.Index = 2
+        Me.MenuReporter.Text = "Reporter"
+        '
+        'MenuTodo
+        '
+        Me.MenuTodo.Index = 3
+        Me.MenuTodo.Text = "To Do List"
+        '
         'MenuItem11
         '
-        Me.MenuItem11.Index = 2
+        Me.MenuItem11.Index = 4
         Me.MenuItem11.Text = "-"
         '
         'MenuItem7
         '
-        Me.MenuItem7.Index = 3
+        Me.MenuItem7.Index = 5
         Me.MenuItem7.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuSimpleRequest, Me.MenuWorkflowRequest})
         Me.MenuItem7.Text = "Request Process"
         '
@@ -665,12 +729,12 @@ Partial Class frmcmw
         '
         'MenuItem1
         '
-        Me.MenuItem1.Index = 4
+        Me.MenuItem1.Index = 6
         Me.MenuItem1.Text = "-"
         '
         'MenuRefresh
         '
-        Me.MenuRefresh.Index = 5
+        Me.MenuRefresh.Index = 7
         Me.MenuRefresh.Shortcut = System.Windows.Forms.Shortcut.F5
         Me.MenuRefresh.Text = "Refresh Requests"
         '

@@ -257,7 +257,7 @@ Public Class frmcmw
         Dim p As New Process
         Try
 
-            p.StartInfo.FileName = Application.StartupPath & "\newrequest.exe"
+            p.StartInfo.FileName = Application.StartupPath & "\NewRequest.exe"
             p.EnableRaisingEvents = True
             AddHandler p.Exited, AddressOf RefreshNew
             p.Start()
@@ -400,7 +400,7 @@ Public Class frmcmw
                     End If
                     RefreshStandardView()
                     Exit Sub
-                ElseIf e.Node.Parent Is StandardViews.TopNode Then
+                ElseIf e.Node.Parent Is StandardViews.Nodes(0) Then
 
                     If LastProject <> CStr(e.Node.Tag) Then
                         LastProject = e.Node.Tag
@@ -473,7 +473,7 @@ Public Class frmcmw
                     UpdateMenu(False)
                     ' A direct child of the top node is a project, and its text is the project
                     ' name.
-                    If StandardViews.SelectedNode.Parent Is StandardViews.TopNode Then
+                    If StandardViews.SelectedNode.Parent Is StandardViews.Nodes(0) Then
                         dalnonoHelp.SetHelpKeyword(Me, "Project Filter")
                         strSQL = "project like '" & FilterValue(StandardViews.SelectedNode.Text) & "'"
 
@@ -618,7 +618,7 @@ Public Class frmcmw
     End Sub
 
 #End Region
-    Private Sub MenuComment_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuComment_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuComment.Click
         Dim id As Integer
         Dim itm As ListViewItem
         Dim desc As String
@@ -627,11 +627,12 @@ Public Class frmcmw
                 id = Convert.ToInt32(itm.Text)
                 DalnonoRequests.UpdateDescription(id, desc, Environment.UserName)
             Next
+            DalnonoRequests.CommitRequest()
         Catch ex As Exception
             MessageBox.Show("MenuComment: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
-    Private Sub MenuHold_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuHold_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuHold.Click
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         Dim id As Integer
         Dim itm As ListViewItem
@@ -645,7 +646,7 @@ Public Class frmcmw
         End Try
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
-    Private Sub MenuReject_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuReject_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuReject.Click
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         Dim id As Integer
         Dim itm As ListViewItem
@@ -659,7 +660,7 @@ Public Class frmcmw
         End Try
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
-    Private Sub MenuProgress_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuProgress_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuProgress.Click
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         Dim id As Integer
         Dim status As String
@@ -667,12 +668,11 @@ Public Class frmcmw
         Try
             For Each itm In lvRequests.SelectedItems
                 id = Convert.ToInt32(itm.Text)
+                status = itm.SubItems(colStatus.Index).Text
                 If InStr(status, "Hold") > 0 Then
                     DalnonoRequests.UnholdRequest(id, dalnonoProject.Administrator, Environment.UserName)
-                    Exit Sub
                 ElseIf InStr(status, "Reject") > 0 Then
                     DalnonoRequests.UnrejectRequest(id, dalnonoProject.Administrator, Environment.UserName)
-                    Exit Sub
                 End If
             Next
         Catch ex As Exception
@@ -796,7 +796,7 @@ Public Class frmcmw
         RunLibraryIndex()
     End Sub
 
-    Private Sub MenuReporter_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuReporter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuReporter.Click
         RunDALNONOReporter()
     End Sub
 
@@ -805,14 +805,14 @@ Public Class frmcmw
         Try
             p = New Process
             p.EnableRaisingEvents = False
-            p.StartInfo.FileName = Application.StartupPath & "\todo.exe"
+            p.StartInfo.FileName = Application.StartupPath & "\ToDo.exe"
             p.Start()
         Catch
             MessageBox.Show("Cannot start " & p.StartInfo.FileName & ". Please re-install or repair to correct this problem", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
     End Sub
-    Private Sub MenuTodo_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuTodo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuTodo.Click
         RunTodoList()
     End Sub
     ''' <summary>
@@ -827,7 +827,7 @@ Public Class frmcmw
             DalnonoProject = New DALNONOProject(UserProfile.Project, UserProfile.Connection, Environment.UserName)
             StandardViews.Enabled = True
             lvRequests.Enabled = True
-            PopulateListView()
+            RefreshRequests()
             UpdateItemStatus(DalnonoRequests.dvRequests.Count)
             BuildTree(StandardViews)
             ExpandTree(StandardViews)
@@ -901,15 +901,23 @@ Public Class frmcmw
         Next
     End Sub
 
-    Private Sub MenuAssignUser_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuAssignUser_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuAssignUser.Click
         If lvRequests.SelectedItems.Count = 0 Then
             MessageBox.Show("Please select one or more requests and try again.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
         Dim itm As ListViewItem
         Dim id As Integer
+        Dim comment As String
+        Dim assignee As String = InputBox("Assign the selected requests to:", Application.ProductName, Environment.UserName)
+        If assignee.Trim = String.Empty Then
+            Exit Sub
+        End If
         For Each itm In lvRequests.SelectedItems
             id = Convert.ToInt32(itm.Text)
+            comment = String.Empty
+            DalnonoRequests.BuildComments(comment, "Assign User", itm.SubItems(colStatus.Index).Text, Environment.UserName)
+            DalnonoRequests.UpdateAssignee(id, assignee, comment, Environment.UserName)
         Next
     End Sub
     ''' <summary>
@@ -940,18 +948,17 @@ Public Class frmcmw
     End Sub
 
     ''' <summary>
-    ''' The registry and in-memory names differ only in case, and Windows file names ignore case, so
-    ''' both refer to the same file. The choice takes effect now and on the next start.
+    ''' The choice takes effect now and on the next start.
     ''' </summary>
     Private Sub MenuSimpleRequest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuSimpleRequest.Click
         UserProfile.RegistryWrite("SimpleRequest.exe", "DALNONO", "RequestProcess")
-        RequestProcess = "simplerequest.exe"
+        RequestProcess = "SimpleRequest.exe"
 
     End Sub
 
     Private Sub MenuWorkflowRequest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuWorkflowRequest.Click
         UserProfile.RegistryWrite("WorkflowRequest.exe", "DALNONO", "RequestProcess")
-        RequestProcess = "Workflowrequest.exe"
+        RequestProcess = "WorkflowRequest.exe"
     End Sub
 
     Private Sub RefreshNew(ByVal sender As Object, ByVal e As EventArgs)

@@ -226,13 +226,13 @@ Friend Module modUserFilters
 
         If delclare.UserProfile.Project.Trim = String.Empty Then
             ' no project selected, select the root
-            projectNode = tree.TopNode
+            projectNode = tree.Nodes(0)
             tree.SelectedNode = projectNode
             projectNode.Expand()
             Exit Sub
         End If
 
-        projectNode = tree.TopNode
+        projectNode = tree.Nodes(0)
         For Each newnode As System.Windows.Forms.TreeNode In projectNode.Nodes
             ' Untrimmed comparison: a profile value with surrounding spaces passes the empty check
             ' but matches no project.
