@@ -19,7 +19,7 @@ Module ModViewShadow
             SourceFileInfo = New FileInfo(Target)
             If SourceFileInfo.Exists Then
                 Try
-                    Shell("explorer " & Target, AppWinStyle.NormalFocus)
+                    Shell("explorer.exe " & Target, AppWinStyle.NormalFocus)
                 Catch ex As Exception
                     ' Rethrown with the resource text, target path and original message.
                     Throw New Exception(ResTxt.GetString("ERR1007") & vbCrLf & Target & vbCrLf & ex.Message)

@@ -193,10 +193,12 @@ Partial Public Class frmMain
         Try
             Dim form As New frmConnection
             form.ShowDialog()
-            ' The connection is checked after the dialog closes; an empty value leaves the Actions
-            ' menu and toolbar disabled.
+            ' The connection is read again and checked after the dialog closes; an empty value
+            ' leaves the Actions menu and toolbar disabled.
+            UserProfile.Refresh()
             If UserProfile.Connection <> String.Empty Then
-                UserProfile.Refresh()
+                cmwproject = New DALNONOProject("Default", UserProfile.Connection, System.Environment.UserName)
+                CmdbInterface = New LibraryAccess
                 Populate()
                 FormStatus(True)
             Else
@@ -349,6 +351,8 @@ Partial Public Class frmMain
             ' Without EnableRaisingEvents the Exited event is never raised and OnProcessExit would
             ' not run.
             myprocess.EnableRaisingEvents = True
+            ' Exited is raised on this form's thread, as the reload touches its controls.
+            myprocess.SynchronizingObject = Me
             AddHandler myprocess.Exited, AddressOf OnProcessExit
             myprocess.Start()
         Catch ex As Exception
@@ -453,7 +457,7 @@ Partial Public Class frmMain
             MenuRefresh.Text = ResTxt.GetString("0040")
             MenuContents.Text = ResTxt.GetString("0016")
             MenuCMUsingDALNONO.Text = ResTxt.GetString("0019")
-            MenuTALDAREN.Text = ResTxt.GetString("0018")
+            MenuCMS.Text = ResTxt.GetString("0018")
             MenuAbout.Text = ResTxt.GetString("0017")
             TabLock.Text = ResTxt.GetString("0042")
             TabLog.Text = ResTxt.GetString("0043")
@@ -647,8 +651,8 @@ Partial Public Class frmMain
         DalnonoLib.CmUsingDalnono()
     End Sub
 
-    Private Sub MenuTALDAREN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuTALDAREN.Click
-        DalnonoLib.TaldarenOnTheWeb()
+    Private Sub MenuCMS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuCMS.Click
+        DalnonoLib.CmsOnTheWeb()
     End Sub
 
 #End Region
