@@ -170,6 +170,10 @@ Public Class LibraryIndexTests
     End Sub
 
     Private Sub Import(ByVal database As String)
+        ' No SourceSafe login stored yet (another test may have stored one).
+        Dim stored As New dalnonoUserSettings("4")
+        stored.SSUserName = String.Empty
+        stored.SSIni = String.Empty
         Dim form = Open(database)
         Assert.True(form.MenuStartImport.Enabled)
         Dim folder As String = NewFolder()
