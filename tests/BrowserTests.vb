@@ -106,28 +106,6 @@ Public Class BrowserTests
                End Sub
     End Function
 
-    Private Sub WaitFor(ByVal done As Func(Of Boolean))
-        Dim deadline As Date = Date.Now.AddSeconds(15)
-        Do Until done() Or Date.Now > deadline
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        Loop
-    End Sub
-
-    ''' <summary>Ids of this process's children whose command line names the program.</summary>
-    Private Function Children(ByVal program As String) As List(Of Integer)
-        Dim ids As New List(Of Integer)
-        For Each folder As String In Directory.GetDirectories("/proc")
-            Try
-                If File.ReadAllText(folder & "/cmdline").Contains(program) AndAlso File.ReadAllText(folder & "/stat").Split(" "c)(3) = CStr(Process.GetCurrentProcess.Id) Then
-                    ids.Add(CInt(Path.GetFileName(folder)))
-                End If
-            Catch ex As Exception
-            End Try
-        Next
-        Return ids
-    End Function
-
     ''' <summary>Waits for the program to be started and ends it; answers its command line.</summary>
     Private Function Started(ByVal program As String) As String
         WaitFor(Function() Children(program).Count > 0)

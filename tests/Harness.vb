@@ -107,6 +107,29 @@ Public Module Harness
         End Using
     End Sub
 
+    ''' <summary>Lets the form's events run until done, for 15 seconds at the most.</summary>
+    Public Sub WaitFor(ByVal done As Func(Of Boolean))
+        Dim deadline As Date = Date.Now.AddSeconds(15)
+        Do Until done() Or Date.Now > deadline
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+    End Sub
+
+    ''' <summary>Ids of this process's children whose command line names the program.</summary>
+    Public Function Children(ByVal program As String) As List(Of Integer)
+        Dim ids As New List(Of Integer)
+        For Each folder As String In Directory.GetDirectories("/proc")
+            Try
+                If File.ReadAllText(folder & "/cmdline").Contains(program) AndAlso File.ReadAllText(folder & "/stat").Split(" "c)(3) = CStr(Process.GetCurrentProcess.Id) Then
+                    ids.Add(CInt(Path.GetFileName(folder)))
+                End If
+            Catch ex As Exception
+            End Try
+        Next
+        Return ids
+    End Function
+
     ''' <summary>Calls a handler or method by name, private ones included.</summary>
     Public Function Invoke(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
         Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic

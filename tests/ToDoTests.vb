@@ -52,34 +52,6 @@ Public Class ToDoTests
     End Function
 
     ''' <summary>Types the path into a file dialog and accepts it.</summary>
-    Private Function ChooseFile(ByVal file As String) As Action(Of Form)
-        Return Sub(dialog)
-                   dialog.Controls.OfType(Of ComboBox).Last(Function(box) box.GetType Is GetType(ComboBox)).Text = file
-                   dialog.Controls.OfType(Of Button).First(Function(button) button.Text = "Save" Or button.Text = "Open").PerformClick()
-               End Sub
-    End Function
-
-    Private Sub WaitFor(ByVal done As Func(Of Boolean))
-        Dim deadline As Date = Date.Now.AddSeconds(15)
-        Do Until done() Or Date.Now > deadline
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        Loop
-    End Sub
-
-    ''' <summary>Ids of this process's children whose command line names the program.</summary>
-    Private Function Children(ByVal program As String) As List(Of Integer)
-        Dim ids As New List(Of Integer)
-        For Each folder As String In Directory.GetDirectories("/proc")
-            Try
-                If File.ReadAllText(folder & "/cmdline").Contains(program) AndAlso File.ReadAllText(folder & "/stat").Split(" "c)(3) = CStr(Process.GetCurrentProcess.Id) Then
-                    ids.Add(CInt(Path.GetFileName(folder)))
-                End If
-            Catch ex As Exception
-            End Try
-        Next
-        Return ids
-    End Function
 
     <Fact>
     Public Sub PollListsTheUsersOpenRequestsNewestFirstAndCountsThemOnTheTrayIcon()
@@ -151,7 +123,7 @@ Public Class ToDoTests
     Public Sub ExportWritesTheListToTheChosenXmlFile()
         Behind(NewDatabase(Request(1, "Open"), Request(2, "Open")))
         Dim target = Path.Combine(NewFolder(), "todo.xml")
-        Using answers As New Dialogs(ChooseFile(target), DialogResult.OK)
+        Using answers As New Dialogs(Dialogs.ChooseFile(target), DialogResult.OK)
             ToDoForm.cmdExport.PerformClick()
             Assert.Equal("Your todo list has been saved to: " & target, answers.Seen(1))
         End Using
@@ -188,7 +160,7 @@ Public Class ToDoTests
                                                         Invoke(connection, "MenuAccess_Click", Nothing, EventArgs.Empty)
                                                         connection.Close()
                                                     End Sub
-        Using answers As New Dialogs(chooseFileDatabase, ChooseFile(second), DialogResult.OK)
+        Using answers As New Dialogs(chooseFileDatabase, Dialogs.ChooseFile(second), DialogResult.OK)
             main.MenuConnection.PerformClick()
             Assert.Equal(3, answers.Seen.Count)
         End Using
