@@ -20,6 +20,9 @@ Public Class ReporterTests
     ''' <summary>The form after its Load, with no dialog shown.</summary>
     Private Function Loaded(ByVal file As String) As frmMain
         UseDatabase(file)
+        ' The reports are of the stored project (another test may have stored another).
+        Dim settings As New DorneZo.General.dalnonoUserSettings("4")
+        settings.Project = "Default"
         form = New frmMain
         Using answers As New Dialogs()
             Invoke(form, "frmMain_Load", Nothing, EventArgs.Empty)
