@@ -34,9 +34,10 @@ Public Class GeneralTests
     <Fact>
     Public Sub RegistrationRefusesWrongSerialsAndStaysUnregistered()
         Dim settings As New dalnonoUserSettings("4.0.0")
+        Dim registration As frmRegistration = Nothing
         Dim tryWrongSerials As Action(Of Form) =
             Sub(form)
-                Dim registration = DirectCast(form, frmRegistration)
+                registration = DirectCast(form, frmRegistration)
                 registration.txtLicensee.Text = "Tester"
                 For Each box In New TextBox() {registration.Serial1, registration.Serial2, registration.Serial3, registration.Serial4}
                     box.Text = "AAAAA"
@@ -52,6 +53,7 @@ Public Class GeneralTests
             Assert.StartsWith("Incorrect serial number", answers.Seen(3))
             Assert.StartsWith("Registration failed", answers.Seen(4))
         End Using
+        Assert.True(registration.IsDisposed)
         Using answers As New Dialogs(DialogResult.Cancel)
             Assert.True(settings.DALNONO_Trial)
             Assert.Single(answers.Seen)

@@ -134,6 +134,7 @@ Public Class dalnonoUserSettings
             If registered And Trial Then
                 Dim evaluation As New frmevaluation
                 evaluation.ShowDialog()
+                evaluation.Dispose()
             End If
             Return registered
         End Get
@@ -154,19 +155,20 @@ Public Class dalnonoUserSettings
     ''' </summary>
     Private Function Register() As Boolean
         Dim serial As String = Stored("Serial")
-        Dim registration As New frmRegistration
-        If _Licensee.Trim <> String.Empty And registration.verify(serial, String.Empty, String.Empty, String.Empty) Then
-            Return True
-        End If
-        registration.licensee = _Licensee
-        registration.serial = serial
-        registration.ShowDialog()
-        If registration.Registration Then
-            _Licensee = registration.txtLicensee.Text
-            RegistryWrite(_Licensee, "DALNONO", "Licensee")
-            RegistryWrite(registration.Serial1.Text & registration.Serial2.Text & registration.Serial3.Text & registration.Serial4.Text, "DALNONO", "Serial")
-        End If
-        Return registration.Registration
+        Using registration As New frmRegistration
+            If _Licensee.Trim <> String.Empty And registration.verify(serial, String.Empty, String.Empty, String.Empty) Then
+                Return True
+            End If
+            registration.licensee = _Licensee
+            registration.serial = serial
+            registration.ShowDialog()
+            If registration.Registration Then
+                _Licensee = registration.txtLicensee.Text
+                RegistryWrite(_Licensee, "DALNONO", "Licensee")
+                RegistryWrite(registration.Serial1.Text & registration.Serial2.Text & registration.Serial3.Text & registration.Serial4.Text, "DALNONO", "Serial")
+            End If
+            Return registration.Registration
+        End Using
     End Function
 
 End Class

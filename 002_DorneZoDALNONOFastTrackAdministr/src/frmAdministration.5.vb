@@ -471,9 +471,9 @@ Partial Public Class frmAdministration
 
             UserProfile = New General.dalnonoUserSettings(Application.ProductVersion)
             If Not UserProfile.DalnonoRegistered Then
-                ' Application.Exit does not stop this method, so Exit Sub is needed to skip the
-                ' rest of the load. Finally still runs.
-                Application.Exit()
+                ' The form closes once Load has returned; Exit Sub skips the rest of the load.
+                ' Finally still runs.
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                 Exit Sub
             End If
 

@@ -105,7 +105,7 @@ Public Class frmcmw
             UserProfile = New dalnonoUserSettings(Application.ProductVersion)
 
             If UserProfile.DalnonoRegistered = False Then
-                Application.Exit()
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                 Exit Sub
             End If
 

@@ -54,7 +54,7 @@ Public Class frmMain
 			' Exit Sub still runs the Finally block, so the icons and tray icon are created even
 			' when the application is closing.
 			If Not UserProfile.DalnonoRegistered Then
-				Application.Exit()
+				Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
 				Exit Sub
 			End If
 			' With no repository, every menu item but Exit is disabled and the timer stops.

@@ -71,7 +71,7 @@ Partial Public Class frmMain
             ' A trial profile exits before any connection or repository access is attempted.
             If UserProfile.DALNONO_Trial = True Then
                 MessageBox.Show("Trial version of Library Index is not available. Please purchase a commercial license and try again.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                Application.Exit()
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                 Exit Sub
             End If
             ' With no connection only the File and Help menus stay usable, and the index is not
