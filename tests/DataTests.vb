@@ -180,6 +180,52 @@ Public Class DataTests
     End Sub
 
     <Fact>
+    Public Sub ANewRequestWritesItsAuditRow()
+        Dim file As String = NewDatabase(Standing)
+        Dim id As Integer = New MaintainRequest("Apollo", Connection(file)).SaveRequests("Apollo", "Engine", "boss", "Design", "High", "Linux", #1/2/2024#, "Leak", "Bug", "1.0", "Drips", "Raised", 0, "alice")
+        Dim audits As DataTable = Query(file, "SELECT * FROM TBL_AUDIT")
+        Assert.Equal(1, audits.Rows.Count)
+        Dim row As DataRow = audits.Rows(0)
+        Assert.Equal({CStr(id), "New Request", "alice", "Project: Apollo, Type: Bug, Status: Raised, Title: Leak, Initiator: alice, Assignee: boss, Component: Engine, Phase: Design, Description: Drips"},
+                     {row("ID").ToString, row("Action"), row("UserName"), row("Audit")})
+        Assert.Equal(Date.Today, CDate(row("ModifyDate")).Date)
+    End Sub
+
+    <Fact>
+    Public Sub ACancelledNoteChangesNothingAndCancelThenYesGivesIt()
+        Dim file As String = NewDatabase("INSERT INTO TBL_CHANGE (Description, Status) VALUES ('Drips', 'Raised')")
+        Dim requests As New MaintainRequest("Apollo", Connection(file))
+        Dim id As Integer = 1
+        requests.LoadRequests(id)
+        Dim comment As String = String.Empty
+        Using answers As New Dialogs(DialogResult.Cancel)
+            requests.UpdateDescription(id, comment, "alice")
+        End Using
+        Assert.Equal("Drips", requests.Requests.TBL_CHANGE.FindByID(id).Description)
+
+        Dim cancelThenYes As Action(Of Form) = Sub(form)
+                                                   DirectCast(form, frmNotes).txtNote.Text = "Waiting"
+                                                   DirectCast(form, frmNotes).cmdCancel.PerformClick()
+                                               End Sub
+        Using answers As New Dialogs(cancelThenYes, DialogResult.Yes)
+            requests.HoldRequest(id, "boss", "alice")
+            Assert.Equal("Do you want to save changes.", answers.Seen(1))
+        End Using
+        Dim row As DataRow = Query(file, "SELECT * FROM TBL_CHANGE").Rows(0)
+        Assert.Equal("Raised-Hold", row("Status"))
+        Assert.Contains("Waiting", row("Description").ToString)
+    End Sub
+
+    <Fact>
+    Public Sub ARequestSavedOverSqlServerReturnsItsStoredId()
+        Dim file As String = NewDatabase("INSERT INTO TBL_CHANGE (Title) VALUES ('Older')")
+        Dim server As String = "Persist Security Info=False;Data Source=SRV1;Integrated Security=SSPI;Initial Catalog=" & file & ";Provider=SQLOLEDB.1"
+        Dim id As Integer = New MaintainRequest("Apollo", server).SaveRequests("Apollo", "Engine", "boss", "Design", "High", "Linux", #1/2/2024#, "Leak", "Bug", "1.0", "Drips", "Raised", 0, "alice")
+        Assert.Equal(2, id)
+        Assert.Equal("Leak", Query(file, "SELECT Title FROM TBL_CHANGE WHERE ID = 2").Rows(0)(0))
+    End Sub
+
+    <Fact>
     Public Sub LibraryCopiesAttachmentsMailsEditsAndOpensLinks()
         Dim folder As String = NewFolder()
         Dim source As String = Path.Combine(NewFolder(), "log.txt")

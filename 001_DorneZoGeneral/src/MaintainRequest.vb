@@ -224,14 +224,9 @@ Public Class MaintainRequest
 
             Requests.TBL_CHANGE.Rows.Add(request)
 
-            ' A match at position 0 does not count; only a provider string with "Jet" after its
-            ' first character takes this path. The handler is added on every such save and never
-            ' removed, so later saves run the identity query once per subscription, each storing
-            ' the same value.
-            If Connection.Provider.IndexOf("Jet") > 0 Then
-                ' If contains "Jet" then we are using Access
-                AddHandler Adapter.RowUpdated, AddressOf OnInsertRequest
-            End If
+            ' The handler is added on every save and never removed, so later saves run the
+            ' identity query once per subscription, each storing the same value.
+            AddHandler Adapter.RowUpdated, AddressOf OnInsertRequest
 
             If Requests.HasChanges Then
                 If Requests.HasErrors Then
@@ -244,15 +239,10 @@ Public Class MaintainRequest
                     ' edits left uncommitted by UpdateAttribute or UpdateDescription are written
                     ' here too.
                     Adapter.Update(Requests.TBL_CHANGE)
-                    If Connection.Provider.IndexOf("Jet") > 0 Then
-                        ' With Jet the new id comes from the RowUpdated handler, not from the row.
-                        ' id stays 0 when the table had errors, so a return of 0 means the insert
-                        ' did not run.
-                        id = NewRequestID
-                    Else
-                        ' Other providers read the id back from the row itself after Update.
-                        id = Convert.ToInt32(request("id"))
-                    End If
+                    ' The new id comes from the RowUpdated handler, not from the row, whose id is
+                    ' a placeholder. id stays 0 when the table had errors, so a return of 0 means
+                    ' the insert did not run.
+                    id = NewRequestID
                 End If
             End If
 
@@ -266,6 +256,8 @@ Public Class MaintainRequest
             message &= " Component: " & component & ","
             message &= " Phase: " & phase & ","
             message &= " Description: " & Description
+            UpdateAudits(id, "New Request", message, username)
+            CommitAudits()
             Return id
         Catch e As Exception
             Throw New Exception("SaveRequests: " & e.Message)
@@ -351,8 +343,10 @@ Public Class MaintainRequest
             Dim request As RequestData.TBL_CHANGERow
 
             ' Changes only the in-memory row; nothing is written until CommitRequest or another
-            ' save. The dialog text plus CRLF is also handed back through comment.
+            ' save. The dialog text plus CRLF is also handed back through comment. A cancelled
+            ' note leaves the request as it was.
             note.ShowDialog()
+            If note.cancel Then Exit Sub
             comment = note.comment & vbCrLf
             request = Requests.TBL_CHANGE.FindByID(id)
             request.Description &= vbCrLf & comment

@@ -30,8 +30,8 @@ Public Class frmNotes
 
         HasChange = False
         globalize()
-        ' cancel starts True. Only Accept with non-blank text clears it, so callers can tell
-        ' whether a note was given.
+        ' cancel starts True. Only Accept with non-blank text, or Yes to saving it on Cancel, clears
+        ' it, so callers can tell whether a note was given.
         cancel = True
     End Sub
 
@@ -77,8 +77,9 @@ Public Class frmNotes
                 cancel = True
                 Me.Close()
             Else
-                ' Keeps the text in comment but does not clear cancel. The button's DialogResult
-                ' still closes a modal dialog after this.
+                ' Keeps the text in comment as the note given. The button's DialogResult still
+                ' closes a modal dialog after this.
+                cancel = False
                 Me.DoSave()
             End If
         Else
