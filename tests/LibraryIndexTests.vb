@@ -181,17 +181,21 @@ Public Class LibraryIndexTests
         File.WriteAllText(ini, String.Empty)
         File.WriteAllLines(Path.Combine(folder, "database.txt"), {"user" & vbTab & "admin" & vbTab & "secret",
             "version" & vbTab & "$/Hermes/wing.c" & vbTab & "1" & vbTab & "zoe" & vbTab & "2024-03-01 10:00:00" & vbTab & vbTab & "Wings"})
+        ' Accept without the ini path first: the warning, then the login.
+        Dim vss As DorneZo.DALNONO.LibraryIndex.frmVSSLogin = Nothing
         Dim login As Action(Of Form) = Sub(dialog)
-                                           Dim vss = DirectCast(dialog, DorneZo.DALNONO.LibraryIndex.frmVSSLogin)
+                                           vss = DirectCast(dialog, DorneZo.DALNONO.LibraryIndex.frmVSSLogin)
                                            vss.txtUserName.Text = "admin"
                                            vss.txtPassword.Text = "secret"
+                                           vss.cmdOK.PerformClick()
                                            vss.txtSSIni.Text = ini
                                            vss.cmdOK.PerformClick()
                                        End Sub
-        Using answers As New Dialogs(login)
+        Using answers As New Dialogs(login, DialogResult.OK)
             Invoke(form, "MenuStartImport_Click", Nothing, EventArgs.Empty)
-            Assert.Equal({"SourceSafe Login"}, answers.Seen)
+            Assert.Equal({"SourceSafe Login", "Please enter the path to the SourceSafe srcsafe.ini file and try again."}, answers.Seen)
         End Using
+        Assert.True(vss.IsDisposed)
         Dim settings As New dalnonoUserSettings("4")
         Assert.Equal({"admin", "secret", ini}, {settings.SSUserName, settings.SSPassword, settings.SSIni})
         ' The loader replaces the tables; its exit reloads the index on the form's thread.

@@ -343,6 +343,7 @@ Partial Public Class frmMain
                 UserProfile.SSUserName = form.sUsername
                 UserProfile.SSPassword = form.spassword
                 UserProfile.SSIni = form.SSIni
+                form.Dispose()
                 Exit Sub
             End If
             Dim myprocess As New Process
