@@ -17,7 +17,8 @@ Public Class VSSRepairerTests
         Dim folder As String = NewFolder()
         Dim lines As String = "user" & vbTab & "admin" & vbTab & "secret" & vbLf &
             "version" & vbTab & "$/Apollo/a.txt" & vbTab & "1" & vbTab & "admin" & vbTab & "2024-01-02 10:00:00" & vbTab & vbTab & "first" & vbLf
-        If Not sound Then lines &= "checkout" & vbTab & "$/Apollo/b.txt" & vbTab & "admin" & vbTab & "2024-01-03 10:00:00" & vbTab & "1" & vbTab & "work" & vbLf
+        If Not sound Then lines &= "version" & vbTab & "$/Apollo/c.txt" & vbTab & "x" & vbTab & "admin" & vbTab & "2024-01-02 10:00:00" & vbTab & vbTab & "broken" & vbLf &
+            "checkout" & vbTab & "$/Apollo/b.txt" & vbTab & "admin" & vbTab & "2024-01-03 10:00:00" & vbTab & "1" & vbTab & "work" & vbLf
         File.WriteAllText(Path.Combine(folder, "database.txt"), lines)
         Directory.CreateDirectory(Path.Combine(folder, "backup"))
         Return folder
@@ -59,7 +60,7 @@ Public Class VSSRepairerTests
     End Sub
 
     <Fact>
-    Public Sub AnalyzeReportsASoundAndAFaultyFolderAndTheLogOpens()
+    Public Sub AnalyzeReportsASoundFolderRepairsAFaultyOneAndTheLogOpens()
         Dim sound As String = DataFolder(True)
         Dim form As frmMain = Repairer(sound)
         Using sink As New SmtpSink
@@ -79,16 +80,29 @@ Public Class VSSRepairerTests
         Invoke(form, "cmdStart_Click", Nothing, EventArgs.Empty)
         Assert.Contains("No errors or inconsistencies found.", File.ReadAllText(record))
 
+        ' The first pass logs the faults and removes their records, keeping the database as it was;
+        ' the second finds none.
         Dim faulty As String = DataFolder(False)
-        form = Repairer(faulty)
         Using sink As New SmtpSink
-            Invoke(form, "cmdStart_Click", Nothing, EventArgs.Empty)
+            Invoke(Repairer(faulty), "cmdStart_Click", Nothing, EventArgs.Empty)
+            Assert.Contains(" OK on date", sink.Wait(1)(0))
+        End Using
+        Dim logs() As String = Directory.GetFiles(faulty, "analyze.log", SearchOption.AllDirectories).OrderBy(Function(name) name).ToArray
+        Dim first As String = File.ReadAllText(logs(0))
+        Assert.Contains("Line 3: the version of $/Apollo/c.txt is damaged.", first)
+        Assert.Contains("Line 4: $/Apollo/b.txt is checked out but has no version.", first)
+        Assert.Contains("Line 4: fixed, the record was removed.", first)
+        Assert.Contains("No errors or inconsistencies found.", File.ReadAllText(logs(1)))
+        Assert.Equal(2, File.ReadAllLines(Path.Combine(faulty, "database.txt")).Length)
+        Assert.Equal(4, File.ReadAllLines(Path.Combine(Path.GetDirectoryName(logs(0)), "database.txt")).Length)
+
+        ' A database that can't be opened is not repaired.
+        Using sink As New SmtpSink
+            Invoke(Repairer(NewFolder()), "cmdStart_Click", Nothing, EventArgs.Empty)
             Dim mail As String = sink.Wait(1)(0)
             Assert.Contains("has unresolved errors", mail)
             Assert.Contains("analyze.log", mail)
         End Using
-        Dim log As String = Directory.GetFiles(faulty, "analyze.log", SearchOption.AllDirectories)(0)
-        Assert.Contains("b.txt is checked out but has no version", File.ReadAllText(log))
     End Sub
 
     <Fact>
