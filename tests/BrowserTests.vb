@@ -246,23 +246,24 @@ Public Class BrowserTests
         Dim file = NewDatabase(Requests)
         Behind(file)
         SelectView("Apollo")
-        Using answers As New Dialogs(Note("Waiting"), Note("Not needed"), Note("Resumed"), Note("Back again"), Note("Looked at it"), Note("Looked too"))
+        Using answers As New Dialogs(Note("Waiting"), Note("Not needed"), Note("Resumed"), Note("Back again"), Note("Released"), Note("Looked at it"), Note("Looked too"))
             SelectRequests("0001")
             form.MenuHold.PerformClick()
             SelectRequests("0005")
             form.MenuReject.PerformClick()
             Assert.Equal({"Raised-Hold", "boss"}, Query(file, "SELECT Status, Assignee FROM TBL_CHANGE WHERE ID = 1").Rows(0).ItemArray)
             Assert.Equal({"Raised-Rejected", "boss"}, Query(file, "SELECT Status, Assignee FROM TBL_CHANGE WHERE ID = 5").Rows(0).ItemArray)
-            Invoke(form, "RefreshRequests")
-            SelectRequests("0003", "0004")
+            ' No refresh between: Progress reads each request's status from the list.
+            SelectRequests("0001", "0003", "0004")
             form.MenuProgress.PerformClick()
             SelectRequests("0007", "0002")
             form.MenuComment.PerformClick()
-            Assert.Equal(6, answers.Seen.Count)
+            Assert.Equal(7, answers.Seen.Count)
         End Using
         Dim rows = Query(file, "SELECT ID, Status, Assignee, Description FROM TBL_CHANGE WHERE ID IN (1, 3, 4, 7) ORDER BY ID").Rows
         Assert.Contains("Action Hold Request", CStr(rows(0)("Description")))
         Assert.Contains("Waiting", CStr(rows(0)("Description")))
+        Assert.Equal({"Raised", "boss"}, {rows(0)("Status"), rows(0)("Assignee")})
         Assert.Equal({"Raised", "boss"}, {rows(1)("Status"), rows(1)("Assignee")})
         Assert.Equal({"Raised", "boss"}, {rows(2)("Status"), rows(2)("Assignee")})
         Assert.Contains("Action Unreject Request", CStr(rows(2)("Description")))
@@ -278,6 +279,7 @@ Public Class BrowserTests
         End Using
         rows = Query(file, "SELECT Assignee, Description FROM TBL_CHANGE WHERE ID IN (2, 7) ORDER BY ID").Rows
         Assert.Equal({"carol", "carol"}, {rows(0)(0), rows(1)(0)})
+        Assert.Equal({"carol", "carol"}, form.lvRequests.Items.Cast(Of ListViewItem).Where(Function(item) {"0002", "0007"}.Contains(item.Text)).Select(Function(item) item.SubItems(form.colAssignee.Index).Text))
         Assert.Contains("Action Assign User" & vbCrLf & "Status Fixed", CStr(rows(1)(1)))
     End Sub
 

@@ -39,7 +39,8 @@ Public Class ToDoTests
         Full = New Icon(program.GetManifestResourceStream("DorneZo.DALNONO.FastTrack.ToDo.Full.ico"))
         Empty = New Icon(program.GetManifestResourceStream("DorneZo.DALNONO.FastTrack.ToDo.Empty.ico"))
         main = New frmMain
-        Invoke(main, "FormStatus", True)
+        Invoke(main, "FormStatus", file <> String.Empty)
+        If file = String.Empty Then Return main
         UserProfile.RegistryRead(RequestProcess, "DALNONO", "RequestProcess", "WorkflowRequest.exe")
         ToDoForm = New frmTodo
         LoadRequests()
@@ -51,7 +52,22 @@ Public Class ToDoTests
         Return ToDoForm.ListView1.Items.Cast(Of ListViewItem).Select(Function(item) item.Text & " " & item.SubItems(1).Text).ToArray
     End Function
 
-    ''' <summary>Types the path into a file dialog and accepts it.</summary>
+    ''' <summary>Chooses a file database in the connection manager; the file dialog comes next.</summary>
+    Private ReadOnly chooseFileDatabase As Action(Of Form) = Sub(connection)
+                                                                 Invoke(connection, "MenuAccess_Click", Nothing, EventArgs.Empty)
+                                                                 connection.Close()
+                                                             End Sub
+
+    ''' <summary>Stores a shell script with the given lines ($folder: its folder) as the request program; answers the folder.</summary>
+    Private Function RequestProgram(ByVal lines As String) As String
+        Dim folder = NewFolder()
+        Dim editor = Path.Combine(folder, "editor.sh")
+        File.WriteAllText(editor, "#!/bin/sh" & vbLf & lines.Replace("$folder", folder) & vbLf)
+        Mono.Unix.Native.Syscall.chmod(editor, Mono.Unix.Native.FilePermissions.S_IRWXU)
+        Dim settings As New DorneZo.General.dalnonoLibrary
+        settings.RegistryWrite(New Uri(Application.StartupPath & "/").MakeRelativeUri(New Uri(editor)).ToString, "DALNONO", "RequestProcess")
+        Return folder
+    End Function
 
     <Fact>
     Public Sub PollListsTheUsersOpenRequestsNewestFirstAndCountsThemOnTheTrayIcon()
@@ -90,12 +106,7 @@ Public Class ToDoTests
 
     <Fact>
     Public Sub DoubleClickStartsTheStoredRequestProcessWithTheIdAndRefreshesWhenItExits()
-        Dim folder = NewFolder()
-        Dim editor = Path.Combine(folder, "editor.sh")
-        File.WriteAllText(editor, "#!/bin/sh" & vbLf & "echo ""$1"" > """ & folder & "/opened""" & vbLf)
-        Mono.Unix.Native.Syscall.chmod(editor, Mono.Unix.Native.FilePermissions.S_IRWXU)
-        Dim settings As New DorneZo.General.dalnonoLibrary
-        settings.RegistryWrite(New Uri(Application.StartupPath & "/").MakeRelativeUri(New Uri(editor)).ToString, "DALNONO", "RequestProcess")
+        Dim folder = RequestProgram("echo ""$1"" > ""$folder/opened""")
         Dim database = NewDatabase(Request(1, "Open"), Request(2, "Open"))
         Behind(database)
         Execute(database, Request(3, "Open"))
@@ -104,6 +115,21 @@ Public Class ToDoTests
         WaitFor(Function() ToDoForm.ListView1.Items.Count = 3)
         Assert.Equal("0002", File.ReadAllText(Path.Combine(folder, "opened")).Trim)
         Assert.Equal({"0003 Request 3", "0002 Request 2", "0001 Request 1"}, Listed())
+    End Sub
+
+    <Fact>
+    Public Sub ARequestProgramEndingAfterItsListClosedRefreshesTheListOpenThen()
+        Dim folder = RequestProgram("while [ ! -e ""$folder/go"" ]; do sleep 0.1; done")
+        Dim database = NewDatabase(Request(1, "Open"))
+        Behind(database)
+        ToDoForm.ListView1.Items(0).Selected = True
+        Invoke(ToDoForm, "ListView1_DoubleClick", Nothing, EventArgs.Empty)
+        ToDoForm.cmdCancel.PerformClick()
+        main.MenuTodo.PerformClick()
+        Execute(database, Request(2, "Open"))
+        File.WriteAllText(Path.Combine(folder, "go"), String.Empty)
+        WaitFor(Function() ToDoForm.ListView1.Items.Count = 2)
+        Assert.Equal({"0002 Request 2", "0001 Request 1"}, Listed())
     End Sub
 
     <Fact>
@@ -156,16 +182,25 @@ Public Class ToDoTests
         Dim second = NewDatabase(Request(5, "Open"), Request(6, "Open"), "UPDATE TBL_GLOBALS SET AttributeValue = '" & NewFolder() & "' WHERE AttributeName = 'Attachment'")
         Behind(NewDatabase(Request(1, "Open")))
         Assert.Contains(main.MenuConnection, main.NotifyMenu.MenuItems.Cast(Of MenuItem))
-        Dim chooseFileDatabase As Action(Of Form) = Sub(connection)
-                                                        Invoke(connection, "MenuAccess_Click", Nothing, EventArgs.Empty)
-                                                        connection.Close()
-                                                    End Sub
         Using answers As New Dialogs(chooseFileDatabase, Dialogs.ChooseFile(second), DialogResult.OK)
             main.MenuConnection.PerformClick()
             Assert.Equal(3, answers.Seen.Count)
         End Using
         Assert.Equal({"0006 Request 6", "0005 Request 5"}, Listed())
         Assert.Equal(second, ToDoForm.StbDatabase.ToolTipText)
+        Assert.Single(Application.OpenForms.OfType(Of frmTodo))
+    End Sub
+
+    <Fact>
+    Public Sub TheFirstConnectionShowsTheListAndStartsThePoll()
+        Dim file = NewDatabase(Request(1, "Open"))
+        Behind(String.Empty)
+        Using answers As New Dialogs(chooseFileDatabase, Dialogs.ChooseFile(file), DialogResult.OK)
+            main.MenuConnection.PerformClick()
+        End Using
+        Assert.True(main.Timer1.Enabled And main.MenuTodo.Enabled)
+        Assert.True(ToDoForm.Visible)
+        Assert.Equal({"0001 Request 1"}, Listed())
     End Sub
 
     <Fact>

@@ -628,6 +628,7 @@ Public Class frmcmw
                 DalnonoRequests.UpdateDescription(id, desc, Environment.UserName)
             Next
             DalnonoRequests.CommitRequest()
+            RefreshRequests()
         Catch ex As Exception
             MessageBox.Show("MenuComment: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -641,6 +642,7 @@ Public Class frmcmw
                 id = Convert.ToInt32(itm.Text)
                 DalnonoRequests.HoldRequest(id, dalnonoProject.Administrator, Environment.UserName)
             Next
+            RefreshRequests()
         Catch ex As Exception
             MessageBox.Show("MenuHold: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -655,6 +657,7 @@ Public Class frmcmw
                 id = Convert.ToInt32(itm.Text)
                 DalnonoRequests.RejectRequest(id, dalnonoProject.Administrator, Environment.UserName)
             Next
+            RefreshRequests()
         Catch ex As Exception
             MessageBox.Show("MenuReject: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -675,6 +678,7 @@ Public Class frmcmw
                     DalnonoRequests.UnrejectRequest(id, dalnonoProject.Administrator, Environment.UserName)
                 End If
             Next
+            RefreshRequests()
         Catch ex As Exception
             MessageBox.Show("MenuProgress: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -919,6 +923,7 @@ Public Class frmcmw
             DalnonoRequests.BuildComments(comment, "Assign User", itm.SubItems(colStatus.Index).Text, Environment.UserName)
             DalnonoRequests.UpdateAssignee(id, assignee, comment, Environment.UserName)
         Next
+        RefreshRequests()
     End Sub
     ''' <summary>
     ''' A new column starts ascending. Clicking the same column again flips the order.

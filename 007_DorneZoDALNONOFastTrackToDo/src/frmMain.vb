@@ -181,8 +181,8 @@ Public Class frmMain
         End If
     End Sub
     ''' <summary>
-    ''' ShowDialog blocks until the dialog closes. The connection is then checked again, and the
-    ''' library and to-do form are rebuilt for it.
+    ''' ShowDialog blocks until the dialog closes. The connection is then read again and checked,
+    ''' the library is rebuilt for it and the open to-do list reloaded.
     ''' </summary>
     Private Sub MenuConnection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuConnection.Click
         Try
@@ -190,12 +190,11 @@ Public Class frmMain
 
             ' use ShowDialog so we don't process until the form is closed.
             DalnonoConn.ShowDialog()
+            UserProfile.Refresh()
             If UserProfile.Connection.Trim <> String.Empty Then
                 FormStatus(True)
-                UserProfile.Refresh()
                 UserProfile.RegistryRead(RequestProcess, "DALNONO", "RequestProcess", "WorkflowRequest.exe")
 				DalnonoLib = New General.dalnonoLibrary
-                ToDoForm = New frmTodo
                 LoadRequests()
                 LaunchTodo()
                 Timer1.Start()

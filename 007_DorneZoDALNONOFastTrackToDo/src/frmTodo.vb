@@ -89,7 +89,6 @@ Public Class frmTodo
                     p.StartInfo.FileName = sProcess
                     p.StartInfo.Arguments = requestNo.ToString
                     p.EnableRaisingEvents = True
-                    p.SynchronizingObject = Me
                     AddHandler p.Exited, AddressOf OnProcessExit
                     p.Start()
                 Next
@@ -102,9 +101,13 @@ Public Class frmTodo
             MessageBox.Show("Cannot find " & sProcess, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
     End Sub
+    ''' <summary>
+    ''' Raised on a pool thread: the list open now, if any, is refreshed on its own thread.
+    ''' </summary>
     Private Sub OnProcessExit(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim list As frmTodo = ToDoForm
         Try
-            Call TodoRefresh()
+            If Not list Is Nothing Then list.Invoke(New MethodInvoker(AddressOf list.TodoRefresh))
         Catch ex As System.Exception
             MessageBox.Show("Auto Refresh: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
