@@ -107,6 +107,12 @@ Public Module Harness
         End Using
     End Sub
 
+    ''' <summary>Shows the window as its user sees it, without the Load that stops at the licence check.</summary>
+    Public Sub ShowWithoutLoad(ByVal form As Form, ByVal load As String)
+        RemoveHandler form.Load, DirectCast([Delegate].CreateDelegate(GetType(EventHandler), form, load), EventHandler)
+        form.Show()
+    End Sub
+
     ''' <summary>Lets the form's events run until done, for 15 seconds at the most.</summary>
     Public Sub WaitFor(ByVal done As Func(Of Boolean))
         Dim deadline As Date = Date.Now.AddSeconds(15)

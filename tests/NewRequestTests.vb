@@ -166,8 +166,10 @@ Public Class NewRequestTests
     <Fact>
     Public Sub AttachAddsAndRemovesFilesInBothViewsAndNeedsAnAttachmentFolder()
         Dim form = Open(ApolloDatabase(), "Apollo")
+        ShowWithoutLoad(form, "frmNewRequest_Load")
         Dim kept = NewFile("kept.txt")
         Attach(form, NewFile("dropped.txt"))
+        Assert.True(form.Enabled)
         ' The list stays across openings; Mono's file dialog is one form, so each opening has its own answers.
         Dim views As New List(Of View)
         Dim work As Action(Of Form) =

@@ -144,6 +144,11 @@ Public Class SimpleRequestTests
                 Invoke(form, "cmdReject_Click", Nothing, EventArgs.Empty)
                 Assert.Equal({"Cannot put on hold a held request.", "Cannot reject a held request."}, answers.Seen)
             End Using
+            ' Choosing the old state again takes the hold off.
+            form.ComboStatus.SelectedItem = "Open"
+            Assert.True(form.cmdAccept.Enabled)
+            Accept(form)
+            Assert.Equal("Open", Field(file, "Status"))
             Execute(file, "UPDATE TBL_CHANGE SET Status = 'Fixed'")
             form = Open(file, "1")
             Invoke(form, "cmdReject_Click", Nothing, EventArgs.Empty)
@@ -158,6 +163,7 @@ Public Class SimpleRequestTests
         Dim source As String = Path.Combine(NewFolder(), "trace.log")
         IO.File.WriteAllText(source, "trace")
         Dim form As frmRequest = Open(file, "1")
+        ShowWithoutLoad(form, "frmRequest_Load")
         Dim attach = DirectCast(Member(form, "attach"), frmAttachments)
         Dim addAndAccept As Action(Of Form) = Sub(dialog)
                                                    attach.cmdAdd.PerformClick()
@@ -167,6 +173,7 @@ Public Class SimpleRequestTests
             Invoke(form, "cmdAttach_Click", Nothing, EventArgs.Empty)
             Assert.Equal(2, answers.Seen.Count)
         End Using
+        Assert.True(form.Enabled)
         Dim copied As String = Path.Combine(attachmentFolder, "1", "trace.log")
         Assert.Equal("trace", IO.File.ReadAllText(copied))
         Assert.Equal("trace.log", form.txtAttach.Text.Trim)

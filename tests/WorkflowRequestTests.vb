@@ -224,6 +224,7 @@ Public Class WorkflowRequestTests
         Dim source As String = IO.Path.Combine(NewFolder(), "trace.log")
         IO.File.WriteAllText(source, "stack trace")
         Dim form As frmRequest = Open(file, "1")
+        ShowWithoutLoad(form, "frmRequest_Load")
         Assert.False(form.cmdBrowse.Enabled)
         Dim pick As Action(Of Form) = Sub(dialog)
                                           Dim attachments = DirectCast(dialog, frmAttachments)
@@ -234,6 +235,7 @@ Public Class WorkflowRequestTests
             Invoke(form, "cmdAttach_Click", Nothing, EventArgs.Empty)
             Assert.Empty(answers.Seen.Skip(1))
         End Using
+        Assert.True(form.Enabled)
         Assert.Equal("stack trace", IO.File.ReadAllText(IO.Path.Combine(folder, "1", "trace.log")))
         Assert.Equal(" trace.log", form.txtAttach.Text)
         Assert.Equal("1", Field(file, "Attachment"))

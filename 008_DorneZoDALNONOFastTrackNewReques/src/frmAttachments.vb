@@ -33,8 +33,9 @@ Public Class frmAttachments
             cancel = True
         End If
 
-        ' Hide rather than Close, so the instance and its list stay readable by the caller.
-        Me.Hide()
+        ' Ends the dialog without closing it, so the instance and its list stay readable by the
+        ' caller; under Mono a dialog ended by Hide leaves its caller disabled.
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

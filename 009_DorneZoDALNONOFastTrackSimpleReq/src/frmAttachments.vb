@@ -39,7 +39,7 @@ Public Class frmAttachments
                 cancel = True
             End If
 
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
         Catch ex As Exception
             MessageBox.Show(System.Reflection.MethodInfo.GetCurrentMethod.Name + ": " + ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
 

@@ -1015,6 +1015,11 @@ Public Class frmRequest
             ' The IndexOf checks above stop a second marker being added. Because "Reject" also
             ' matches "Rejected", a rejected request is refused too.
             newstatus = newstatus & "-Hold"
+            ' Under Mono a text outside the list keeps the selection, so choosing the old state
+            ' again would raise no SelectedIndexChanged: the selection is cleared first, quietly.
+            Loading = True
+            ComboStatus.SelectedIndex = -1
+            Loading = False
             ComboStatus.Text = newstatus
             cmdAccept.Enabled = True
             ErrorProvider1.SetError(cmdAccept, "")
@@ -1043,6 +1048,9 @@ Public Class frmRequest
             ' The reject marker is appended the same way, so "Open" becomes "Open-Rejected". A
             ' held or rejected status is refused, so the two markers never combine.
             newstatus = newstatus & "-Rejected"
+            Loading = True
+            ComboStatus.SelectedIndex = -1
+            Loading = False
             ComboStatus.Text = newstatus
             cmdAccept.Enabled = True
             ErrorProvider1.SetError(cmdAccept, "")
