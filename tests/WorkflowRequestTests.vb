@@ -34,7 +34,10 @@ Public Class WorkflowRequestTests
         Return NewDatabase(rows.ToArray)
     End Function
 
-    ''' <summary>What Load sets up after its licence check, then the request of the argument.</summary>
+    ''' <summary>
+    ''' What Load sets up after its licence check, in its order: the argument (a .ftr names the
+    ''' server and database), the project object, then the request of the argument.
+    ''' </summary>
     Private Function Open(ByVal file As String, ByVal argument As String) As frmRequest
         UseDatabase(file)
         ResTxt = Resources.ResourceManager.CreateFileBasedResourceManager("dalnono", IO.Path.Combine(Application.StartupPath, "Resources"), Nothing)
@@ -43,14 +46,12 @@ Public Class WorkflowRequestTests
         UserProfile = New DorneZo.General.dalnonoUserSettings("4.0.0")
         UserProfile.Project = "Default"
         DalnonoRequests = Nothing
-        DALNONOProj = New DorneZo.General.DALNONOProject(UserProfile.Project, UserProfile.Connection, user)
         Dim form As New frmRequest
         Invoke(form, "Localize")
-        If argument Is Nothing Then
-            Invoke(form, "EnableAll", False)
-        Else
-            Invoke(form, "BuildForm", ParseArgument(argument))
-        End If
+        Dim id As Integer = If(argument Is Nothing, 0, ParseArgument(argument))
+        GetType(frmRequest).GetField("RequestID", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(form, id)
+        DALNONOProj = New DorneZo.General.DALNONOProject(UserProfile.Project, UserProfile.Connection, user)
+        If argument Is Nothing OrElse Not CBool(Invoke(form, "BuildForm", id)) Then Invoke(form, "EnableAll", False)
         Return form
     End Function
 
@@ -85,9 +86,14 @@ Public Class WorkflowRequestTests
         Assert.True(form.cmdProgress.Enabled)
         Dim shortcut As String = IO.Path.Combine(NewFolder(), "request.ftr")
         IO.File.WriteAllLines(shortcut, {"Access", file, "3"})
-        form = Open(Workflow("Raised"), shortcut)
+        ' The stored database holds no workflow or lists: those come from the shortcut's database.
+        Using answers As New Dialogs
+            form = Open(NewDatabase(), shortcut)
+            Assert.Empty(answers.Seen)
+        End Using
         Assert.Equal("Request 3", form.txtTitle.Text)
-        Assert.Equal("Review", form.stbCurrentStatus.Text)
+        Assert.Equal("Review|Closed", form.stbCurrentStatus.Text & "|" & form.stbNextStatus.Text)
+        Assert.Equal({"Core", "GUI"}, form.ComboComponent.Items.Cast(Of String))
         GotoRequest(form, 1)
         Assert.Equal("Request 1", form.txtTitle.Text)
         Invoke(form, "cmdnext_Click", Nothing, EventArgs.Empty)
@@ -98,6 +104,21 @@ Public Class WorkflowRequestTests
         form = Open(file, Nothing)
         Assert.False(form.cmdProgress.Enabled)
         Assert.True(form.txtTitle.ReadOnly)
+    End Sub
+
+    <Fact>
+    Public Sub AnUnknownIdOpensDisabledAndAFailedGotoKeepsTheShownRequest()
+        Dim file As String = Workflow("Raised")
+        Using answers As New Dialogs(DialogResult.OK, DialogResult.OK)
+            Dim form As frmRequest = Open(file, "42")
+            Assert.False(form.cmdHold.Enabled Or form.cmdAttach.Enabled Or form.cmdProgress.Enabled)
+            GotoRequest(form, 1)
+            GotoRequest(form, 99)
+            form.txtTitle.Text = "Renamed"
+            Invoke(form, "cmdAccept_Click", Nothing, EventArgs.Empty)
+            Assert.Equal({"Cannot find request number 42", "Cannot find request number 99"}, answers.Seen.Select(Function(text) text.Split("."c)(0)))
+        End Using
+        Assert.Equal("Renamed", Field(file, "Title"))
     End Sub
 
     <Fact>

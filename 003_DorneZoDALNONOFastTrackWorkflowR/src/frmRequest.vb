@@ -98,6 +98,12 @@ Public Class frmRequest
                 Exit Sub
             End If
 
+            ' A .ftr file names the server and database, so the argument is read before the
+            ' connection is checked and used. Element 0 is the program path, so an upper bound
+            ' above 0 means a request argument was given.
+            cmds = Environment.GetCommandLineArgs
+            If cmds.GetUpperBound(0) > 0 Then RequestID = GeneralFunctions.ParseArgument(cmds(1))
+
             ' Check if the user is successfully connected to the requests management
             ' database.
             If UserProfile.Connection.Trim = String.Empty Then
@@ -109,19 +115,15 @@ Public Class frmRequest
             ' Set project object
             DALNONOProj = New DorneZo.General.DALNONOProject(UserProfile.Project, UserProfile.Connection, Environment.UserName)
 
-            cmds = Environment.GetCommandLineArgs
-            ' Element 0 is the program path, so an upper bound above 0 means a request argument
-            ' was given.
             If cmds.GetUpperBound(0) > 0 Then
                 Try
-                    RequestID = GeneralFunctions.ParseArgument(cmds(1))
                     ' An argument that parses to -1 loads nothing and leaves the form read-only.
                     If RequestID <> -1 Then
                         ' The lock taken here does not last through the whole load. BuildForm
                         ' calls PopulateForm and LockControls(False) internally, and those clear
-                        ' it.
+                        ' it. An unknown request leaves the form as it is without an argument.
                         LockControls(True)
-                        BuildForm(RequestID)
+                        If Not BuildForm(RequestID) Then EnableAll(False)
                         LockControls(False)
                     Else
                         ReadOnlyRequest = True
@@ -296,6 +298,7 @@ Public Class frmRequest
     ''' </summary>
     Private Sub cmdGoto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGoto.Click
         Dim Ans As Integer = 1
+        Dim current_id As Integer = RequestID
 
         Try
             If Not DalnonoRequests Is Nothing Then
@@ -327,6 +330,10 @@ Public Class frmRequest
                     Else
                         txtID.Text = CurrentID.ToString
                     End If
+                    ' The failed load emptied the data set: the shown request is loaded again, as
+                    ' Next and Previous do. stbId keeps its designer text "ID:" until one is shown.
+                    RequestID = current_id
+                    If stbId.Text.IndexOf("ID") < 0 Then RefreshForm(RequestID)
                 Else
                     CurrentID = RequestID
                 End If
@@ -884,7 +891,7 @@ Public Class frmRequest
         DalnonoRequests.LoadRequests(ID)
         ' Zero rows means the ID does not exist in the store.
         If DalnonoRequests.Requests.TBL_CHANGE.Rows.Count = 0 Then
-            MessageBox.Show("Cannot find request number " + txtID.Text + ". Please enter a valid number and try again.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show("Cannot find request number " + ID.ToString + ". Please enter a valid number and try again.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Return False
         End If
         BuildForm = True
