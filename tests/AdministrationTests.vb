@@ -40,10 +40,10 @@ Public Class AdministrationTests
         Invoke(form, "LoadTree")
         Invoke(form, "ExpandTree")
         form.TreeView1.SelectedNode = form.TreeView1.Nodes(0)
-        Invoke(form, "UpdateStatusBar")
         delclare.DaWorkflow = form.DaStatus
         delclare.DalnonoLib.SelectHelpNameSpace("cms.chm", form.hlpcmw, Application.StartupPath, delclare.IsoName)
         Invoke(form, "FormStatus", True)
+        Invoke(form, "UpdateStatusBar")
         Return form
     End Function
 
@@ -209,10 +209,10 @@ Public Class AdministrationTests
         Return workflow.ListView1.Items.Cast(Of ListViewItem).Select(Function(entry) entry.Text & "|" & entry.SubItems(1).Text).ToArray
     End Function
 
-    Private Function OpenWorkflow(ByVal file As String) As frmWorkflow
+    Private Function OpenWorkflow(ByVal file As String, Optional ByVal project As String = "Default") As frmWorkflow
         Behind(file)
         Dim workflow As New frmWorkflow
-        workflow.txtProject.Text = "Default"
+        workflow.txtProject.Text = project
         workflow.txtType.Text = "Bug"
         workflow.Show()
         Return workflow
@@ -256,7 +256,34 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
-    Public Sub StandingDataExportedToAFileImportsIntoAnEmptyDatabase()
+    Public Sub EditStateOpensWithTheStateAndNewStateOffersTheProjectsStaff()
+        Dim file As String = NewRepository("INSERT INTO TBL_PROJECT VALUES ('Apollo', 1)", "INSERT INTO TBL_STAFF VALUES ('Apollo', 'ann', 'Ann', 'User', '', 1)", "INSERT INTO TBL_STATUS VALUES ('Apollo', 'Bug', 'Review', 1, 'ann', '')")
+        Dim editor As frmWorkflow = OpenWorkflow(file, "Apollo")
+        Dim offered As String() = Nothing
+        Using New Dialogs(New Action(Of Form)(Sub(dialog)
+                              offered = DirectCast(dialog, frmWorkflowProperties).comboAssignee.Items.Cast(Of String).ToArray
+                              FillState("Testing", String.Empty)(dialog)
+                          End Sub))
+            Invoke(editor, "MenuNew_Click", Nothing, EventArgs.Empty)
+        End Using
+        Assert.Equal({"", "ann", user}, offered)
+        Pick(editor, "Review")
+        Using New Dialogs(New Action(Of Form)(Sub(dialog)
+                              Dim properties = DirectCast(dialog, frmWorkflowProperties)
+                              offered = {properties.txtState.Text, properties.comboAssignee.Text}
+                              properties.txtAutoPrompt.Text = "Check it"
+                              properties.cmdAccept.PerformClick()
+                          End Sub))
+            Invoke(editor, "MenuEdit_Click", Nothing, EventArgs.Empty)
+        End Using
+        Assert.Equal({"Review", "ann"}, offered)
+        Invoke(editor, "cmdAccept_Click", Nothing, EventArgs.Empty)
+        editor.Dispose()
+        Assert.Equal({"1|Review|ann|Check it", "2|Testing|" & user & "|"}, Rows(file, "SELECT Sequence, Status, Assignee, Prompt FROM TBL_STATUS ORDER BY Sequence"))
+    End Sub
+
+    <Fact>
+    Public Sub StandingDataExportedToAFileImportsIntoAnotherDatabaseAndAWrongFileChangesNothing()
         Dim source As String = NewRepository("INSERT INTO TBL_PROJECT VALUES ('Apollo', 0)", "INSERT INTO TBL_PHASE VALUES ('Apollo', 'Design', 1)", "INSERT INTO TBL_RELEASE VALUES ('Apollo', 'R1', 'First', 1)", "INSERT INTO TBL_CHANGE_TYPE VALUES ('Default', 'Bug', 1)", Workflow)
         Behind(source)
         Dim exported As String = Path.Combine(NewFolder(), "standing.xsd")
@@ -265,12 +292,21 @@ Public Class AdministrationTests
             Assert.StartsWith("DALNONO Standing Data has been saved", answers.Seen(1))
         End Using
         form.Dispose()
-        Dim target As String = NewDatabase("INSERT INTO TBL_PHASE VALUES ('Default', 'Old', 1)")
+        Dim target As String = NewDatabase("INSERT INTO TBL_PHASE VALUES ('Default', 'Old', 1)", "INSERT INTO TBL_STAFF VALUES ('Default', '" & user & "', 'Admin', 'Administrator', '', 1)")
         Behind(target)
+        Dim wrong As String = Path.Combine(NewFolder(), "notes.xsd")
+        File.WriteAllText(wrong, "not an export")
+        Using answers As New Dialogs(DialogResult.Yes, Dialogs.ChooseFile(wrong), DialogResult.OK)
+            Invoke(form, "MenuImport_Click", Nothing, EventArgs.Empty)
+            Assert.StartsWith("MenuImport_Click: ", answers.Seen(2))
+        End Using
+        Assert.Equal({"Default|Old|True"}, Rows(target, "SELECT * FROM TBL_PHASE"))
+        Assert.Equal({user}, Rows(target, "SELECT Id FROM TBL_STAFF"))
         Using answers As New Dialogs(DialogResult.Yes, Dialogs.ChooseFile(exported))
             Invoke(form, "MenuImport_Click", Nothing, EventArgs.Empty)
             Assert.Equal(2, answers.Seen.Count)
         End Using
+        Assert.Equal({"Default", "Apollo"}, Projects)
         For Each table As String In {"TBL_PROJECT", "TBL_PHASE", "TBL_RELEASE", "TBL_CHANGE_TYPE", "TBL_STAFF", "TBL_STATUS"}
             Assert.Equal(Rows(source, "SELECT * FROM " & table & " ORDER BY 1, 2"), Rows(target, "SELECT * FROM " & table & " ORDER BY 1, 2"))
         Next
@@ -283,6 +319,7 @@ Public Class AdministrationTests
         Execute(file, "INSERT INTO TBL_PROJECT VALUES ('Hermes', 1)")
         Invoke(form, "ToolBar1_ButtonClick", form.ToolBar1, New ToolBarButtonClickEventArgs(form.ToolBarButton3))
         Assert.Equal({"Default", "Hermes"}, Projects)
+        Assert.Equal({"Default", "Hermes"}, Listed)
         Dim other As String = NewRepository("INSERT INTO TBL_PROJECT VALUES ('Zeus', 1)")
         Using answers As New Dialogs(New Action(Of Form)(Sub(dialog)
                                          Invoke(dialog, "MenuAccess_Click", Nothing, EventArgs.Empty)
@@ -291,6 +328,8 @@ Public Class AdministrationTests
             Invoke(form, "MenuDALNONOConnection_Click", Nothing, EventArgs.Empty)
         End Using
         Assert.Equal({"Default", "Zeus"}, Projects)
+        Assert.Equal({"Default", "Zeus"}, Listed)
+        Assert.Same(form.TreeView1.Nodes(0), form.TreeView1.SelectedNode)
         Assert.Equal(other, form.stbDatabase.ToolTipText)
     End Sub
 
@@ -385,11 +424,11 @@ Public Class AdministrationTests
         Invoke(editor, "cmdAccept_Click", Nothing, EventArgs.Empty)
         Dim saved As String() = {"1|Review", "2|Closed", "3|Raised"}
         Assert.Equal(saved, Rows(file, "SELECT Sequence, Status FROM TBL_STATUS ORDER BY Sequence"))
-        Pick(editor, "Closed")
-        Using answers As New Dialogs(FillState("Review", String.Empty), DialogResult.OK)
-            Invoke(editor, "MenuEdit_Click", Nothing, EventArgs.Empty)
+        Using answers As New Dialogs(FillState("Testing", String.Empty), FillState("Testing", String.Empty), DialogResult.OK)
+            Invoke(editor, "MenuNew_Click", Nothing, EventArgs.Empty)
+            Invoke(editor, "MenuNew_Click", Nothing, EventArgs.Empty)
             Invoke(editor, "cmdAccept_Click", Nothing, EventArgs.Empty)
-            Assert.StartsWith("Workflow states should be unique.", answers.Seen(1))
+            Assert.StartsWith("Workflow states should be unique.", answers.Seen(2))
         End Using
         editor.Dispose()
         Assert.Equal(saved, Rows(file, "SELECT Sequence, Status FROM TBL_STATUS ORDER BY Sequence"))

@@ -73,6 +73,7 @@ Partial Public Class frmAdministration
                 TreeView1.BeginUpdate()
                 LoadTree()
                 ExpandTree()
+                If TreeView1.SelectedNode Is Nothing Then TreeView1.SelectedNode = TreeView1.Nodes(0)
                 TreeView1.EndUpdate()
             End If
         End If

@@ -490,7 +490,6 @@ Partial Public Class frmAdministration
                     TreeView1.EndUpdate()
                 End If
                 TreeView1.SelectedNode = TreeView1.Nodes(0)
-                UpdateStatusBar()
                 DaWorkflow = DaStatus
                 TreeView1.Enabled = True
 
@@ -506,8 +505,10 @@ Partial Public Class frmAdministration
 
                 'Find Helpfile
                 DalnonoLib.SelectHelpNameSpace("cms.chm", hlpcmw, Application.StartupPath, IsoName)
-                ' The form is enabled only after every setup step above has succeeded.
+                ' The form is enabled only after every setup step above has succeeded. The role
+                ' then sets the editing items, Save among them.
                 FormStatus(True)
+                UpdateStatusBar()
             Else
                 MessageBox.Show("Cannot verify connection to DALNONO Repository.  Please use DALNONO Connection command to select a valid conneciton.", _
                 Application.ProductName, MessageBoxButtons.OK)

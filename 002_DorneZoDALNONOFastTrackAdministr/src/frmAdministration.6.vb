@@ -327,12 +327,15 @@ Partial Public Class frmAdministration
             If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
                 Dim strfilename As String = OpenFileDialog1.FileName
                 Try
-                    ' Standing data is cleared first so the file's rows replace the current
-                    ' ones rather than merging with them. CommitImports runs only when ReadXml
-                    ' succeeds.
+                    ' The file is read first; standing data is then cleared so the file's rows
+                    ' replace the current ones rather than merging with them. Nothing is cleared
+                    ' or committed when ReadXml fails.
+                    Dim imported As DataSet = DalnonoProjects.standing.Clone()
+                    imported.ReadXml(strfilename, XmlReadMode.Auto)
                     ClearStanding()
-                    DalnonoProjects.standing.ReadXml(strfilename, XmlReadMode.Auto)
+                    DalnonoProjects.standing.Merge(imported)
                     CommitImports()
+                    RefreshStanding()
                 Catch ex As Exception
                     MessageBox.Show(System.Reflection.MethodInfo.GetCurrentMethod.Name & ": " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
@@ -375,9 +378,9 @@ Partial Public Class frmAdministration
                 ' and UpdateStatusBar run against it.
                 DalnonoProjects = New DALNONOProject(UserProfile.Project, UserProfile.Connection, Environment.UserName)
                 RefreshStanding()
+                FormStatus(True)
                 UpdateStatusBar()
                 DaWorkflow = DaStatus
-                FormStatus(True)
             Else
                 FormStatus(False)
             End If

@@ -45,6 +45,8 @@ Public Class frmWorkflow
         Dim nextseq As Integer = 1
 
         Try
+            newprop.project = Me.txtProject.Text
+            newprop.type = Me.txtType.Text
             newprop.ShowDialog()
             If newprop.cancel Then Return
             nextseq = GetNextSequence()
@@ -131,11 +133,17 @@ Public Class frmWorkflow
     Private Sub EditState()
         Dim newprop As New frmWorkflowProperties
         Try
+            ' As on a double-click, pending edits are saved first, so the stored rows match the
+            ' sequence handed to the dialog.
+            If cmdAccept.Enabled Then SaveWorkflow()
             With newprop
                 ' With nothing selected, SelectedItems(0) throws and the catch reports it.
-                .txtState.Text = ListView1.SelectedItems(0).SubItems(1).Text
-                .comboAssignee.Text = ListView1.SelectedItems(0).SubItems(2).Text
+                .state = ListView1.SelectedItems(0).SubItems(1).Text
+                .assignee = ListView1.SelectedItems(0).SubItems(2).Text
                 .txtAutoPrompt.Text = ListView1.SelectedItems(0).SubItems(3).Text
+                .project = Me.txtProject.Text
+                .type = Me.txtType.Text
+                .sequence = Convert.ToInt32(ListView1.SelectedItems(0).Text)
                 .ShowDialog()
                 If .cancel Then Return
                 ListView1.SelectedItems(0).SubItems(1).Text = newprop.txtState.Text
