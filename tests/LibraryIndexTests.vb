@@ -112,7 +112,7 @@ Public Class LibraryIndexTests
 
     <Fact>
     Public Sub HistorySearchFindsLogRowsByTheFourBoxesAndWarnsWhenAllAreEmpty()
-        Dim form = Open(Library())
+        Dim form = Open(Library("INSERT INTO TBL_LOG VALUES ('$/Zeus/todo.txt', 1, 'erin', '2024-01-05 08:00:00', NULL, NULL)"))
         Invoke(form, "MenuHistorySearch_Click", Nothing, EventArgs.Empty)
         Dim find = DirectCast(form.OwnedForms.Single, frmFind)
         find.txtSpec.Text = "Apollo"
@@ -122,9 +122,16 @@ Public Class LibraryIndexTests
         Invoke(find, "cmdFind_Click", Nothing, EventArgs.Empty)
         Assert.Equal({"$/Apollo/main.c"}, Column(find.history, 0))
         Assert.Equal({"2"}, Column(find.history, 1))
-        find.txtSpec.Text = ""
+        ' By spec alone: a version without label or comment is found too.
+        find.txtSpec.Text = "Zeus"
         find.txtUser.Text = ""
         find.txtComment.Text = ""
+        find.txtLabel.Text = ""
+        Invoke(find, "cmdFind_Click", Nothing, EventArgs.Empty)
+        Assert.Equal({"$/Zeus/todo.txt", "$/Zeus/readme.txt"}, Column(find.history, 0))
+        Assert.Equal({"", "Notes"}, Column(find.history, 5))
+        find.txtSpec.Text = ""
+        find.txtLabel.Text = "R1"
         Invoke(find, "cmdFind_Click", Nothing, EventArgs.Empty)
         Assert.Equal({"$/Apollo/main.c", "$/Zeus/readme.txt"}, Column(find.history, 0))
         find.txtLabel.Text = ""
@@ -200,6 +207,8 @@ Public Class LibraryIndexTests
         Assert.Equal({"admin", "secret", ini}, {settings.SSUserName, settings.SSPassword, settings.SSIni})
         ' The loader replaces the tables; its exit reloads the index on the form's thread.
         Dim handle As IntPtr = form.Handle
+        Dim threads As New List(Of Integer)
+        AddHandler form.textSpec.TextChanged, Sub() threads.Add(Threading.Thread.CurrentThread.ManagedThreadId)
         Using answers As New Dialogs
             Invoke(form, "MenuStartImport_Click", Nothing, EventArgs.Empty)
             Dim deadline As Date = Date.Now.AddSeconds(60)
@@ -211,27 +220,53 @@ Public Class LibraryIndexTests
         End Using
         Assert.Equal("$/Hermes/wing.c", form.textSpec.Text)
         Assert.Equal({"Wings"}, Column(form.Logs, 4))
+        Assert.Equal({Threading.Thread.CurrentThread.ManagedThreadId}, threads.Distinct)
     End Sub
 
     <Fact>
     Public Sub ChangingTheConnectionLoadsTheIndexOfTheNewDatabase()
-        Dim form = Open(Library())
         Dim other = NewDatabase("UPDATE TBL_GLOBALS SET AttributeValue = '" & NewFolder() & "' WHERE AttributeName = 'Attachment'",
                                 "INSERT INTO TBL_INDEX VALUES ('$/Other/only.c', 'olga', '2024-02-01 10:00:00', 'Only one')")
-        Dim choose As Action(Of Form) = Sub(dialog)
-                                            GetType(frmConnection).GetField("Server", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(dialog, "Access")
-                                            GetType(frmConnection).GetField("Database", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(dialog, other)
-                                            Invoke(dialog, "Verifying", "Microsoft.Jet.OLEDB.4.0")
-                                            dialog.Close()
-                                        End Sub
-        Using answers As New Dialogs(choose, DialogResult.OK)
-            Invoke(form, "MenuDALNONOConnection_Click", Nothing, EventArgs.Empty)
-            Assert.Equal({"Connection Manager", "The connection has been verified and saved."}, answers.Seen)
-        End Using
+        Dim choose As Func(Of String, Action(Of Form)) = Function(file) Sub(dialog)
+                                                                            GetType(frmConnection).GetField("Server", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(dialog, "Access")
+                                                                            GetType(frmConnection).GetField("Database", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(dialog, file)
+                                                                            Invoke(dialog, "Verifying", "Microsoft.Jet.OLEDB.4.0")
+                                                                            dialog.Close()
+                                                                        End Sub
+        ' Started with no connection, Load leaves the index empty and only File and Help on.
+        UseDatabase(String.Empty)
+        Dim form As New frmMain
+        declares.UserProfile = New dalnonoUserSettings(Application.ProductVersion)
+        Invoke(form, "FormStatus", False)
+        For Each file In {Library(), other}
+            Using answers As New Dialogs(choose(file), DialogResult.OK)
+                Invoke(form, "MenuDALNONOConnection_Click", Nothing, EventArgs.Empty)
+                Assert.Equal({"Connection Manager", "The connection has been verified and saved."}, answers.Seen)
+            End Using
+            Assert.True(form.ToolBar1.Enabled)
+            Assert.Equal(If(file = other, "1 - 1", "1 - 3"), form.stbItems.Text)
+        Next
         Assert.Equal("1 - 1", form.stbItems.Text)
         Assert.Equal("$/Other/only.c", form.textSpec.Text)
         Assert.Equal("Access:dalnono.mdb", form.stbConnection.Text)
         Assert.Equal(other, form.stbConnection.ToolTipText)
+    End Sub
+
+    <Fact>
+    Public Sub OpeningTheSourceSafeDatabaseStoresTheLoginEntered()
+        Dim form = Open(Library())
+        Dim login As Action(Of Form) = Sub(dialog)
+                                           Dim vss = DirectCast(dialog, DorneZo.DALNONO.LibraryIndex.frmVSSLogin)
+                                           vss.txtUserName.Text = "ann"
+                                           vss.txtPassword.Text = "pw"
+                                           vss.txtSSIni.Text = "/vss/srcsafe.ini"
+                                           vss.cmdOK.PerformClick()
+                                       End Sub
+        Using New Dialogs(login)
+            Invoke(form, "do_OpenSSDatabase")
+        End Using
+        Dim settings As New dalnonoUserSettings("4")
+        Assert.Equal({"ann", "pw", "/vss/srcsafe.ini"}, {settings.SSUserName, settings.SSPassword, settings.SSIni})
     End Sub
 
     <Fact>

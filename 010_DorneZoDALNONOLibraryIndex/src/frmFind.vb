@@ -33,9 +33,10 @@ Public Class frmFind
             Dim filter_User As String
             Dim filter_Comment As String
             Dim filter_Label As String
-            ' An empty box becomes "%", which matches every non-NULL value. Otherwise the text is
-            ' wrapped for a substring match, so "main" gives "%main%". A % or _ typed by the user
-            ' also acts as a wildcard.
+            ' An empty box becomes "%", which matches every non-NULL value; an empty comment or label
+            ' box also lets through a version that has none (NULL). Otherwise the text is wrapped for
+            ' a substring match, so "main" gives "%main%". A % or _ typed by the user also acts as a
+            ' wildcard.
             filter_Spec = IIf(txtSpec.Text = String.Empty, "%", "%" & txtSpec.Text & "%")
             filter_User = IIf(txtUser.Text = String.Empty, "%", "%" & txtUser.Text & "%")
             filter_Comment = IIf(txtComment.Text = String.Empty, "%", "%" & txtComment.Text & "%")
@@ -45,13 +46,15 @@ Public Class frmFind
             ' effect on the next Find.
             Me.oledbcon.ConnectionString = UserProfile.Connection
 
-            cmd.CommandText = "select * from tbl_log where spec like ? and comment like ?" & _
-            " and [user] like ? and label like ? order by [Date] desc"
+            cmd.CommandText = "select * from tbl_log where spec like ? and (comment like ? or ? = '%')" & _
+            " and [user] like ? and (label like ? or ? = '%') order by [Date] desc"
             ' OleDb binds the ? placeholders by position and ignores these names, so the Add order
-            ' must stay spec, comment, user, label to match the WHERE clause.
+            ' must stay spec, comment twice, user, label twice to match the WHERE clause.
             cmd.Parameters.AddWithValue("@spec", filter_Spec)
             cmd.Parameters.AddWithValue("@comment", filter_Comment)
+            cmd.Parameters.AddWithValue("@comment", filter_Comment)
             cmd.Parameters.AddWithValue("@user", filter_User)
+            cmd.Parameters.AddWithValue("@label", filter_Label)
             cmd.Parameters.AddWithValue("@label", filter_Label)
 
             cmd.CommandType = CommandType.Text
@@ -81,14 +84,14 @@ Public Class frmFind
             'Now loop through the datatable rows and add the listviewitems
             For Each row In ds.Tables("tbl_history").Rows
                 ' The subitems must follow the column header order: Spec, Version, User, Date,
-                ' Label, Comment. A NULL in any of these columns cannot be cast to String and ends
-                ' the whole search with an error.
+                ' Label, Comment. A NULL label or comment shows as empty; a NULL in any other column
+                ' cannot be cast to String and ends the whole search with an error.
                 lvi = history.Items.Add(CType(row("Spec"), String))
                 lvi.SubItems.Add(CType(row("Version"), String))
                 lvi.SubItems.Add(CType(row("User"), String))
                 lvi.SubItems.Add(CType(row("Date"), String))
-                lvi.SubItems.Add(CType(row("Label"), String))
-                lvi.SubItems.Add(CType(row("Comment"), String))
+                lvi.SubItems.Add(row("Label").ToString())
+                lvi.SubItems.Add(row("Comment").ToString())
             Next
             Me.Text = [ResTxt].GetString("0065") + " " + ds.Tables("tbl_history").Rows.Count.ToString + " " + ("items found")
         Catch Ex As Exception
@@ -160,7 +163,7 @@ Public Class frmFind
             'Tool tips
             ToolTip1.SetToolTip(Me.txtSpec, ResTxt.GetString("0044"))
             ToolTip1.SetToolTip(Me.txtUser, ResTxt.GetString("0045"))
-            ToolTip1.SetToolTip(Me.txtComment, ResTxt.GetString("0065"))
+            ToolTip1.SetToolTip(Me.txtComment, ResTxt.GetString("0047"))
             ToolTip1.SetToolTip(Me.txtLabel, ResTxt.GetString("0062"))
             ToolTip1.SetToolTip(Me.cmdClose, ResTxt.GetString("0022"))
             ToolTip1.SetToolTip(Me.cmdFind, ResTxt.GetString("0061"))

@@ -147,7 +147,7 @@ Partial Public Class frmMain
                     If dsLibrary.Tables("tbl_index").Rows.Count > 0 Then
                         ' The first index row becomes current so the detail fields show an entry
                         ' straight after loading.
-                        Me.BindingContext(dsLibrary.Tables(0)).Position = 0
+                        Me.BindingContext(dvIndex).Position = 0
                         If textSpec.Text.Trim() <> String.Empty Then
                             CmdbInterface.FetchRelated(textSpec.Text)
                             RefreshTables()
@@ -221,9 +221,9 @@ Partial Public Class frmMain
             SSDatabaseVal = UserProfile.SSIni
             Dim form As New frmVSSLogin(ResTxt, coSSUsernameVal, coSSPasswordVal, SSDatabaseVal)
             form.ShowDialog()
-            UserProfile.SSUserName = coSSUsernameVal
-            UserProfile.SSPassword = coSSPasswordVal
-            UserProfile.SSIni = SSDatabaseVal
+            UserProfile.SSUserName = form.sUsername
+            UserProfile.SSPassword = form.spassword
+            UserProfile.SSIni = form.SSIni
         Catch exError As Exception
             MessageBox.Show("OpenSSDatabase: " & exError.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -352,8 +352,6 @@ Partial Public Class frmMain
             ' Without EnableRaisingEvents the Exited event is never raised and OnProcessExit would
             ' not run.
             myprocess.EnableRaisingEvents = True
-            ' Exited is raised on this form's thread, as the reload touches its controls.
-            myprocess.SynchronizingObject = Me
             AddHandler myprocess.Exited, AddressOf OnProcessExit
             myprocess.Start()
         Catch ex As Exception
@@ -362,12 +360,13 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Reloads the index once the loader exits so newly imported entries appear.
+    ''' Reloads the index once the loader exits so newly imported entries appear. Raised on a pool
+    ''' thread: the reload runs on the form's own thread.
     ''' </summary>
     Private Sub OnProcessExit(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim p As Process = CType(sender, Process)
 
-        do_refresh()
+        Me.Invoke(New MethodInvoker(AddressOf do_refresh))
     End Sub
 
 #End Region

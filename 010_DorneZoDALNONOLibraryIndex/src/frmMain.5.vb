@@ -16,10 +16,13 @@ Partial Public Class frmMain
 				' A minimized window is skipped, so the last normal or maximized placement
 				' stays stored.
 				If Me.WindowState <> FormWindowState.Minimized Then
-					declares.DalnonoLib.RegistryWrite(Me.Top, System.Windows.Forms.Application.ProductName, "Top")
-					declares.DalnonoLib.RegistryWrite(Me.Left, System.Windows.Forms.Application.ProductName, "Left")
-					declares.DalnonoLib.RegistryWrite(Me.Width, System.Windows.Forms.Application.ProductName, "Width")
-					declares.DalnonoLib.RegistryWrite(Me.Height, System.Windows.Forms.Application.ProductName, "Height")
+					' A maximized window stores its normal bounds, which restoring down returns to.
+					Dim place As Rectangle = Me.Bounds
+					If Me.WindowState = FormWindowState.Maximized Then place = Me.RestoreBounds
+					declares.DalnonoLib.RegistryWrite(place.Top, System.Windows.Forms.Application.ProductName, "Top")
+					declares.DalnonoLib.RegistryWrite(place.Left, System.Windows.Forms.Application.ProductName, "Left")
+					declares.DalnonoLib.RegistryWrite(place.Width, System.Windows.Forms.Application.ProductName, "Width")
+					declares.DalnonoLib.RegistryWrite(place.Height, System.Windows.Forms.Application.ProductName, "Height")
 					' The state is stored as an integer so ReadRegistrySettings can match it
 					' against the CInt enum values.
 					declares.DalnonoLib.RegistryWrite(CInt(Me.WindowState), System.Windows.Forms.Application.ProductName, "WindowState")
