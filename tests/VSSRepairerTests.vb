@@ -27,6 +27,7 @@ Public Class VSSRepairerTests
     Private Shared Function Repairer(ByVal folder As String) As frmMain
         Dim form As New frmMain
         form.datafolder = folder
+        form.txtDataFolder.Text = folder
         form.txtEmail.Text = "admin@example.com"
         form.txtSMTP.Text = "localhost"
         analyzecommand = Path.Combine(RootFolder, "stubs", "bin", "analyze.exe")
@@ -57,6 +58,17 @@ Public Class VSSRepairerTests
         cmwlib.RegistryRead(stored(2), "VSSRepairer", "SMTP", "")
         Assert.Equal({"/vss/data", "admin@example.com", "localhost"}, stored)
         Assert.True(form.cmdAccept.Enabled)
+
+        ' A folder typed and accepted with Enter (the form's AcceptButton) is the one analyzed.
+        Dim typed As String = DataFolder(True)
+        form = Repairer(NewFolder())
+        ShowWithoutLoad(form, "main_Load")
+        form.txtEmail.Text = String.Empty
+        form.ActiveControl = form.txtDataFolder
+        form.txtDataFolder.Text = typed
+        form.AcceptButton.PerformClick()
+        Assert.Single(Directory.GetDirectories(typed, "backup.sav.*"))
+        form.Close()
     End Sub
 
     <Fact>
@@ -106,15 +118,24 @@ Public Class VSSRepairerTests
     End Sub
 
     <Fact>
-    Public Sub UnattendedRunAnalyzesNotifiesAndCloses()
+    Public Sub StartFindsTheAnalyzerAndAnUnattendedRunAnalyzesNotifiesAndCloses()
         ' The SourceSafe installation that GetSourceSafe finds: ProductDir with win32\ANALYZE.EXE.
         Dim product As String = NewFolder()
         Directory.CreateDirectory(Path.Combine(product, "win32"))
-        Mono.Unix.UnixFileSystemInfo.GetFileSystemEntry(Path.Combine(RootFolder, "stubs", "bin", "analyze.exe")).CreateSymbolicLink(Path.Combine(product, "win32", "ANALYZE.EXE"))
         Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\VisualStudio\6.0\Setup\Microsoft Visual SourceSafe").SetValue("ProductDir", product)
         Dim folder As String = DataFolder(True)
         Dim form As frmMain = Repairer(folder)
-        form.txtDataFolder.Text = folder
+        ' Not there yet: the user chooses it, its name in capitals as it is installed.
+        Dim chosen As String = Path.Combine(NewFolder(), "ANALYZE.EXE")
+        File.Copy(analyzecommand, chosen)
+        Autostart = 0
+        Using answers As New Dialogs(DialogResult.OK, Dialogs.ChooseFile(chosen))
+            Invoke(form, "StartAnalyzer")
+            Assert.Equal(2, answers.Seen.Count)
+        End Using
+        Assert.Equal(chosen, analyzecommand)
+        Assert.True(form.cmdAccept.Enabled)
+        Mono.Unix.UnixFileSystemInfo.GetFileSystemEntry(Path.Combine(RootFolder, "stubs", "bin", "analyze.exe")).CreateSymbolicLink(Path.Combine(product, "win32", "ANALYZE.EXE"))
         form.GetType.GetField("arguments", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(form, New String() {"VSSRepairer.exe"})
         Dim closed As Boolean = False
         AddHandler form.Closed, Sub() closed = True

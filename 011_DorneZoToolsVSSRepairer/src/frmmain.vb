@@ -54,6 +54,9 @@ Public Class frmMain
         ' The button caption holds the mode: "Accept" runs the analysis and "Report" opens the
         ' last log.
         If cmdAccept.Text = "Accept" Then
+            ' Enter presses this button without leaving the data folder box, whose Validated
+            ' would take a typed folder, so it is taken here.
+            txtDataFolder_Validated(txtDataFolder, EventArgs.Empty)
             AnalyzeVSS()
             ' The second pass only happens when the first did not report "no errors". A locked
             ' database also leaves OkStatus False, so it is retried too.
@@ -153,8 +156,6 @@ Public Class frmMain
         email = txtEmail.Text
         subject = String.Empty
         message = "Analyze for " & datafolder & ControlChars.CrLf
-        '*** No email
-        If txtEmail.Text.Trim = String.Empty Then Exit Sub
         If DBLocked = True Then
             subject = "Analyze did not run for date: " & Now
             message = "Unable to analyze VSS database " & datafolder & " because it is in use."
@@ -174,6 +175,8 @@ Public Class frmMain
                 WriteLog("VSS Repairer", 1, EventLogEntryType.Error, message)
             End If
         End If
+        '*** No email
+        If txtEmail.Text.Trim = String.Empty Then Exit Sub
         '*** Send Email 
         Try
             ' The server is only assigned when one is given; otherwise SmtpMail keeps its current
@@ -306,10 +309,10 @@ Public Class frmMain
                 OpenFileDialog1.FileName = "analyze.exe"
                 OpenFileDialog1.Filter = "(*.exe)|*.exe"
                 If OpenFileDialog1.ShowDialog = DialogResult.OK Then
-                    ' The match is case-sensitive, so a name such as "ANALYZE.EXE" is rejected. A
-                    ' result of 0 is also rejected; a full path always has a drive prefix, so a
+                    ' The match ignores case, so a name such as "ANALYZE.EXE" is accepted. A
+                    ' result of 0 is rejected; a full path always has a drive prefix, so a
                     ' match there is above 0.
-                    If OpenFileDialog1.FileName.IndexOf("analyze.exe") > 0 Then
+                    If OpenFileDialog1.FileName.ToLower.IndexOf("analyze.exe") > 0 Then
                         analyzecommand = OpenFileDialog1.FileName
                     Else
                         MessageBox.Show("Invalid file selected. Please install SourceSafe and try again.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -351,7 +354,7 @@ Public Class frmMain
                     OpenFileDialog1.CheckPathExists = True
                     OpenFileDialog1.Filter = "Analyze.exe (analyze.exe)|analyze.exe"
                     If OpenFileDialog1.ShowDialog = DialogResult.OK Then
-                        If OpenFileDialog1.FileName.IndexOf("analyze.exe") > 0 Then
+                        If OpenFileDialog1.FileName.ToLower.IndexOf("analyze.exe") > 0 Then
                             analyzecommand = OpenFileDialog1.FileName
                         Else
                             MessageBox.Show("Invalid file selected. Please install SourceSafe and try again.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
