@@ -41,18 +41,32 @@ Public Class DataTests
         Dim settings As New dalnonoUserSettings("4.0.0")
         Assert.Equal("Access", settings.Server)
         Assert.Equal(1, New DALNONOProject("Default", settings.Connection, "boss").standing.TBL_PROJECT.Rows.Count)
+        Using answers As New Dialogs(DialogResult.OK)
+            Invoke(connection, "do_verify")
+            Assert.Equal("The connection has been verified and saved.", answers.Seen(0))
+        End Using
+        settings.Refresh()
+        Assert.EndsWith(";Provider=Microsoft.Jet.OLEDB.4.0", settings.Connection)
 
-        Dim logon As Action(Of Form) = Sub(form)
-                                           Dim dialog = DirectCast(form, sqlLogon)
-                                           dialog.textServer.Text = "SRV1"
-                                           dialog.textDatabase.Text = file
-                                           dialog.cmdOK.PerformClick()
-                                       End Sub
-        Using answers As New Dialogs(logon, DialogResult.OK)
+        Dim logon = Function(server As String, accept As Boolean) As Action(Of Form)
+                        Return Sub(form)
+                                   Dim dialog = DirectCast(form, sqlLogon)
+                                   dialog.textServer.Text = server
+                                   dialog.textDatabase.Text = file
+                                   If accept Then dialog.cmdOK.PerformClick() Else dialog.cmdCancel.PerformClick()
+                               End Sub
+                    End Function
+        Using answers As New Dialogs(logon("SRV1", True), DialogResult.OK)
             Invoke(connection, "MenuSQL_Click", Nothing, EventArgs.Empty)
             Assert.Equal("The connection has been verified and saved.", answers.Seen(1))
         End Using
+        ' Typed in full, then cancelled: nothing is verified or saved.
+        Using answers As New Dialogs(logon("SRV2", False), DialogResult.OK)
+            Invoke(connection, "MenuSQL_Click", Nothing, EventArgs.Empty)
+            Assert.Single(answers.Seen)
+        End Using
         settings.Refresh()
+        Assert.Contains("Data Source=SRV1;", settings.Connection)
         Assert.Contains("Initial Catalog=" & file & ";", settings.Connection)
         Assert.Equal(1, New DALNONOProject("Default", settings.Connection, "boss").standing.TBL_PROJECT.Rows.Count)
     End Sub
@@ -145,7 +159,7 @@ Public Class DataTests
         Assert.Equal(1, requests.Requests.TBL_CHANGE.Rows.Count)
         requests.UpdateAttribute(first, "Title", "Big leak", "alice")
         requests.CommitRequest()
-        requests.UpdateAssignee(first, "alice", "Over to you", "boss")
+        Assert.True(requests.UpdateAssignee(first, "alice", "Over to you", "boss"))
         requests.UpdateAttachment(first, True, "boss")
         requests.ProgressRequest(first, "alice", "Raised", "Review", "alice", "", "Looked")
         row = Query(file, "SELECT * FROM TBL_CHANGE WHERE ID = 1").Rows(0)
@@ -217,6 +231,14 @@ Public Class DataTests
     End Sub
 
     <Fact>
+    Public Sub ARequestReturnsItsIdAfterAnotherRequestObjectWasMade()
+        Dim file As String = NewDatabase("INSERT INTO TBL_CHANGE (Title) VALUES ('Older')")
+        Dim requests As New MaintainRequest("Apollo", Connection(file))
+        Dim other As New MaintainRequest("Apollo", Connection(NewDatabase()))
+        Assert.Equal(2, requests.SaveRequests("Apollo", "Engine", "boss", "Design", "High", "Linux", #1/2/2024#, "Leak", "Bug", "1.0", "Drips", "Raised", 0, "alice"))
+    End Sub
+
+    <Fact>
     Public Sub ARequestSavedOverSqlServerReturnsItsStoredId()
         Dim file As String = NewDatabase("INSERT INTO TBL_CHANGE (Title) VALUES ('Older')")
         Dim server As String = "Persist Security Info=False;Data Source=SRV1;Integrated Security=SSPI;Initial Catalog=" & file & ";Provider=SQLOLEDB.1"
@@ -251,6 +273,15 @@ Public Class DataTests
         Environment.SetEnvironmentVariable("PATH", Path.Combine(RootFolder, "stubs", "bin") & ":" & tools & ":" & Environment.GetEnvironmentVariable("PATH"))
         Dim description As String = "Drips"
         library.EditDescription(description)
+        Assert.Equal("Dripsedited", description.Replace(vbLf, ""))
+        ' No Notepad to start: the error is shown and the text stays.
+        Dim search As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", NewFolder())
+        Using answers As New Dialogs(DialogResult.OK)
+            library.EditDescription(description)
+            Assert.StartsWith("EditDescription", answers.Seen(0))
+        End Using
+        Environment.SetEnvironmentVariable("PATH", search)
         Assert.Equal("Dripsedited", description.Replace(vbLf, ""))
         library.CmsOnTheWeb()
         Dim deadline As Date = Date.Now.AddSeconds(10)

@@ -16,10 +16,9 @@ Public Class MaintainRequest
     Dim InsertAuditCommand As OleDbCommand
 
     ''' <summary>
-    ''' Shared by all instances, so each New replaces it. Commands keep the connection they were
-    ''' built with, while OnInsertRequest uses whichever was set last.
+    ''' Each instance has its own, which its commands and OnInsertRequest use.
     ''' </summary>
-    Private Shared Connection As OleDbConnection
+    Private Connection As OleDbConnection
     ''' <summary>
     ''' Shared by all instances, so it holds the id of the last insert seen by any of them. It is
     ''' only read right after this instance's own Update.
@@ -264,7 +263,7 @@ Public Class MaintainRequest
         End Try
     End Function
 
-    Private Shared Sub OnInsertRequest(ByVal sender As Object, ByVal args As OleDbRowUpdatedEventArgs)
+    Private Sub OnInsertRequest(ByVal sender As Object, ByVal args As OleDbRowUpdatedEventArgs)
         ' SELECT @@IDENTITY returns the last identity created on this connection. It therefore
         ' runs here, while the adapter still holds the connection open for the insert that just
         ' happened.
@@ -333,6 +332,7 @@ Public Class MaintainRequest
             ' The comment is appended as given, without a BuildComments header.
             request.Description &= vbCrLf & comment
             CommitRequest()
+            Return True
         Catch e As Exception
             Throw New Exception("UpdateAssignee: " & e.Message)
         End Try
@@ -602,6 +602,7 @@ Public Class MaintainRequest
             result = True
         End If
 
+        note.Dispose()
         note = Nothing
         Return result
     End Function

@@ -143,8 +143,7 @@ Public Class dalnonoLibrary
             If fileWork IsNot Nothing Then fileWork = Nothing
             If appNotepad IsNot Nothing Then appNotepad = Nothing
             MessageBox.Show(MethodInfo.GetCurrentMethod.Name & ": " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ' On any failure the caller gets an empty description, not the original text.
-            description = String.Empty
+            ' On any failure the caller keeps its text, or the edited text once it was read back.
         End Try
     End Sub
     ''' <summary>
@@ -214,12 +213,14 @@ Public Class dalnonoLibrary
             ' creates the key by writing the default.
             Dim subKey As RegistryKey = key.OpenSubKey(skey)
             ivalue = Convert.ToInt32(subKey.GetValue(sSubKey))
+            subKey.Close()
             If ivalue = 0 Then
                 ivalue = f_default
                 RegistryWrite(f_default, skey, sSubKey) 'Save the default value to the registry item
             End If
             key.Close()
         Catch ex As Exception
+            If key IsNot Nothing Then key.Close()
             Try
                 RegistryWrite(f_default, skey, sSubKey) 'Save the default value to the registry item
                 ivalue = f_default
@@ -239,12 +240,14 @@ Public Class dalnonoLibrary
         Try
             Dim subKey As RegistryKey = key.OpenSubKey(skey)
             svalue = Convert.ToString(subKey.GetValue(sSubKey))
+            subKey.Close()
             If svalue.Trim Is String.Empty Then
                 svalue = f_default
                 RegistryWrite(f_default, skey, sSubKey) 'Save the default value to the registry item
             End If
             key.Close()
         Catch ex As Exception
+            If key IsNot Nothing Then key.Close()
             Try
                 RegistryWrite(f_default, skey, sSubKey) 'Save the default value to the registry item
                 svalue = f_default
@@ -276,14 +279,18 @@ Public Class dalnonoLibrary
         'This function will write the registry setting
         Dim Key As RegistryKey = Registry.CurrentUser.OpenSubKey("Software", True)
         Try
-            Dim subKey As RegistryKey = Key.CreateSubKey("DorneZo Services")
-            subKey = subKey.CreateSubKey(skey)
+            Dim services As RegistryKey = Key.CreateSubKey("DorneZo Services")
+            Dim subKey As RegistryKey = services.CreateSubKey(skey)
             ' A String is stored as REG_SZ.
             subKey.SetValue(sSubKey, svalue)
             ' Written through at once, so a program started next reads the new value.
             subKey.Flush()
+            subKey.Close()
+            services.Close()
         Catch ex As Exception
             MessageBox.Show(MethodInfo.GetCurrentMethod.Name & ": " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If Key IsNot Nothing Then Key.Close()
         End Try
     End Sub
 
@@ -292,14 +299,18 @@ Public Class dalnonoLibrary
         Dim Key As RegistryKey = Registry.CurrentUser.OpenSubKey("Software", True)
         Try
 
-            Dim subKey As RegistryKey = Key.CreateSubKey("DorneZo Services")
-            subKey = subKey.CreateSubKey(skey)
+            Dim services As RegistryKey = Key.CreateSubKey("DorneZo Services")
+            Dim subKey As RegistryKey = services.CreateSubKey(skey)
             ' An Integer is stored as REG_DWORD, which the Integer overload of RegistryRead
             ' converts back.
             subKey.SetValue(sSubKey, ivalue)
             subKey.Flush()
+            subKey.Close()
+            services.Close()
         Catch ex As Exception
             MessageBox.Show(MethodInfo.GetCurrentMethod.Name & ": " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If Key IsNot Nothing Then Key.Close()
         End Try
     End Sub
 #End Region

@@ -77,7 +77,7 @@ Public Class frmConnection
         chk5.Checked = False
         gsconnection = UserProfile.BuildConnection(Provider, Server, Database)
         Cursor.Current = Cursors.WaitCursor
-        Verifying(Server)
+        Verifying(Provider)
         Cursor.Current = Cursors.Default
     End Sub
 
@@ -153,11 +153,11 @@ Public Class frmConnection
             Catch ex As Exception
                 Throw New System.Exception(ResTxt.GetString("ERR1005") & vbCrLf & ex.Message)
             End Try
-            Dim attachment As String
+            Dim attachment As String = "c:\temp"
             Try
                 With sqldr
-                    ' With several 'Attachment' rows, the last one wins. If reading fails, the
-                    ' fixed fallback path is used and the user is warned.
+                    ' With several 'Attachment' rows, the last one wins. With no row the fixed
+                    ' fallback path is used; if reading fails, it is used and the user is warned.
                     Do While .Read
                         attachment = CType(.GetString(0), String)
                     Loop
@@ -203,6 +203,7 @@ Public Class frmConnection
                 chk5.Checked = True
                 Me.Refresh()
             Else
+                chk5.Checked = False
                 Throw New System.Exception(ResTxt.GetString("ERR1006"))
             End If
             MessageBox.Show(ResTxt.GetString("MSG0001"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -314,11 +315,10 @@ Public Class frmConnection
         objdialog.Filter = "Access Database | *.mdb"
         objdialog.ShowDialog()
         ctlfilename = objdialog.FileName
-        ' Server becomes "Access" even when the dialog is cancelled, while Database and Provider
-        ' keep their previous values.
-        Server = "Access"
-        ' A cancelled dialog leaves FileName empty, so no verification runs.
+        ' A cancelled dialog leaves FileName empty, so the connection stays as it was and no
+        ' verification runs.
         If ctlfilename.Trim <> String.Empty Then
+            Server = "Access"
             Database = ctlfilename
             Provider = "Microsoft.Jet.OLEDB.4.0"
             UpdateStatuBar(Server, Database)
@@ -335,12 +335,13 @@ Public Class frmConnection
         chk3.Checked = False
         chk4.Checked = False
         chk5.Checked = False
-        dlglogin.ShowDialog()
+        ' A cancelled logon leaves the connection as it was, whatever was typed.
+        If Not dlglogin.ShowDialog() = DialogResult.OK Then Exit Sub
         Server = dlglogin.Server
         Database = dlglogin.Database
         Provider = "SQLOLEDB.1"
         dlglogin = Nothing
-        ' Both names are required, and a cancelled logon leaves them empty.
+        ' Both names are required.
         If Not Database.Trim = String.Empty And Not Server.Trim = String.Empty Then
             UpdateStatuBar(Server, Database)
             Verifying(Provider)

@@ -97,10 +97,10 @@ Module [global]
             ' A missing key gives Nothing here, and the next call throws into the Catch below.
             objCreateKeyTo = Registry.CurrentUser.OpenSubKey("Software", True)
             Dim objParent As RegistryKey
-            objParent = objCreateKeyTo.CreateSubKey("VB and VBA Program Settings")
-            objParent = objParent.CreateSubKey("DorneZo Services")
-            objParent = objParent.CreateSubKey(skey)
+            objParent = objCreateKeyTo.CreateSubKey("VB and VBA Program Settings\DorneZo Services\" & skey)
             objParent.SetValue(sSubKey, svalue)
+            objParent.Close()
+            objCreateKeyTo.Close()
 
         Catch e As Exception
             MessageBox.Show([MethodBase].GetCurrentMethod.Name & ": " & e.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -118,19 +118,24 @@ Module [global]
         ' and any failure also yields empty without a message.
         Try
             Dim objKey As RegistryKey
-            Dim DirectoryPath As String
+            Dim DirectoryPath As String = String.Empty
             Dim objkeysub As RegistryKey
             objKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\VisualStudio\6.0\Setup\", False)
             objkeysub = objKey.OpenSubKey("Microsoft Visual SourceSafe")
-            DirectoryPath = Convert.ToString(objkeysub.GetValue("ProductDir"))
-            ' The client entry is tried first and the server entry second. A missing
-            ' ProductDir converts to an empty string. If the client subkey itself is missing,
-            ' the call above throws and the server entry is not tried.
+            If objkeysub IsNot Nothing Then
+                DirectoryPath = Convert.ToString(objkeysub.GetValue("ProductDir"))
+                objkeysub.Close()
+            End If
+            ' The client entry is tried first and the server entry second. A missing subkey or
+            ' ProductDir gives an empty string.
             If DirectoryPath.Trim = String.Empty Then
                 objKey.Close()
                 objKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\VisualStudio\6.0\Setup\", False)
                 objkeysub = objKey.OpenSubKey("Microsoft Visual SourceSafe Server")
-                DirectoryPath = Convert.ToString(objkeysub.GetValue("ProductDir"))
+                If objkeysub IsNot Nothing Then
+                    DirectoryPath = Convert.ToString(objkeysub.GetValue("ProductDir"))
+                    objkeysub.Close()
+                End If
             End If
             If DirectoryPath.Trim = String.Empty Then
                 SourceSafePath = String.Empty

@@ -34,6 +34,7 @@ Public Class sqlLogon
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         Server = textServer.Text
         Database = textDatabase.Text
+        Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub
 
