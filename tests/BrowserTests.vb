@@ -166,6 +166,19 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
+    Public Sub AProjectNamedWithAnApostropheGetsItsViews()
+        Behind(NewDatabase(Standing.Concat({"INSERT INTO TBL_PROJECT VALUES ('O''Neil', 1)", "INSERT INTO TBL_CHANGE_TYPE VALUES ('O''Neil', 'Chore', 1)",
+                                            "INSERT INTO TBL_RELEASE VALUES ('O''Neil', '3.0', 'Third', 1)", Request(8, "Chore", "Open", project:="O''Neil")}).ToArray))
+        Assert.Equal({"Chore"}, Node("O'Neil", "Type").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        Assert.Equal({"3.0"}, Node("O'Neil", "TargetRelease").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        Using answers As New Dialogs()
+            SelectView("O'Neil", "Type", "Chore")
+            Assert.Empty(answers.Seen)
+        End Using
+        Assert.Equal({"0008"}, Listed())
+    End Sub
+
+    <Fact>
     Public Sub PreviewShowsTheDescriptionThePaneTogglesAndResizesAndColumnsSort()
         Behind(NewDatabase(Requests))
         SelectRequests("0001")
@@ -196,13 +209,19 @@ Public Class BrowserTests
         Using answers As New Dialogs()
             form.MenuOpen.PerformClick()
             Assert.EndsWith("SimpleRequest.exe 7 ", Started("SimpleRequest.exe"))
+            ' The refresh waits for the form's own thread.
+            Threading.Thread.Sleep(2000)
+            Assert.Equal(2, form.lvRequests.Items.Count)
             WaitFor(Function() form.lvRequests.Items.Count = 1)
             Assert.Empty(answers.Seen)
         End Using
         Assert.Equal({"0001"}, Listed())
         form.MenuWorkflowRequest.PerformClick()
+        Execute(file, "UPDATE TBL_CHANGE SET Assignee = '" & user & "' WHERE ID = 7")
         Invoke(form, "lvRequests_DoubleClick", Nothing, EventArgs.Empty)
         Assert.EndsWith("WorkflowRequest.exe 1 ", Started("WorkflowRequest.exe"))
+        WaitFor(Function() form.lvRequests.Items.Count = 2)
+        Assert.Equal({"0007", "0001"}, Listed())
     End Sub
 
     <Fact>
@@ -213,6 +232,8 @@ Public Class BrowserTests
         Using answers As New Dialogs()
             form.MenuNew.PerformClick()
             Started("NewRequest.exe")
+            Threading.Thread.Sleep(2000)
+            Assert.Equal(2, form.lvRequests.Items.Count)
             WaitFor(Function() form.lvRequests.Items.Count = 3)
             Assert.Empty(answers.Seen)
         End Using

@@ -300,6 +300,7 @@ Public Class frmcmw
             End If
             For Each itm In lvRequests.SelectedItems
                 id = Convert.ToInt32(itm.Text)
+                p = New Process
                 ' RequestProcess is a file name relative to the startup folder. It comes from the
                 ' registry or the Request Process menu.
                 p.StartInfo.FileName = Application.StartupPath & "\" & RequestProcess
@@ -966,9 +967,13 @@ Public Class frmcmw
         RequestProcess = "WorkflowRequest.exe"
     End Sub
 
+    ''' <summary>
+    ''' Exited is raised on a pool thread, here and for RefreshUpdate: the list is rebuilt on the
+    ''' form's own thread.
+    ''' </summary>
     Private Sub RefreshNew(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            RefreshRequests()
+            Invoke(New MethodInvoker(AddressOf RefreshRequests))
         Catch ex As Exception
             MessageBox.Show("Auto Refresh: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -976,7 +981,7 @@ Public Class frmcmw
 
     Private Sub RefreshUpdate(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            RefreshRequests()
+            Invoke(New MethodInvoker(AddressOf RefreshRequests))
         Catch ex As Exception
             MessageBox.Show("Auto Refresh: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

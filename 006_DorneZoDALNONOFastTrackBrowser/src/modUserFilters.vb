@@ -88,7 +88,7 @@ Friend Module modUserFilters
 
         Dim childnode As System.Windows.Forms.TreeNode
         Dim foundone As Boolean = False
-        For Each crow As DorneZo.General.StandingData.TBL_CHANGE_TYPERow In delclare.DalnonoProject.standing.TBL_CHANGE_TYPE.Select("Project = '" & project & "' and Active = True")
+        For Each crow As DorneZo.General.StandingData.TBL_CHANGE_TYPERow In delclare.DalnonoProject.standing.TBL_CHANGE_TYPE.Select("Project = '" & project.Replace("'", "''") & "' and Active = True")
             foundone = True
             childnode = newnode.Nodes.Add(crow.Type)
             childnode.Tag = project
@@ -120,7 +120,7 @@ Friend Module modUserFilters
         newnode.SelectedImageIndex = 1
         newnode.ImageIndex = 1
         newnode.Tag = project
-        For Each crow As DorneZo.General.StandingData.TBL_RELEASERow In delclare.DalnonoProject.standing.TBL_RELEASE.Select("Project = '" & project & "' and Active = True")
+        For Each crow As DorneZo.General.StandingData.TBL_RELEASERow In delclare.DalnonoProject.standing.TBL_RELEASE.Select("Project = '" & project.Replace("'", "''") & "' and Active = True")
             foundone = True
             childnode = newnode.Nodes.Add(crow.Release)
             childnode.Tag = project
@@ -140,7 +140,7 @@ Friend Module modUserFilters
         newnode.SelectedImageIndex = 1
         newnode.ImageIndex = 1
         newnode.Tag = project
-        For Each crow As DorneZo.General.StandingData.TBL_SEVERITYRow In delclare.DalnonoProject.standing.TBL_SEVERITY.Select("Project = '" & project & "' and Active = True")
+        For Each crow As DorneZo.General.StandingData.TBL_SEVERITYRow In delclare.DalnonoProject.standing.TBL_SEVERITY.Select("Project = '" & project.Replace("'", "''") & "' and Active = True")
             foundone = True
             childnode = newnode.Nodes.Add(crow.Severity)
             childnode.Tag = project
@@ -160,7 +160,7 @@ Friend Module modUserFilters
         newnode.SelectedImageIndex = 1
         newnode.ImageIndex = 1
         newnode.Tag = project
-        For Each crow As DorneZo.General.StandingData.TBL_PHASERow In delclare.DalnonoProject.standing.TBL_PHASE.Select("Project = '" & project & "' and Active = True")
+        For Each crow As DorneZo.General.StandingData.TBL_PHASERow In delclare.DalnonoProject.standing.TBL_PHASE.Select("Project = '" & project.Replace("'", "''") & "' and Active = True")
             foundone = True
             childnode = newnode.Nodes.Add(crow.Phase)
             childnode.Tag = project
@@ -180,7 +180,7 @@ Friend Module modUserFilters
         newnode.SelectedImageIndex = 1
         newnode.ImageIndex = 1
         newnode.Tag = project
-        For Each C In delclare.DalnonoProject.standing.TBL_COMPONENT.Select("Project = '" & project & "' and Active = True")
+        For Each C In delclare.DalnonoProject.standing.TBL_COMPONENT.Select("Project = '" & project.Replace("'", "''") & "' and Active = True")
             foundone = True
             childnode = newnode.Nodes.Add(C.Component)
             childnode.Tag = project
@@ -200,7 +200,7 @@ Friend Module modUserFilters
         newnode.SelectedImageIndex = 1
         newnode.ImageIndex = 1
         newnode.Tag = project
-        For Each prow As DorneZo.General.StandingData.TBL_PLATFORMRow In delclare.DalnonoProject.standing.TBL_PLATFORM.Select("Project = '" & project & "' and Active = True")
+        For Each prow As DorneZo.General.StandingData.TBL_PLATFORMRow In delclare.DalnonoProject.standing.TBL_PLATFORM.Select("Project = '" & project.Replace("'", "''") & "' and Active = True")
             foundone = True
             childnode = newnode.Nodes.Add(prow.Platform)
             childnode.Tag = project

@@ -40,6 +40,7 @@ Public Class frmMain
 		Dim Icon As System.IO.Stream
 
 		Cursor.Current = Cursors.WaitCursor
+		NotifyIcon2 = New NotifyIcon
 		Try
 			Dim li As InputLanguage = InputLanguage.DefaultInputLanguage
 			' The UI culture must be set before the resource manager and help namespace are
@@ -49,10 +50,9 @@ Public Class frmMain
 			IsoName = li.Culture.TwoLetterISOLanguageName
 			DalnonoLib = New General.dalnonoLibrary
 			DalnonoLib.SelectHelpNameSpace("cms.chm", Me.hpDALNONO, Application.StartupPath, IsoName)
-			NotifyIcon2 = New NotifyIcon
 			UserProfile = New General.dalnonoUserSettings(System.Windows.Forms.Application.ProductVersion)
-			' Exit Sub still runs the Finally block, so the icons and tray icon are created even
-			' when the application is closing.
+			' Exit Sub still runs the Finally block, so the icons are loaded and the tray icon
+			' shown even when the application is closing.
 			If Not UserProfile.DalnonoRegistered Then
 				Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
 				Exit Sub
@@ -85,8 +85,9 @@ Public Class frmMain
             NotifyIcon2.Visible = True
             NotifyIcon2.ContextMenu = Me.NotifyMenu
             AddHandler NotifyIcon2.DoubleClick, AddressOf NotifyIcon2_DoubleClick
-            ' Load shows the form, so it is hidden again to leave only the tray icon.
-            Me.Hide()
+            ' The message loop shows the form after Load, so it is hidden once shown to leave
+            ' only the tray icon.
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Hide))
         End Try
     End Sub
     ''' <summary>
