@@ -141,6 +141,23 @@ Public Class NewRequestTests
     End Sub
 
     <Fact>
+    Public Sub AFailedSaveKeepsTheTextAndTheFiles()
+        Dim form = Open(ApolloDatabase("DROP TABLE TBL_CHANGE"), "Apollo")
+        Attach(form, NewFile("log.txt"))
+        form.requesttitle.Text = "Crash on start"
+        form.requestdescription.Text = "It stops at once."
+        Using answers As New Dialogs(DialogResult.OK, DialogResult.OK)
+            Invoke(form, "cmdSave_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(2, answers.Seen.Count)
+        End Using
+        Assert.Equal("Crash on start", form.requesttitle.Text)
+        Assert.Contains("It stops at once.", form.requestdescription.Text)
+        Assert.True(CBool(Member(form, "IsDirty")))
+        Assert.Equal(1, DirectCast(Member(form, "AttachmentForm"), frmAttachments).ListView1.Items.Count)
+        Assert.Equal(1, Member(form, "Attachment"))
+    End Sub
+
+    <Fact>
     Public Sub AcceptStaysDisabledWithErrorMarksUntilTitleAndDescriptionAreGiven()
         Dim file = ApolloDatabase()
         Dim form = Open(file, "Apollo")
@@ -186,6 +203,10 @@ Public Class NewRequestTests
             End Sub
         Using New Dialogs(work, Choose(kept))
             Invoke(form, "cmdAttach_Click", Nothing, EventArgs.Empty)
+        End Using
+        ' An Add cancelled in the file dialog lists nothing more.
+        Using New Dialogs(DialogResult.Cancel)
+            Invoke(Member(form, "AttachmentForm"), "DoAdd")
         End Using
         Dim list = DirectCast(Member(form, "AttachmentForm"), frmAttachments).ListView1
         Assert.Equal(1, list.Items.Count)

@@ -182,13 +182,16 @@ Public Class SimpleRequestTests
             Accept(form)
         End Using
         Assert.Equal("1", Field(file, "Attachment"))
-        ' The next Attach dialog starts empty, and its List and Details views still work.
-        Using answers As New Dialogs
+        ' The next Attach dialog starts empty, an Add cancelled in the file dialog lists nothing,
+        ' and its List and Details views still work.
+        Using answers As New Dialogs(DialogResult.Cancel)
+            Assert.Empty(attach.ListView1.Items)
+            Invoke(attach, "cmdAdd_Click_1", Nothing, EventArgs.Empty)
             Assert.Empty(attach.ListView1.Items)
             Invoke(attach, "MenuList_Click", Nothing, EventArgs.Empty)
             Invoke(attach, "MenuDetails_Click", Nothing, EventArgs.Empty)
             Assert.Equal(View.Details, attach.ListView1.View)
-            Assert.Empty(answers.Seen)
+            Assert.Single(answers.Seen)
         End Using
         ' Browse starts the explorer.exe stand-in, which hands the folder on to xdg-open.
         Dim tools As String = NewFolder()

@@ -122,6 +122,21 @@ Public Class WorkflowRequestTests
     End Sub
 
     <Fact>
+    Public Sub AFailedOrNonIntegerGotoLeavesTheShownRequestInTheIdBox()
+        Dim form As frmRequest = Open(Workflow("Raised"), "1")
+        Using answers As New Dialogs(DialogResult.OK, DialogResult.OK, DialogResult.OK)
+            GotoRequest(form, 99)
+            Assert.Equal("1", form.txtID.Text)
+            For Each text As String In {"1.5", "99999999999"}
+                form.txtID.Text = text
+                Invoke(form, "cmdGoto_Click", Nothing, EventArgs.Empty)
+                Assert.Equal("1", form.txtID.Text)
+            Next
+            Assert.Equal({"Cannot find request number 99", "Please enter a numeric request number", "Please enter a numeric request number"}, answers.Seen.Select(Function(text) text.Split("."c)(0)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AcceptWritesValidatedEditsAndCloseAsksToSave()
         Dim file As String = Workflow("Raised")
         Dim form As frmRequest = Open(file, "1")
@@ -339,6 +354,18 @@ Public Class WorkflowRequestTests
             Invoke(form, "cmdAssign_Click", Nothing, EventArgs.Empty)
         End Using
         Assert.Equal("Raised|" & user & "|First line", Field(file, "Status || '|' || Assignee || '|' || Description"))
+        ' Cancel, answered Yes to saving, hands the request on as Accept does.
+        Dim cancelAndSave As Action(Of Form) = Sub(dialog)
+                                                   DirectCast(dialog, frmAssign).ComboAssignee.SelectedItem = "tester"
+                                                   DirectCast(dialog, frmAssign).TextComment.Text = "Over to Tess"
+                                                   DirectCast(dialog, frmAssign).cmdCancel.PerformClick()
+                                               End Sub
+        Using sink As New SmtpSink, answers As New Dialogs(cancelAndSave, DialogResult.Yes)
+            Invoke(form, "cmdAssign_Click", Nothing, EventArgs.Empty)
+            sink.Wait(1)
+        End Using
+        Assert.Equal("tester", Field(file, "Assignee"))
+        Assert.Contains("New Assignee: tester" & vbCrLf & "Over to Tess", Field(file, "Description"))
     End Sub
 
 End Class

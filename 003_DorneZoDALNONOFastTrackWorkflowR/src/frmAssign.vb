@@ -85,9 +85,10 @@ Public Class frmAssign
                     comment = String.Empty
                     cancel = True
                     ' Exit Sub still runs the Finally block, so the form closes on both answers.
-                    ' Yes leaves comment as it already was.
                     Exit Sub
                 Else
+                    ' Yes builds the comment as Accept does.
+                    cmdAccept_Click(sender, e)
                     cancel = False
                 End If
             Else

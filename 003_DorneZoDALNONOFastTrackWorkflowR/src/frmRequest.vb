@@ -26,7 +26,7 @@ Public Class frmRequest
     ''' </summary>
     Private ControlsLocked As Boolean = False
     ''' <summary>
-    ''' The last request loaded through Goto. -1 means none yet, and cmdGoto then clears txtID after
+    ''' The last request loaded by BuildForm. -1 means none yet, and cmdGoto then clears txtID after
     ''' a failed lookup.
     ''' </summary>
     Private CurrentID As Integer = -1
@@ -240,6 +240,7 @@ Public Class frmRequest
             ' this user.
             Call RefreshForm(RequestID)
         End If
+        frmA.Dispose()
         frmA = Nothing
 
     End Sub
@@ -277,6 +278,7 @@ Public Class frmRequest
                 Call LoadAttachments()
                 DalnonoRequests.UpdateAttachment(RequestID, True, Environment.UserName)
             End If
+            frm.Dispose()
             frm = Nothing
 
         Catch exp As Exception
@@ -322,8 +324,7 @@ Public Class frmRequest
             txtAttach.Text = String.Empty
             Me.Cursor = Cursors.WaitCursor
             Try
-                ' On failure txtID goes back to the last ID loaded through Goto, or is emptied if
-                ' none was.
+                ' On failure txtID goes back to the last ID loaded, or is emptied if none was.
                 If Not BuildForm(RequestID) Then
                     If CurrentID = -1 Then
                         txtID.Text = String.Empty
@@ -431,6 +432,7 @@ Public Class frmRequest
         If Not frmA.cancel Then
             reason = frmA.TextComment.Text + vbNewLine
             assignee = frmA.ComboAssignee.Text
+            frmA.Dispose()
             frmA = Nothing
             AssigneeEmail = DALNONOProj.GetEmail(assignee, ComboProject.Text)
             ' Regress reuses ProgressRequest with previousstate as the target state.
@@ -440,6 +442,7 @@ Public Class frmRequest
                 AssigneeEmail, DALNONOProj.SMTP)
             RefreshForm(RequestID)
         End If
+        If Not frmA Is Nothing Then frmA.Dispose()
         frmA = Nothing
 
     End Sub
@@ -479,7 +482,8 @@ Public Class frmRequest
                         End If
                     End If
                 End If
-            Catch
+            Catch exp As Exception
+                MessageBox.Show(exp.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 RequestID = current_id
                 txtID.Text = RequestID
             End Try
@@ -523,6 +527,7 @@ Public Class frmRequest
                 End If
 
             Catch ex As Exception
+                MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 RequestID = current_id
                 txtID.Text = RequestID.ToString
 
@@ -809,7 +814,7 @@ Public Class frmRequest
     ''' </summary>
     Private Function ValidateID() As Boolean
         If txtID.Text.Trim <> String.Empty Then
-            If IsNumeric(txtID.Text) Then
+            If Integer.TryParse(txtID.Text, Nothing) Then
                 ' Zero and negative numbers are refused, so a loaded ID is always 1 or more.
                 If Convert.ToInt32(txtID.Text) <= 0 Then
                     MessageBox.Show("Request ID must be larger than zero.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -897,6 +902,7 @@ Public Class frmRequest
         BuildForm = True
 
         txtID.Text = ID.ToString
+        CurrentID = ID
         Call PopulateForm(StateStruct, Initiator, RaisedDate, currntAssignee)
         ' The first status bar update runs before GetStatus. It is repeated below so next state,
         ' auto-assign and auto-prompt appear.
@@ -1424,6 +1430,7 @@ Public Class frmRequest
         If Not frmA.cancel Then
             comment = frmA.TextComment.Text + vbNewLine
             rsp = frmA.ComboAssignee.Text
+            frmA.Dispose()
             frmA = Nothing
             AssigneeEmail = DALNONOProj.GetEmail(rsp, ComboProject.Text)
             ' Moves the request from currentstate to nextstate. Notify runs after it, so the
@@ -1432,6 +1439,7 @@ Public Class frmRequest
             DalnonoLib.Notify(ComboProject.Text, DALNONOProj.UserEmail, txtTitle.Text, UserProfile.Database, RequestID, AssigneeEmail, DALNONOProj.SMTP)
             RefreshForm(RequestID)
         End If
+        If Not frmA Is Nothing Then frmA.Dispose()
 
     End Sub
 #End Region

@@ -44,10 +44,12 @@ Module defaults
             ' With no file yet, NewRequest keeps whatever value it already has.
             If fInfo.Exists Then
                 stream = New FileStream(defaultsPath, FileMode.Open)
-                formatter = New BinaryFormatter()
-                formatter.Binder = New RequestInfoBinder()
-                NewRequest = CType(formatter.Deserialize(stream), RequestInfo)
-                stream.Close()
+                Using stream
+                    formatter = New BinaryFormatter()
+                    formatter.Binder = New RequestInfoBinder()
+                    NewRequest = CType(formatter.Deserialize(stream), RequestInfo)
+                    stream.Close()
+                End Using
             End If
         Catch eX As Exception
             ' Failures are shown to the user and not rethrown, so start-up continues without the

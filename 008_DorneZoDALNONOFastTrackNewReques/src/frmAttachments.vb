@@ -40,7 +40,7 @@ Public Class frmAttachments
 
     Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim lvi As ListViewItem
-        Me.OpenFileDialog1.ShowDialog()
+        If Me.OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Dim s As String
 
         For Each s In Me.OpenFileDialog1.FileNames
@@ -134,7 +134,7 @@ Public Class frmAttachments
         Dim lvi As ListViewItem
         ' Shared by the Add menu item and button. A file already listed is added again; nothing
         ' checks for duplicates.
-        Me.OpenFileDialog1.ShowDialog()
+        If Me.OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Dim s As String
 
 

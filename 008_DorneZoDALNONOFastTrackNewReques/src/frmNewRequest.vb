@@ -8,8 +8,8 @@ Imports DorneZo.General
 Imports System.Data
 
 ''' <summary>
-''' Form for entering one new request at a time; after Accept the title and description are
-''' cleared and the form stays open for the next one.
+''' Form for entering one new request at a time; once Accept has saved it the title and
+''' description are cleared and the form stays open for the next one.
 ''' </summary>
 Public Class frmNewRequest
     Private AttachmentForm As frmAttachments
@@ -125,11 +125,12 @@ Public Class frmNewRequest
         Catch ex As Exception
             Throw New Exception(ex.Message)
         Finally
-            ' Runs whether or not the save succeeded: the shared connection is closed and the
-            ' attachment list is emptied, so the next request starts with no files.
+            ' Runs whether or not the save succeeded: the shared connection is closed. Once the
+            ' request is stored the attachment list is emptied, so the next request starts with
+            ' no files; after a failed save the files stay for another try.
             If Not DalnonoConn.State = ConnectionState.Closed Then DalnonoConn.Close()
-            If Not AttachmentForm Is Nothing Then AttachmentForm.ListView1.Items.Clear()
-            Attachment = 0
+            If Not AttachmentForm Is Nothing And RequestNumber <> 0 Then AttachmentForm.ListView1.Items.Clear()
+            If RequestNumber <> 0 Then Attachment = 0
             Cursor.Current = Cursors.Default
         End Try
     End Sub
@@ -394,6 +395,8 @@ Public Class frmNewRequest
             hlpcmw.SetHelpKeyword(Me, ex.Message.Substring(0, 7))
             MessageBox.Show(ex.Source & ex.TargetSite.Name & " " & ex.Message, Application.ProductName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
             hlpcmw.SetHelpKeyword(Me, ResTxt.GetString("0224"))
+            ' The request was not saved: its text stays for another try.
+            Exit Sub
         End Try
         requesttitle.Text = String.Empty
         requestdescription.Text = String.Empty

@@ -131,7 +131,7 @@ Public Class frmAttachments
             Static i As Integer = 0
             Dim item As ListViewItem
 
-            OpenFileDialog1.ShowDialog()
+            If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
             ' Multiselect is set in the designer, so FileNames can hold several paths; each
             ' becomes one row.
             For Each sText In OpenFileDialog1.FileNames

@@ -398,14 +398,16 @@ Public Class frmRequest
             fileinfo = New FileInfo(argument)
             If fileinfo.Extension = ".ftr" Then
                 inputfile = fileinfo.OpenText
-                server = inputfile.ReadLine
-                UserProfile.Server = server
-                database = inputfile.ReadLine
-                UserProfile.Database = database
-                ' This runs inside the Catch block, so a non-numeric third line escapes to
-                ' frmRequest_Load. Its handler then disables the form.
-                intRequestID = Convert.ToInt32(inputfile.ReadLine)
-                Return intRequestID
+                Using inputfile
+                    server = inputfile.ReadLine
+                    UserProfile.Server = server
+                    database = inputfile.ReadLine
+                    UserProfile.Database = database
+                    ' This runs inside the Catch block, so a non-numeric third line escapes to
+                    ' frmRequest_Load. Its handler then disables the form.
+                    intRequestID = Convert.ToInt32(inputfile.ReadLine)
+                    Return intRequestID
+                End Using
             Else
                 'the file supplied does not have the fasttrack configuration extension
             End If
@@ -575,7 +577,7 @@ Public Class frmRequest
             'the user is administrator, always enable editing
             If DalnonoProject.UserRole = "Administrator" Then
                 Call EnableAll(True)
-                ErrorProvider1.SetError(cmdAccept, ResTxt.GetString("0325"))
+                ErrorProvider1.SetError(cmdAccept, String.Empty)
                 ErrorProvider1.SetIconAlignment(cmdAccept, ErrorIconAlignment.MiddleLeft)
                 txtdescription.Enabled = True
                 txtdescription.ReadOnly = False
