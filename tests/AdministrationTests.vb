@@ -96,8 +96,8 @@ Public Class AdministrationTests
 
     ''' <summary>
     ''' In each view: a new entry and an old one toggled together, one renamed (in case only, which
-    ''' the table's keys ignore), one deleted and the list saved; the table then holds exactly what
-    ''' the list shows.
+    ''' the table's keys ignore) and toggled, one deleted and the list saved; the table then holds
+    ''' exactly what the list shows.
     ''' </summary>
     <Theory>
     <InlineData(Nothing, "TBL_PROJECT", "Project")>
@@ -128,10 +128,11 @@ Public Class AdministrationTests
         Choose("Alpha")
         Invoke(form, "MenuRename_Click", Nothing, EventArgs.Empty)
         Item("Alpha").Text = "ALPHA"
+        Invoke(form, "MenuToggleStatus_Click", Nothing, EventArgs.Empty)
         Choose("Beta")
         Invoke(form, "MenuDelete_Click", Nothing, EventArgs.Empty)
         Invoke(form, "MenuSave_Click", Nothing, EventArgs.Empty)
-        Dim expected As New List(Of String) From {entry & "|True", "ALPHA|True", "Delta|False"}
+        Dim expected As New List(Of String) From {entry & "|True", "ALPHA|False", "Delta|False"}
         If table = "TBL_PROJECT" Then expected.Add("Default|True")
         If table = "TBL_STAFF" Then expected.Add(user & "|True")
         expected.Sort(StringComparer.Ordinal)
@@ -164,6 +165,7 @@ Public Class AdministrationTests
         Using New Dialogs(New Action(Of Form)(Sub(dialog)
                               Dim staff = DirectCast(dialog, frmStaffProperties)
                               opened.Add(staff.TextBox1.Text)
+                              staff.TextBox1.Text = "ada"
                               staff.TextBox2.Text = "Ada"
                               staff.TextBox4.Text = "ada@example.org"
                               staff.cmdApply.PerformClick()
@@ -171,18 +173,21 @@ Public Class AdministrationTests
             Invoke(form, "MenuProperties_Click", Nothing, EventArgs.Empty)
         End Using
         Invoke(form, "MenuSave_Click", Nothing, EventArgs.Empty)
-        Assert.Equal({user & "|Ada|Administrator|ada@example.org"}, Rows(file, "SELECT Id, Name, Role, EMail FROM TBL_STAFF"))
+        Assert.Equal({"ada|Ada|Administrator|ada@example.org"}, Rows(file, "SELECT Id, Name, Role, EMail FROM TBL_STAFF"))
         SelectView("Default", "Release")
         Using New Dialogs(New Action(Of Form)(Sub(dialog)
                               Dim release = DirectCast(dialog, frmReleaseProperties)
                               opened.Add(release.TextBox1.Text)
                               release.TextBox2.Text = "Second"
-                              release.cmdApply.PerformClick()
-                          End Sub))
+                              release.cmdClose.PerformClick()
+                              If release.DialogResult = DialogResult.None Then release.cmdApply.PerformClick()
+                          End Sub), DialogResult.Cancel)
             Invoke(form, "MenuProperties_Click", Nothing, EventArgs.Empty)
         End Using
+        Invoke(form, "MenuRename_Click", Nothing, EventArgs.Empty)
+        Item("R1").Text = "R2"
         Invoke(form, "MenuSave_Click", Nothing, EventArgs.Empty)
-        Assert.Equal({"R1|Second"}, Rows(file, "SELECT Release, Title FROM TBL_RELEASE"))
+        Assert.Equal({"R2|Second"}, Rows(file, "SELECT Release, Title FROM TBL_RELEASE"))
         SelectView("Default", "Platform")
         Using New Dialogs(New Action(Of Form)(Sub(dialog)
                               Dim entry = DirectCast(dialog, frmProperties)
@@ -203,6 +208,45 @@ Public Class AdministrationTests
             Invoke(form, "MenuProperties_Click", Nothing, EventArgs.Empty)
         End Using
         Assert.Equal({user, "R1", "Linux", "Default/Bug"}, opened)
+    End Sub
+
+    <Fact>
+    Public Sub ConfirmingAnEntrysOwnNameIsNoDuplicateAndAFailedSaveOnClosingKeepsTheWindow()
+        Dim file As String = NewRepository("INSERT INTO TBL_PHASE VALUES ('Default', 'Design', 1), ('Default', 'Build', 1)")
+        Behind(file)
+        SelectView("Default", "Phase")
+        Choose("Design")
+        Dim edit As New LabelEditEventArgs(Item("Design").Index, "Design")
+        Invoke(form, "ValidateLabel", form.ListView1, edit)
+        Assert.False(edit.CancelEdit)
+        Using New Dialogs(New Action(Of Form)(Sub(dialog)
+                              DirectCast(dialog, frmProperties).Attribute.Text = "Build"
+                              DirectCast(dialog, frmProperties).cmdApply.PerformClick()
+                          End Sub))
+            Invoke(form, "MenuProperties_Click", Nothing, EventArgs.Empty)
+        End Using
+        Using answers As New Dialogs(DialogResult.Yes, DialogResult.OK)
+            form.Close()
+            Assert.StartsWith("CommitChanges: ", answers.Seen(1))
+        End Using
+        Assert.False(form.IsDisposed)
+        Assert.Equal({"Build", "Design"}, Rows(file, "SELECT Phase FROM TBL_PHASE ORDER BY Phase"))
+    End Sub
+
+    <Fact>
+    Public Sub AWorkflowSaveTheDatabaseRefusesKeepsTheStoredStatesAndTheEdits()
+        Dim file As String = NewRepository("INSERT INTO TBL_CHANGE_TYPE VALUES ('Default', 'Bug', 1)", Workflow, "CREATE TRIGGER refuse BEFORE INSERT ON TBL_STATUS BEGIN SELECT RAISE(ABORT, 'refused'); END")
+        Dim editor As frmWorkflow = OpenWorkflow(file)
+        Pick(editor, "Raised")
+        Invoke(editor, "MenuDelete_Click", Nothing, EventArgs.Empty)
+        Using answers As New Dialogs(DialogResult.OK, DialogResult.OK)
+            Invoke(editor, "cmdAccept_Click", Nothing, EventArgs.Empty)
+            Assert.EndsWith("refused", answers.Seen.Last)
+        End Using
+        Assert.True(CBool(Member(editor, "HasChanges")))
+        editor.Dispose()
+        Assert.Equal(3, delclare.DalnonoProjects.standing.TBL_STATUS.Rows.Count)
+        Assert.Equal({"1|Raised", "2|Review", "3|Closed"}, Rows(file, "SELECT Sequence, Status FROM TBL_STATUS ORDER BY Sequence"))
     End Sub
 
     Private Function States(ByVal workflow As frmWorkflow) As String()

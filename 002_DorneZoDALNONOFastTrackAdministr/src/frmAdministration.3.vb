@@ -197,10 +197,9 @@ Partial Public Class frmAdministration
             ListView1.Columns.Add("Role", 150, HorizontalAlignment.Left)
             ListView1.Columns.Add("Email", 150, HorizontalAlignment.Left)
             ListView1.Columns.Add("Status", 150, HorizontalAlignment.Left)
-            ' LIKE is used here instead of =. A project name with no wildcards matches the
-            ' same rows either way, but a * or % in CurrentProject acts as a wildcard in a
-            ' DataTable filter.
-            For Each row As DataRow In DalnonoProjects.standing.TBL_STAFF.Select("project like '" & Replace(CurrentProject, "'", "''") & "'")
+            ' LIKE is used here instead of =. The [, * and % of CurrentProject are bracketed so
+            ' they match themselves, and the same rows match either way.
+            For Each row As DataRow In DalnonoProjects.standing.TBL_STAFF.Select("project like '" & Replace(Replace(Replace(Replace(CurrentProject, "'", "''"), "[", "[[]"), "*", "[*]"), "%", "[%]") & "'")
                 user = row
                 _item = ListView1.Items.Add(user.Id)
                 _item.Tag = user.Id
@@ -328,7 +327,7 @@ Partial Public Class frmAdministration
             ListView1.Clear()
             ListView1.Columns.Add("Component", 150, HorizontalAlignment.Left)
             ListView1.Columns.Add("Status", 150, HorizontalAlignment.Left)
-            For Each row As DataRow In DalnonoProjects.standing.TBL_COMPONENT.Select("project like '" & Replace(CurrentProject, "'", "''") & "'")
+            For Each row As DataRow In DalnonoProjects.standing.TBL_COMPONENT.Select("project like '" & Replace(Replace(Replace(Replace(CurrentProject, "'", "''"), "[", "[[]"), "*", "[*]"), "%", "[%]") & "'")
                 component = row
                 _item = ListView1.Items.Add(component.Component)
                 _item.Tag = component.Component
@@ -520,6 +519,7 @@ Partial Public Class frmAdministration
                 ErrorProvider1.SetError(lblCaption, String.Empty)
             End If
         Catch ex As Exception
+            MessageBox.Show(System.Reflection.MethodBase.GetCurrentMethod().Name & ": " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' The default cursor is restored whether loading finished or threw.
             Cursor.Current = Cursors.Default
@@ -554,7 +554,7 @@ Partial Public Class frmAdministration
     ''' <summary>
     ''' Returns "New &lt;template&gt; n", where n is one more than the highest number already
     ''' used. With "New Phase 1" and "New Phase 3" listed, the result is "New Phase 4". An empty
-    ''' list gives "New Phase 1".
+    ''' list gives "New Phase 1"; a name with no plain number after the template counts as 0.
     ''' </summary>
     Private Function GetName(ByVal ItemNameTemplate As String) As String
         ItemNameTemplate = "New " & ItemNameTemplate
@@ -562,11 +562,11 @@ Partial Public Class frmAdministration
         Dim LastindexName As Integer
         For Each _item As Windows.Forms.ListViewItem In ListView1.Items
             currentname = _item.Text
-            If currentname.IndexOf(ItemNameTemplate) >= 0 Then
-                ' The suffix keeps its leading space, which Convert.ToInt32 accepts. An item
-                ' containing the template with no number after it, such as "New Phase" alone,
-                ' throws FormatException.
-                Dim i As Integer = Convert.ToInt32(currentname.Substring(Len(ItemNameTemplate)))
+            If currentname.StartsWith(ItemNameTemplate) Then
+                ' The suffix keeps its leading space, which TryParse accepts. An item with no
+                ' number after the template, such as "New Phase" alone, leaves i at 0.
+                Dim i As Integer
+                Integer.TryParse(currentname.Substring(Len(ItemNameTemplate)), i)
                 If i > LastindexName Then
                     LastindexName = i
                 End If

@@ -49,7 +49,8 @@ Partial Public Class frmAdministration
        curval = e.Label
      Next
      For Each liS In ListView1.Items
-       If liS.Text = curval Then
+       ' The edited item itself is no duplicate, so confirming its own text passes.
+       If liS.Text = curval And liS.Index <> e.Item Then
          MessageBox.Show("Item name must be unique.  Please modify the item name and try again.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
          ' Cancelling restores the previous text, and BeginEdit reopens the editor so the name
          ' can be corrected.
@@ -159,7 +160,7 @@ Partial Public Class frmAdministration
          Dim oldType As String = folderRow.Type
          Dim oldState As Boolean = CBool(folderRow.Active)
          For Each li In ListView1.Items
-           If li.Text = oldType Then
+           If CType(li.Tag, String) = oldType Then
              ' The flag is written only when the shown status differs from the stored one, so
              ' unchanged rows are left as they are. Text other than "Active" or "Not Active"
              ' leaves the flag alone.
@@ -251,7 +252,7 @@ Partial Public Class frmAdministration
          value = folderRow.Id
          Dim oldState As Boolean = CBool(folderRow.Active)
          For Each li In ListView1.Items
-           If li.Text = value Then
+           If CType(li.Tag, String) = value Then
              ' Name, Role and EMail are copied on every save, whether they changed or not. The
              ' list needs at least five columns, since SubItems(4) holds the status.
              folderRow.Name = li.SubItems(1).Text
@@ -339,7 +340,7 @@ Partial Public Class frmAdministration
          Dim oldRelease As String = folderRow.Release
          Dim oldState As Boolean = CBool(folderRow.Active)
          For Each li In ListView1.Items
-           If li.Text = oldRelease Then
+           If CType(li.Tag, String) = oldRelease Then
              folderRow.Title = li.SubItems(1).Text
              If li.SubItems(2).Text = "Active" And Not oldState Then
                folderRow.Active = True

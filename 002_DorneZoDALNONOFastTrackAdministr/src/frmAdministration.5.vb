@@ -20,11 +20,11 @@ Partial Public Class frmAdministration
                 phase = sd_phase.Phase
                 Dim bChecked As Boolean = sd_phase.Active
                 For Each Item In ListView1.Items
-                    If Item.Text = phase Then
+                    If CType(Item.Tag, String) = phase Then
                         ' The sub-item is compared as literal text. The flag is written only when
                         ' it differs, so unchanged rows stay Unchanged and Update does not send
-                        ' them. Any other text leaves the flag as it is, and the first item with a
-                        ' matching name decides.
+                        ' them. Any other text leaves the flag as it is. The item is matched by its
+                        ' Tag, the name the row was saved under, so a renamed item still finds it.
                         If Item.SubItems(1).Text = "Active" And Not bChecked Then
                             sd_phase.Active = True
                             Exit For
@@ -114,7 +114,7 @@ Partial Public Class frmAdministration
                 platformName = sd_platform.Platform
                 Dim bChecked As Boolean = sd_platform.Active
                 For Each Item In ListView1.Items
-                    If Item.Text = platformName Then
+                    If CType(Item.Tag, String) = platformName Then
                         If Item.SubItems(1).Text = "Active" And Not bChecked Then
                             sd_platform.Active = True
                             Exit For
@@ -197,7 +197,7 @@ Partial Public Class frmAdministration
                 Component = sd_Component.Component
                 Dim bChecked As Boolean = sd_Component.Active
                 For Each Item In ListView1.Items
-                    If Item.Text = Component Then
+                    If CType(Item.Tag, String) = Component Then
                         If Item.SubItems(1).Text = "Active" And Not bChecked Then
                             sd_Component.Active = True
                             Exit For
@@ -279,7 +279,7 @@ Partial Public Class frmAdministration
                 Severity = sd_Severity.Severity
                 Dim bChecked As Boolean = sd_Severity.Active
                 For Each Item In ListView1.Items
-                    If Item.Text = Severity Then
+                    If CType(Item.Tag, String) = Severity Then
                         If Item.SubItems(1).Text = "Active" And Not bChecked Then
                             sd_Severity.Active = True
                             Exit For
@@ -366,7 +366,7 @@ Partial Public Class frmAdministration
                     project = sd_project.Project
                     Dim bChecked As Boolean = sd_project.Active
                     For Each Item In ListView1.Items
-                        If Item.Text = project Then
+                        If CType(Item.Tag, String) = project Then
                             If Item.SubItems(1).Text = "Active" And Not bChecked Then
                                 sd_project.Active = True
                                 Exit For

@@ -90,14 +90,16 @@ Partial Public Class frmAdministration
     End Sub
 
     ''' <summary>
-    ''' Answering No discards unsaved edits, and the prompt offers no way to cancel closing.
-    ''' Window settings are saved either way.
+    ''' Answering No discards unsaved edits. Answering Yes keeps the window open when the save
+    ''' fails. Window settings are saved either way.
     ''' </summary>
     Private Sub frmAdministration_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
         If IsDirty Then
             If MessageBox.Show("Do you wish to save changes before quitting?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 CommitChanges()
+                ' A failed save leaves IsDirty set.
+                e.Cancel = IsDirty
             End If
         End If
         SaveRegistrySettings()
@@ -368,6 +370,7 @@ Partial Public Class frmAdministration
 
             Dim dalnonoConnection As New frmConnection
             dalnonoConnection.ShowDialog()
+            dalnonoConnection.Dispose()
             ' The profile is re-read after the dialog closes, because it may have changed the
             ' stored connection.
             UserProfile.Refresh()
@@ -422,13 +425,13 @@ Partial Public Class frmAdministration
 
     Private Sub MenuExpand_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuExpand.Click
         TreeView1.SuspendLayout()
-        TreeView1.SelectedNode.Expand()
+        If Not TreeView1.SelectedNode Is Nothing Then TreeView1.SelectedNode.Expand()
         TreeView1.ResumeLayout()
     End Sub
 
     Private Sub MenuCollapse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuCollapse.Click
         TreeView1.SuspendLayout()
-        TreeView1.SelectedNode.Collapse()
+        If Not TreeView1.SelectedNode Is Nothing Then TreeView1.SelectedNode.Collapse()
         TreeView1.ResumeLayout()
     End Sub
 
@@ -439,7 +442,7 @@ Partial Public Class frmAdministration
     Private Sub ShowServerProperties()
         Dim ServerDetails As New frmServerProperties
         ServerDetails.ShowDialog()
-        ServerDetails = Nothing
+        ServerDetails.Dispose()
     End Sub
 
     Private Sub Menunew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menunew.Click
@@ -672,7 +675,7 @@ Partial Public Class frmAdministration
 
         Try
             For Each item As ListViewItem In ListView1.SelectedItems
-                If item.Text = "Default" Then
+                If item.Text = "Default" And CurrentView = "Project" Then
                     MessageBox.Show("Default project may not be renamed.  Please select another project and try again.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
                     item.BeginEdit()

@@ -100,9 +100,9 @@ Partial Public Class frmAdministration
         Dim objItem As ListViewItem
         Try
             For Each objItem In ListView1.SelectedItems
-                ' This uses the same "Default" text check as deletion. DoToggle flips each
-                ' other selected item.
-                If objItem.Text = "Default" Then
+                ' This uses the same "Default" text check as deletion, in the project list only.
+                ' DoToggle flips each other selected item.
+                If objItem.Text = "Default" And CurrentView = "Project" Then
                     MessageBox.Show("Default project may not be set to Not Active.  Please select another project and try again.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
                     IsDirty = True

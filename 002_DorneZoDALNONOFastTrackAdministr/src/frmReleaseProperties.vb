@@ -25,10 +25,13 @@ Public Class frmReleaseProperties
         If cmdApply.Enabled Then
             Dim Msg As Integer
             Msg = MessageBox.Show("Do you want to save changes?", Application.ProductName, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
-            ' No and Cancel both fall through and close without saving.
+            ' No falls through and closes without saving; Cancel keeps the dialog open.
             If Msg = MsgBoxResult.Yes Then
                 Saved = True
                 Me.Close()
+                Exit Sub
+            ElseIf Msg = MsgBoxResult.Cancel Then
+                Me.DialogResult = DialogResult.None
                 Exit Sub
             End If
 

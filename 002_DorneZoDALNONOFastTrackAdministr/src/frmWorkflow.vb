@@ -61,6 +61,8 @@ Public Class frmWorkflow
             HasChanges = True
         Catch ex As Exception
             MessageBox.Show("MaintainWorkflow.NewState: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            newprop.Dispose()
         End Try
     End Sub
     ''' <summary>
@@ -103,9 +105,9 @@ Public Class frmWorkflow
         Try
             Dim s() As Data.DataRow
             Dim r As DorneZo.General.StandingData.TBL_STATUSRow
-            ' Quotes are doubled so a name containing ' stays inside the filter literal. With no
-            ' wildcard in the text, LIKE matches the whole value.
-            s = delclare.DalnonoProjects.standing.TBL_STATUS.Select("project like '" & Me.txtProject.Text.Replace("'", "''") & "' and type like '" & Me.txtType.Text.Replace("'", "''") & "'")
+            ' Quotes are doubled so a name containing ' stays inside the filter literal, and [, *
+            ' and % are bracketed so LIKE matches the whole value as written.
+            s = delclare.DalnonoProjects.standing.TBL_STATUS.Select("project like '" & Me.txtProject.Text.Replace("'", "''").Replace("[", "[[]").Replace("*", "[*]").Replace("%", "[%]") & "' and type like '" & Me.txtType.Text.Replace("'", "''").Replace("[", "[[]").Replace("*", "[*]").Replace("%", "[%]") & "'")
             For Each row As Data.DataRow In s
                 r = row
                 lvi = ListView1.Items.Add(Format(r.Sequence, "000"))
@@ -153,6 +155,8 @@ Public Class frmWorkflow
             End With
         Catch ex As Exception
             MessageBox.Show("MaintainWorkflow.EditState: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            newprop.Dispose()
         End Try
     End Sub
     Private Sub MoveUp()
@@ -197,18 +201,25 @@ Public Class frmWorkflow
     End Sub
     ''' <summary>
     ''' Validates and renumbers the list, removes every stored row for this project and type, then
-    ''' inserts the list as new rows. A failed validation leaves the table untouched.
+    ''' inserts the list as new rows. A failed validation leaves the table untouched, and so does
+    ''' a failed commit: both commits run in one transaction.
     ''' </summary>
     Private Sub SaveWorkflow()
         Dim lvi As ListViewItem
         Dim row As Data.DataRow
         Dim ex As Exception
+        Dim cn As Data.Common.DbConnection = delclare.DaWorkflow.InsertCommand.Connection
+        Dim tx As Data.Common.DbTransaction = Nothing
         Try
             'Validate
             If Not validatestates() Then Exit Sub
+            cn.Open()
+            tx = cn.BeginTransaction()
+            delclare.DaWorkflow.DeleteCommand.Transaction = tx
+            delclare.DaWorkflow.InsertCommand.Transaction = tx
             'Wipe Project/Types ready to be re-inserted
             For Each r As DorneZo.General.StandingData.TBL_STATUSRow In _
-            delclare.DalnonoProjects.standing.TBL_STATUS.Select("project like '" & Me.txtProject.Text.Replace("'", "''") & "' and type like '" & Me.txtType.Text.Replace("'", "''") & "'")
+            delclare.DalnonoProjects.standing.TBL_STATUS.Select("project like '" & Me.txtProject.Text.Replace("'", "''").Replace("[", "[[]").Replace("*", "[*]").Replace("%", "[%]") & "' and type like '" & Me.txtType.Text.Replace("'", "''").Replace("[", "[[]").Replace("*", "[*]").Replace("%", "[%]") & "'")
                 r.Delete()
             Next
             Me.CommitChanges()
@@ -226,9 +237,21 @@ Public Class frmWorkflow
                 delclare.DalnonoProjects.standing.TBL_STATUS.Rows.Add(row)
             Next
             Me.CommitChanges()
+            tx.Commit()
             HasChanges = False
         Catch ex
+            If Not tx Is Nothing Then
+                ' The stored rows are kept; the table is read again, since the first commit
+                ' accepted its deletions.
+                tx.Rollback()
+                delclare.DalnonoProjects.standing.TBL_STATUS.Clear()
+                delclare.DaWorkflow.Fill(delclare.DalnonoProjects.standing.TBL_STATUS)
+            End If
             MessageBox.Show("MaintainWorkflow.SaveWorkflow: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            delclare.DaWorkflow.DeleteCommand.Transaction = Nothing
+            delclare.DaWorkflow.InsertCommand.Transaction = Nothing
+            cn.Close()
         End Try
     End Sub
     ''' <summary>
@@ -275,6 +298,8 @@ Public Class frmWorkflow
             End If
         Catch ex As Exception
             MessageBox.Show("MaintainWorkflow.CommitChanges: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ' The save that called this stops here and rolls back.
+            Throw
         End Try
     End Sub
     Private Sub Rejectchanges()
@@ -355,6 +380,7 @@ Public Class frmWorkflow
                         HasChanges = True
                         Me.cmdAccept.Enabled = True
                     End If
+                    p.Dispose()
                 Next
             End If
         Catch ex
@@ -397,7 +423,8 @@ Public Class frmWorkflow
     Private Sub cmdAccept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAccept.Click
         Try
             SaveWorkflow()
-            Me.cmdAccept.Enabled = False
+            ' Stays enabled when the save was refused, since nothing was saved.
+            Me.cmdAccept.Enabled = HasChanges
         Catch ex As Exception
             MessageBox.Show("MaintainWorkflow.Accept: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -411,6 +438,8 @@ Public Class frmWorkflow
                         'Try to save workflow
                         Me.SaveWorkflow()
                     Case Else
+                        ' No: ExitForm does not ask again.
+                        HasChanges = False
                 End Select
             End If
         Catch ex
