@@ -211,14 +211,25 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
-    Public Sub ConfirmingAnEntrysOwnNameIsNoDuplicateAndAFailedSaveOnClosingKeepsTheWindow()
+    Public Sub ConfirmingAnEntrysOwnNameIsNoDuplicate()
+        Behind(NewRepository("INSERT INTO TBL_PHASE VALUES ('Default', 'Design', 1), ('Default', 'Build', 1)"))
+        SelectView("Default", "Phase")
+        Choose("Design")
+        Dim edit As New LabelEditEventArgs(Item("Design").Index, "Design")
+        Using answers As New Dialogs()
+            Invoke(form, "ValidateLabel", form.ListView1, edit)
+            form.Dispose()
+            Assert.Empty(answers.Seen)
+        End Using
+        Assert.False(edit.CancelEdit)
+    End Sub
+
+    <Fact>
+    Public Sub AFailedSaveOnClosingKeepsTheWindowOpen()
         Dim file As String = NewRepository("INSERT INTO TBL_PHASE VALUES ('Default', 'Design', 1), ('Default', 'Build', 1)")
         Behind(file)
         SelectView("Default", "Phase")
         Choose("Design")
-        Dim edit As New LabelEditEventArgs(Item("Design").Index, "Design")
-        Invoke(form, "ValidateLabel", form.ListView1, edit)
-        Assert.False(edit.CancelEdit)
         Using New Dialogs(New Action(Of Form)(Sub(dialog)
                               DirectCast(dialog, frmProperties).Attribute.Text = "Build"
                               DirectCast(dialog, frmProperties).cmdApply.PerformClick()

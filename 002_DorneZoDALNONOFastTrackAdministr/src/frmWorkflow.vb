@@ -6,8 +6,8 @@ Public Class frmWorkflow
     Private IsTypeLoading As Boolean = True
     Public Saved As Boolean = True
     ''' <summary>
-    ''' Set by list edits and cleared by a completed save. ExitForm prompts only when this is set,
-    ''' while Cancel and double-click check cmdAccept.Enabled instead.
+    ''' Set by list edits and cleared by a completed save or by No to Cancel's prompt. ExitForm
+    ''' prompts only when this is set, while Cancel and double-click check cmdAccept.Enabled.
     ''' </summary>
     Private HasChanges As Boolean = False
 
