@@ -22,4 +22,12 @@ Module delclare
     Public DaWorkflow As OleDbDataAdapter
 #End Region
 
+    ''' <summary>
+    ''' A name as written into a LIKE filter: the quote doubled and [, * and % bracketed, so it
+    ''' matches itself alone.
+    ''' </summary>
+    Public Function LikeValue(ByVal name As String) As String
+        Return name.Replace("'", "''").Replace("[", "[[]").Replace("*", "[*]").Replace("%", "[%]")
+    End Function
+
 End Module

@@ -199,7 +199,7 @@ Partial Public Class frmAdministration
             ListView1.Columns.Add("Status", 150, HorizontalAlignment.Left)
             ' LIKE is used here instead of =. The [, * and % of CurrentProject are bracketed so
             ' they match themselves, and the same rows match either way.
-            For Each row As DataRow In DalnonoProjects.standing.TBL_STAFF.Select("project like '" & Replace(Replace(Replace(Replace(CurrentProject, "'", "''"), "[", "[[]"), "*", "[*]"), "%", "[%]") & "'")
+            For Each row As DataRow In DalnonoProjects.standing.TBL_STAFF.Select("project like '" & LikeValue(CurrentProject) & "'")
                 user = row
                 _item = ListView1.Items.Add(user.Id)
                 _item.Tag = user.Id
@@ -327,7 +327,7 @@ Partial Public Class frmAdministration
             ListView1.Clear()
             ListView1.Columns.Add("Component", 150, HorizontalAlignment.Left)
             ListView1.Columns.Add("Status", 150, HorizontalAlignment.Left)
-            For Each row As DataRow In DalnonoProjects.standing.TBL_COMPONENT.Select("project like '" & Replace(Replace(Replace(Replace(CurrentProject, "'", "''"), "[", "[[]"), "*", "[*]"), "%", "[%]") & "'")
+            For Each row As DataRow In DalnonoProjects.standing.TBL_COMPONENT.Select("project like '" & LikeValue(CurrentProject) & "'")
                 component = row
                 _item = ListView1.Items.Add(component.Component)
                 _item.Tag = component.Component

@@ -107,7 +107,7 @@ Public Class frmWorkflow
             Dim r As DorneZo.General.StandingData.TBL_STATUSRow
             ' Quotes are doubled so a name containing ' stays inside the filter literal, and [, *
             ' and % are bracketed so LIKE matches the whole value as written.
-            s = delclare.DalnonoProjects.standing.TBL_STATUS.Select("project like '" & Me.txtProject.Text.Replace("'", "''").Replace("[", "[[]").Replace("*", "[*]").Replace("%", "[%]") & "' and type like '" & Me.txtType.Text.Replace("'", "''").Replace("[", "[[]").Replace("*", "[*]").Replace("%", "[%]") & "'")
+            s = delclare.DalnonoProjects.standing.TBL_STATUS.Select("project like '" & LikeValue(Me.txtProject.Text) & "' and type like '" & LikeValue(Me.txtType.Text) & "'")
             For Each row As Data.DataRow In s
                 r = row
                 lvi = ListView1.Items.Add(Format(r.Sequence, "000"))
@@ -219,7 +219,7 @@ Public Class frmWorkflow
             delclare.DaWorkflow.InsertCommand.Transaction = tx
             'Wipe Project/Types ready to be re-inserted
             For Each r As DorneZo.General.StandingData.TBL_STATUSRow In _
-            delclare.DalnonoProjects.standing.TBL_STATUS.Select("project like '" & Me.txtProject.Text.Replace("'", "''").Replace("[", "[[]").Replace("*", "[*]").Replace("%", "[%]") & "' and type like '" & Me.txtType.Text.Replace("'", "''").Replace("[", "[[]").Replace("*", "[*]").Replace("%", "[%]") & "'")
+            delclare.DalnonoProjects.standing.TBL_STATUS.Select("project like '" & LikeValue(Me.txtProject.Text) & "' and type like '" & LikeValue(Me.txtType.Text) & "'")
                 r.Delete()
             Next
             Me.CommitChanges()

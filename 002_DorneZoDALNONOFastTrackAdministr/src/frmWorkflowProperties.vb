@@ -33,7 +33,7 @@ Public Class frmWorkflowProperties
         Dim st As TBL_STATUSRow
         Try
             With DalnonoProjects.standing.TBL_STATUS
-                For Each st In .Select("project like '" & project.Replace("'", "''").Replace("[", "[[]").Replace("*", "[*]").Replace("%", "[%]") & "' and type like '" & type.Replace("'", "''").Replace("[", "[[]").Replace("*", "[*]").Replace("%", "[%]") & "'")
+                For Each st In .Select("project like '" & LikeValue(project) & "' and type like '" & LikeValue(type) & "'")
                     ' A match on another sequence's status is a duplicate; the row with this
                     ' sequence may keep its own name.
                     If sequence <> st.Sequence And txtState.Text = st.Status Then
@@ -60,7 +60,7 @@ Public Class frmWorkflowProperties
             ' The blank first entry lets the user leave the assignee empty.
             comboAssignee.Items.Add(String.Empty)
             ' Staff from the 'Default' project are offered too; ids already listed are skipped.
-            For Each staff In DalnonoProjects.standing.TBL_STAFF.Select("project like '" & project.Replace("'", "''").Replace("[", "[[]").Replace("*", "[*]").Replace("%", "[%]") & "' or project like 'Default'")
+            For Each staff In DalnonoProjects.standing.TBL_STAFF.Select("project like '" & LikeValue(project) & "' or project like 'Default'")
                 id = staff.Id
                 If comboAssignee.FindStringExact(id) = -1 Then
                     comboAssignee.Items.Add(staff.Id)
