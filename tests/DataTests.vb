@@ -111,6 +111,20 @@ Public Class DataTests
     End Sub
 
     <Fact>
+    Public Sub NamesWithAQuoteFindTheirWorkflowAndStaff()
+        Dim file As String = NewDatabase("INSERT INTO TBL_STAFF VALUES ('O''Neil', 'o''hara', 'O''Hara', 'Administrator', 'oh@example.com', 1)",
+            "INSERT INTO TBL_STATUS VALUES ('O''Neil', 'Bug', 'Raised', 1, '', '')",
+            "INSERT INTO TBL_STATUS VALUES ('O''Neil', 'Bug', 'Won''t Fix', 2, 'o''hara', '')")
+        Using answers As New Dialogs()
+            Dim project As New DALNONOProject("O'Neil", Connection(file), "o'hara")
+            Dim state As New DALNONOProject.c_state With {.project = "O'Neil", .type = "Bug", .currentstate = "Won't Fix"}
+            project.GetStatus(state)
+            Assert.Equal({"Administrator", "o'hara", "Raised", "oh@example.com"}, {project.UserRole, project.Administrator, state.previousstate, state.assigneemail})
+            Assert.Empty(answers.Seen)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ProjectFallsBackToDefaultAndToRaisedWithoutAWorkflow()
         Dim project As New DALNONOProject("Zeus", Connection(NewDatabase(Standing)), "boss")
         Assert.Equal("Administrator", project.UserRole)

@@ -62,6 +62,13 @@ Public Class DALNONOProject
         End Try
     End Sub
     ''' <summary>
+    ''' A name as written between the quotes of a Select filter: its quote doubled, so a name
+    ''' such as O'Neil is matched as written.
+    ''' </summary>
+    Private Shared Function Quoted(ByVal name As String) As String
+        Return Replace(name, "'", "''")
+    End Function
+    ''' <summary>
     ''' The first state is the Sequence 1 row for the type; with several matching rows the last one
     ''' wins. Administrator is set by GetRoles; before GetRoles runs it is empty and the request
     ''' goes to currentuser.
@@ -71,14 +78,14 @@ Public Class DALNONOProject
         Dim atRow As StandingData.TBL_STATUSRow
         Dim staffRow As StandingData.TBL_STAFFRow
         Try
-            For Each atRow In standing.TBL_STATUS.Select("Project = '" & project & "' and Type = '" & type & "' and Sequence = 1")
+            For Each atRow In standing.TBL_STATUS.Select("Project = '" & Quoted(project) & "' and Type = '" & Quoted(type) & "' and Sequence = 1")
                 initialstate = atRow.Status
                 autoprompt = atRow.Prompt
             Next
             ' In VB, Nothing compares equal to String.Empty, so a caller passing Nothing still
             ' gets the Default fallback.
             If initialstate = String.Empty Then
-                For Each atRow In standing.TBL_STATUS.Select("Project = 'Default' and Type = '" & type & "' and Sequence = 1")
+                For Each atRow In standing.TBL_STATUS.Select("Project = 'Default' and Type = '" & Quoted(type) & "' and Sequence = 1")
                     initialstate = atRow.Status
                     autoprompt = atRow.Prompt
                 Next
@@ -95,7 +102,7 @@ Public Class DALNONOProject
             End If
             ' email keeps the caller's value when the assignee has no staff row with a non-empty
             ' e-mail.
-            For Each staffRow In standing.TBL_STAFF.Select("ID = '" & assignee & "' and email <> ''")
+            For Each staffRow In standing.TBL_STAFF.Select("ID = '" & Quoted(assignee) & "' and email <> ''")
                 email = staffRow.EMail
             Next
         Catch ex As Exception
@@ -119,14 +126,14 @@ Public Class DALNONOProject
         Dim atRow As StandingData.TBL_STATUSRow
         Dim previoussequence As Integer
         Try
-            For Each atRow In standing.TBL_STATUS.Select("Project = '" & projectname & "' and Type = '" & type & "' and Status = '" & currentstate & "'")
+            For Each atRow In standing.TBL_STATUS.Select("Project = '" & Quoted(projectname) & "' and Type = '" & Quoted(type) & "' and Status = '" & Quoted(currentstate) & "'")
                 i = atRow.Sequence
                 Exit For
             Next
             ' For example, a current state at Sequence 3 looks for Sequence 2. A state absent from
             ' this project leaves i at 0 and looks for Sequence -1.
             previoussequence = i - 1
-            For Each atRow In standing.TBL_STATUS.Select("Project = '" & projectname & "' and type = '" & type & "' and sequence = '" & previoussequence.ToString & "'")
+            For Each atRow In standing.TBL_STATUS.Select("Project = '" & Quoted(projectname) & "' and type = '" & Quoted(type) & "' and sequence = '" & previoussequence.ToString & "'")
                 previousstate = atRow.Status
                 Exit For
             Next
@@ -240,7 +247,7 @@ Public Class DALNONOProject
             Else
                 project = CurrentState.project
                 foundworkflow = False
-                For Each atRow In standing.TBL_STATUS.Select("Project = '" & project & "' and Type = '" & CurrentState.type & "' and Status = '" & CurrentState.currentstate & "'")
+                For Each atRow In standing.TBL_STATUS.Select("Project = '" & Quoted(project) & "' and Type = '" & Quoted(CurrentState.type) & "' and Status = '" & Quoted(CurrentState.currentstate) & "'")
                     CurrentState.autoassignee = atRow.Assignee
                     CurrentState.autoprompt = atRow.Prompt
                     i = atRow.Sequence
@@ -250,7 +257,7 @@ Public Class DALNONOProject
                 ' same workflow the state was found in.
                 If Not foundworkflow Then
                     project = "Default"
-                    For Each atRow In standing.TBL_STATUS.Select("Project = '" & project & "' and Type = '" & CurrentState.type & "' and Status = '" & CurrentState.currentstate & "'")
+                    For Each atRow In standing.TBL_STATUS.Select("Project = '" & Quoted(project) & "' and Type = '" & Quoted(CurrentState.type) & "' and Status = '" & Quoted(CurrentState.currentstate) & "'")
                         CurrentState.autoassignee = atRow.Assignee
                         CurrentState.autoprompt = atRow.Prompt
                         i = atRow.Sequence
@@ -261,7 +268,7 @@ Public Class DALNONOProject
                     ' The first state (Sequence 1) is its own previous state.
                     If i > 1 Then
                         CurrentState.previousstate = String.Empty
-                        For Each atRow In standing.TBL_STATUS.Select("Project = '" & project & "' and Type = '" & CurrentState.type & "' and Sequence = " & (i - 1).ToString)
+                        For Each atRow In standing.TBL_STATUS.Select("Project = '" & Quoted(project) & "' and Type = '" & Quoted(CurrentState.type) & "' and Sequence = " & (i - 1).ToString)
                             CurrentState.previousstate = atRow.Status
                         Next
                     Else
@@ -269,7 +276,7 @@ Public Class DALNONOProject
                     End If
                     CurrentState.nextstate = String.Empty
                     ' nextstate stays empty when the current state is the last in the sequence.
-                    For Each atRow In standing.TBL_STATUS.Select("Project = '" & project & "' and Type = '" & CurrentState.type & "' and Sequence = " & (i + 1).ToString)
+                    For Each atRow In standing.TBL_STATUS.Select("Project = '" & Quoted(project) & "' and Type = '" & Quoted(CurrentState.type) & "' and Sequence = " & (i + 1).ToString)
                         CurrentState.nextstate = atRow.Status
                     Next
                 Else
@@ -283,7 +290,7 @@ Public Class DALNONOProject
                 End If
                 If Not CurrentState.autoassignee = String.Empty Then
                     Dim staffRow As StandingData.TBL_STAFFRow
-                    For Each staffRow In standing.TBL_STAFF.Select("ID = '" & CurrentState.autoassignee & "' and email <> ''")
+                    For Each staffRow In standing.TBL_STAFF.Select("ID = '" & Quoted(CurrentState.autoassignee) & "' and email <> ''")
                         CurrentState.assigneemail = staffRow.EMail
                         Exit For
                     Next
@@ -319,12 +326,12 @@ Public Class DALNONOProject
             _Administrator = String.Empty
             _UserRole = String.Empty
             _UserEmail = String.Empty
-            For Each atRow In standing.TBL_STAFF.Select("Project = '" & project & "' and ID = '" & username & "'")
+            For Each atRow In standing.TBL_STAFF.Select("Project = '" & Quoted(project) & "' and ID = '" & Quoted(username) & "'")
                 _UserRole = atRow.Role
                 _UserEmail = atRow.EMail
             Next
             If _UserRole.Trim = String.Empty Then
-                For Each atRow In standing.TBL_STAFF.Select("Project = 'Default' and ID = '" & username & "'")
+                For Each atRow In standing.TBL_STAFF.Select("Project = 'Default' and ID = '" & Quoted(username) & "'")
                     _UserRole = atRow.Role
                     _UserEmail = atRow.EMail
                     Exit For
@@ -332,7 +339,7 @@ Public Class DALNONOProject
             End If
             If _UserEmail.Trim = String.Empty Then
                 ' The e-mail may come from this user's row in any project.
-                For Each atRow In standing.TBL_STAFF.Select("ID = '" & username & "'")
+                For Each atRow In standing.TBL_STAFF.Select("ID = '" & Quoted(username) & "'")
                     If Not atRow.EMail.Trim = String.Empty Then
                         _UserEmail = atRow.EMail
                         Exit For
@@ -342,7 +349,7 @@ Public Class DALNONOProject
             If _UserRole.Trim = String.Empty Then _UserRole = "User"
             ' The first Administrator row for the project is used, then the first one in
             ' 'Default'.
-            For Each atRow In standing.TBL_STAFF.Select("Project = '" & project & "' and Role = 'Administrator'")
+            For Each atRow In standing.TBL_STAFF.Select("Project = '" & Quoted(project) & "' and Role = 'Administrator'")
                 _Administrator = atRow.Id
                 Exit For
             Next
@@ -465,7 +472,7 @@ Public Class DALNONOProject
     Public Function GetEmail(ByVal username As String, ByVal project As String) As String
         Dim atRow As StandingData.TBL_STAFFRow
         Try
-            For Each atRow In standing.TBL_STAFF.Select("ID = '" & username & "' and email <> ''")
+            For Each atRow In standing.TBL_STAFF.Select("ID = '" & Quoted(username) & "' and email <> ''")
                 GetEmail = atRow.EMail
                 Exit Function
             Next
