@@ -129,8 +129,10 @@ Public Class frmNewRequest
             ' request is stored the attachment list is emptied, so the next request starts with
             ' no files; after a failed save the files stay for another try.
             If Not DalnonoConn.State = ConnectionState.Closed Then DalnonoConn.Close()
-            If Not AttachmentForm Is Nothing And RequestNumber <> 0 Then AttachmentForm.ListView1.Items.Clear()
-            If RequestNumber <> 0 Then Attachment = 0
+            If RequestNumber <> 0 Then
+                If Not AttachmentForm Is Nothing Then AttachmentForm.ListView1.Items.Clear()
+                Attachment = 0
+            End If
             Cursor.Current = Cursors.Default
         End Try
     End Sub
