@@ -196,7 +196,7 @@ Public Class DALNONOProject
     ''' callers must pass an empty string, not Nothing, in previousstate. When neither lookup
     ''' matches, the caller's value is returned unchanged.
     ''' </summary>
-    Sub GetPreviousSate(ByRef type As String, ByRef currentstate As String, ByRef previousstate As String)
+    Sub GetPreviousState(ByRef type As String, ByRef currentstate As String, ByRef previousstate As String)
         Try
             GetPrevious(type, currentstate, previousstate, _ProjectName)
             If previousstate.Trim = String.Empty Then

@@ -418,10 +418,9 @@ Public Class MaintainRequest
             ' The status before the hold is kept so "-Hold" can be appended to it. UnholdRequest
             ' later cuts exactly that suffix off to restore it.
             Dim status As String = request.Status
-            ' PromptUser returns True when the dialog was confirmed, so cancel = True means go
-            ' ahead. A cancelled dialog leaves the request untouched.
-            Dim cancel As Boolean = PromptUser("Please explain why this request is being put on hold.", username, String.Empty, comment, False)
-            If cancel = True Then
+            ' A cancelled dialog leaves the request untouched.
+            Dim confirmed As Boolean = PromptUser("Please explain why this request is being put on hold.", username, String.Empty, comment, False)
+            If confirmed Then
                 'build comments for description
                 BuildComments(comment, "Hold Request", status, username)
 
@@ -446,8 +445,8 @@ Public Class MaintainRequest
             ' The status before rejection is kept so "-Rejected" can be appended. UnrejectRequest
             ' cuts exactly that suffix off again.
             Dim status As String = request.Status
-            Dim cancel As Boolean = PromptUser("Please explain why this request is being rejected.", username, Administrator, comment, False)
-            If cancel = True Then
+            Dim confirmed As Boolean = PromptUser("Please explain why this request is being rejected.", username, Administrator, comment, False)
+            If confirmed Then
                 'build comments for description
                 BuildComments(comment, "Reject Request", status, username)
 
@@ -500,8 +499,8 @@ Public Class MaintainRequest
             ' makes Left throw ArgumentException before the prompt appears.
             Dim previousstate As String = Left(state, Len(state) - Len("-Rejected"))
 
-            Dim cancel As Boolean = PromptUser("Please explain why this request is being unrejected.", username, String.Empty, comment, False)
-            If cancel = True Then
+            Dim confirmed As Boolean = PromptUser("Please explain why this request is being unrejected.", username, String.Empty, comment, False)
+            If confirmed Then
                 'build comments for description
                 BuildComments(comment, "Unreject Request", state, username)
 
@@ -543,8 +542,8 @@ Public Class MaintainRequest
             ' before the prompt appears.
             Dim previousstate As String = Left(state, Len(state) - Len("-Hold"))
 
-            Dim cancel As Boolean = PromptUser("Please explain why this request is being unheld.", username, String.Empty, comment, False)
-            If cancel = True Then
+            Dim confirmed As Boolean = PromptUser("Please explain why this request is being unheld.", username, String.Empty, comment, False)
+            If confirmed Then
                 'build comments for description
                 BuildComments(comment, "Unhold Request", state, username)
 
@@ -606,7 +605,7 @@ Public Class MaintainRequest
         note = Nothing
         Return result
     End Function
-    Public Sub ProgressRequest(ByVal id As Integer, ByVal assignee As String, ByVal currenstatus As String, ByVal nextstatus As String, ByVal nextassignee As String, ByVal assigneemail As String, ByVal comment As String)
+    Public Sub ProgressRequest(ByVal id As Integer, ByVal assignee As String, ByVal currentstatus As String, ByVal nextstatus As String, ByVal nextassignee As String, ByVal assigneemail As String, ByVal comment As String)
         Try
             Dim request As RequestData.TBL_CHANGERow
             request = Requests.TBL_CHANGE.FindByID(id)

@@ -20,7 +20,7 @@ Public Class frmConnection
         Call UserProfile.RegistryRead(Database, "DALNONO", "Database", "dalnono")
         Call UserProfile.RegistryRead(Server, "DALNONO", "Server", "Access")
         Call UserProfile.RegistryRead(Provider, "DALNONO", "Provider", "Microsoft.Jet.OLEDB.4.0")
-        UpdateStatuBar()
+        UpdateStatusBar()
         gsconnection = UserProfile.BuildConnection(Provider, Server, Database)
         Cursor.Current = Cursors.Default
     End Sub
@@ -222,7 +222,7 @@ Public Class frmConnection
 
 #End Region
 
-    Private Sub frmMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub frmConnection_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         'write window position to registry
         UserProfile.RegistryWrite(Me.Top, "DALNONO Connection Manager", "Top")
         UserProfile.RegistryWrite(Me.Left, "DALNONO Connection Manager", "Left")
@@ -321,7 +321,7 @@ Public Class frmConnection
             Server = "Access"
             Database = ctlfilename
             Provider = "Microsoft.Jet.OLEDB.4.0"
-            UpdateStatuBar(Server, Database)
+            UpdateStatusBar(Server, Database)
             Verifying(Provider)
         End If
 
@@ -343,12 +343,12 @@ Public Class frmConnection
         dlglogin = Nothing
         ' Both names are required.
         If Not Database.Trim = String.Empty And Not Server.Trim = String.Empty Then
-            UpdateStatuBar(Server, Database)
+            UpdateStatusBar(Server, Database)
             Verifying(Provider)
         End If
     End Sub
 
-    Private Sub UpdateStatuBar(ByVal server As String, ByVal database As String)
+    Private Sub UpdateStatusBar(ByVal server As String, ByVal database As String)
         If server = "Access" Then
             Dim ctlfile As New IO.FileInfo(database)
             ' Only the file name is shown, so a long path does not fill the status bar.
@@ -358,7 +358,7 @@ Public Class frmConnection
             stbConnection.Text = server & ":" & database
         End If
     End Sub
-    Private Sub UpdateStatuBar()
+    Private Sub UpdateStatusBar()
         ' A saved connection containing "Jet" is shown as server plus file name only.
         If UserProfile.Connection.IndexOf("Jet") >= 0 Then
             Dim ctlfile2 As New IO.FileInfo(UserProfile.Database)
@@ -369,7 +369,7 @@ Public Class frmConnection
         End If
     End Sub
 
-    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmConnection_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim oldLGID As System.Windows.Forms.InputLanguage = System.Windows.Forms.InputLanguage.DefaultInputLanguage
         Dim newCulture As New System.Globalization.CultureInfo(oldLGID.Culture.Name)

@@ -35,7 +35,7 @@ Public Class frmNotes
         cancel = True
     End Sub
 
-    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAccept.Click
+    Private Sub cmdAccept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAccept.Click
         comment = String.Empty
         If (txtNote.Text.Trim() <> String.Empty) Then
             comment = txtNote.Text & vbCrLf
