@@ -74,7 +74,6 @@ Public Class DALNONOProject
     ''' goes to currentuser.
     ''' </summary>
     Private Sub GetInitial(ByRef type As String, ByRef initialstate As String, ByRef assignee As String, ByRef email As String, ByRef autoprompt As String, ByRef project As String, ByVal currentuser As String)
-        Dim i As Integer = 0
         Dim atRow As StandingData.TBL_STATUSRow
         Dim staffRow As StandingData.TBL_STAFFRow
         Try

@@ -156,8 +156,7 @@ Public Class MaintainRequest
 
             ' Bound to the Original version of ID, so the WHERE clause finds the row as it was
             ' loaded. It must stay last to line up with the final ? in the statement.
-            Dim param As Data.OleDb.OleDbParameter = New Data.OleDb.OleDbParameter("@Original_ID", Data.OleDb.OleDbType.Integer, 4, Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "ID", Data.DataRowVersion.Original, Nothing)
-            UpdateCommand.Parameters.Add(param)
+            UpdateCommand.Parameters.Add(New Data.OleDb.OleDbParameter("@Original_ID", Data.OleDb.OleDbType.Integer, 4, Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "ID", Data.DataRowVersion.Original, Nothing))
         Catch e As Exception
             Throw New Exception("BuildUpdateCommand : " & e.Message)
         End Try

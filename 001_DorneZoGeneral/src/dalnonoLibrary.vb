@@ -36,14 +36,10 @@ Public Class dalnonoLibrary
             Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(myLangInput.Culture.Name)
 
 
-#Region "Load resource file at startup"
             Dim ResourceFile As String = Application.StartupPath & "\Resources"
             ' Reads "dalnono" resource files from the Resources folder under the executable's
             ' folder. No assembly-embedded resources are used.
             ResTxt = Resources.ResourceManager.CreateFileBasedResourceManager("dalnono", ResourceFile, Nothing)
-
-            Return
-#End Region
 
         Catch ex As Exception
             MessageBox.Show(MethodInfo.GetCurrentMethod.Name & ": " & ex.Message,

@@ -84,8 +84,8 @@ Public Class frmConnection
     ''' <summary>
     ''' Runs the checks in the order of the checkboxes on the form and ticks each one as it passes.
     ''' The first failure stops the rest, and earlier ticks stay set to show how far it got. The
-    ''' parameter hides the Provider field, so the connection and the registry value at 375 use
-    ''' whatever the caller passed.
+    ''' parameter hides the Provider field, so the connection and the Provider value written to the
+    ''' registry use whatever the caller passed.
     ''' </summary>
     Private Sub Verifying(ByRef Provider As String)
 
@@ -130,14 +130,14 @@ Public Class frmConnection
             With sqldr
                 ' With several rows, the last one read wins.
                 Do While .Read
-                    strVerify = CType(.GetString(0), String)
+                    strVerify = .GetString(0)
                 Loop
                 .Close()
             End With
 
             'Verify DB Version
             version = Application.ProductVersion.Split(Convert.ToChar("."))
-            If version(0) = CType(strVerify, String) Then
+            If version(0) = strVerify Then
                 chk2.Checked = True
                 Me.Refresh()
             Else
@@ -159,7 +159,7 @@ Public Class frmConnection
                     ' With several 'Attachment' rows, the last one wins. With no row the fixed
                     ' fallback path is used; if reading fails, it is used and the user is warned.
                     Do While .Read
-                        attachment = CType(.GetString(0), String)
+                        attachment = .GetString(0)
                     Loop
                 End With
             Catch
