@@ -25,14 +25,14 @@ Module GeneralFunctions
 
             If rToolShortCut.Exists Then
                 If rToolShortCut.Extension = ".ftr" Then
-                    Using txtRegIn As System.IO.StreamReader = rToolShortCut.OpenText
-                        sServer = txtRegIn.ReadLine  'read server name from shortcut abd store it in the profile
+                    Using shortcutReader As System.IO.StreamReader = rToolShortCut.OpenText
+                        sServer = shortcutReader.ReadLine  'read server name from shortcut abd store it in the profile
                         UserProfile.Server = sServer
-                        sDatabase = txtRegIn.ReadLine  'read database name from shortcut abd store it in the profile
+                        sDatabase = shortcutReader.ReadLine  'read database name from shortcut abd store it in the profile
                         UserProfile.Database = sDatabase
                         ' Server and database are already stored here; a non-numeric third line throws
                         ' to the caller.
-                        iWkflow = Convert.ToInt32(txtRegIn.ReadLine)  'read workflow from shortcut abd store it in the profile
+                        iWkflow = Convert.ToInt32(shortcutReader.ReadLine)  'read workflow from shortcut abd store it in the profile
                         iArg = iWkflow
                         Exit Try
                     End Using

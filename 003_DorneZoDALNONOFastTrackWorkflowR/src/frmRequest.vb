@@ -14,7 +14,7 @@ Public Class frmRequest
     ''' <summary>
     ''' True when the current state has no auto-assignee. Set on every load and refresh.
     ''' </summary>
-    Private WillAutoAssign As Boolean = False
+    Private NoAutoAssignee As Boolean = False
     ''' <summary>
     ''' Set for closed requests, for requests assigned to someone else, and by EnableAll(False). The
     ''' description prompt is skipped while it is True.
@@ -845,18 +845,18 @@ Public Class frmRequest
     ''' False.
     ''' </summary>
     Private Function RefreshForm(ByVal ID As Integer) As Boolean
-        Dim currntAssignee As String = String.Empty
+        Dim currentAssignee As String = String.Empty
         Dim Initiator As String = String.Empty
         Dim RaisedDate As Date
         Dim project As String = String.Empty
 
         DalnonoRequests.LoadRequests(ID)
-        Call PopulateForm(StateStruct, Initiator, RaisedDate, currntAssignee)
+        Call PopulateForm(StateStruct, Initiator, RaisedDate, currentAssignee)
         DALNONOProj.ProjectName = ComboProject.Text
         LockControls(False)
         ' Validation errors are shown only to the assignee of an open request. Everyone else gets
         ' the error icons cleared.
-        If StateStruct.currentstate <> "Closed" And currntAssignee = Environment.UserName Then
+        If StateStruct.currentstate <> "Closed" And currentAssignee = Environment.UserName Then
             Call ValidateForm()
         Else
             Call UnsetErrorProvider()
@@ -864,14 +864,14 @@ Public Class frmRequest
         ' Must follow PopulateForm, because it is given the freshly loaded current state.
         ' UpdateStatusBar is called after it so the bar shows the result.
         DALNONOProj.GetStatus(StateStruct)
-        Call UpdateStatusBar(StateStruct, Initiator, RaisedDate, currntAssignee)
+        Call UpdateStatusBar(StateStruct, Initiator, RaisedDate, currentAssignee)
         If StateStruct.autoassignee.Trim <> String.Empty Then
-            WillAutoAssign = False
+            NoAutoAssignee = False
         Else
-            WillAutoAssign = True
+            NoAutoAssignee = True
         End If
         ' Runs last so its enable and read-only settings win over anything set during loading.
-        EnableForm(StateStruct.currentstate, currntAssignee)
+        EnableForm(StateStruct.currentstate, currentAssignee)
         LoadAttachments()
         ' Nothing is pending right after a load, so Accept starts disabled.
         cmdAccept.Enabled = False
@@ -881,7 +881,7 @@ Public Class frmRequest
     ''' Loads a request by ID. Returns False and shows a message when no row exists.
     ''' </summary>
     Private Function BuildForm(ByVal ID As Integer) As Boolean
-        Dim currntAssignee As String = String.Empty
+        Dim currentAssignee As String = String.Empty
         Dim Initiator As String = String.Empty
         Dim RaisedDate As Date
         Dim project As String = String.Empty
@@ -903,10 +903,10 @@ Public Class frmRequest
 
         txtID.Text = ID.ToString
         CurrentID = ID
-        Call PopulateForm(StateStruct, Initiator, RaisedDate, currntAssignee)
+        Call PopulateForm(StateStruct, Initiator, RaisedDate, currentAssignee)
         ' The first status bar update runs before GetStatus. It is repeated below so next state,
         ' auto-assign and auto-prompt appear.
-        Call UpdateStatusBar(StateStruct, Initiator, RaisedDate, currntAssignee)
+        Call UpdateStatusBar(StateStruct, Initiator, RaisedDate, currentAssignee)
 
         If DALNONOProj Is Nothing Then
             DALNONOProj = New DorneZo.General.DALNONOProject(ComboProject.Text, UserProfile.Connection, Environment.UserName)
@@ -924,19 +924,19 @@ Public Class frmRequest
             LoadCombo()
             LockControls(False)
         End If
-        If StateStruct.currentstate <> "Closed" And currntAssignee = Environment.UserName Then
+        If StateStruct.currentstate <> "Closed" And currentAssignee = Environment.UserName Then
             Call ValidateForm()
         Else
             Call UnsetErrorProvider()
         End If
         DALNONOProj.GetStatus(StateStruct)
-        Call UpdateStatusBar(StateStruct, Initiator, RaisedDate, currntAssignee)
+        Call UpdateStatusBar(StateStruct, Initiator, RaisedDate, currentAssignee)
         If StateStruct.autoassignee.Trim <> String.Empty Then
-            WillAutoAssign = False
+            NoAutoAssignee = False
         Else
-            WillAutoAssign = True
+            NoAutoAssignee = True
         End If
-        EnableForm(StateStruct.currentstate, currntAssignee)
+        EnableForm(StateStruct.currentstate, currentAssignee)
         LoadAttachments()
         cmdAccept.Enabled = False
         ScrollDown()
@@ -954,7 +954,7 @@ Public Class frmRequest
     ''' The closed check comes first, then the assignee check. Either one makes the request
     ''' read-only for this user.
     ''' </summary>
-    Private Sub EnableForm(ByVal CurrentState As String, ByVal CurrnetAssignee As String)
+    Private Sub EnableForm(ByVal CurrentState As String, ByVal CurrentAssignee As String)
         If StateStruct.currentstate = "Closed" Then
             ReadOnlyRequest = True
             EnableAll(False)
@@ -971,7 +971,7 @@ Public Class frmRequest
             txtDescription.Enabled = True
             Exit Sub
         End If
-        If Environment.UserName <> CurrnetAssignee Then
+        If Environment.UserName <> CurrentAssignee Then
             ReadOnlyRequest = True
             EnableAll(False)
             stbAutoPrompt.Text = String.Empty
