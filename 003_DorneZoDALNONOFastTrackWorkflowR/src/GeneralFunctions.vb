@@ -6,8 +6,6 @@ Module GeneralFunctions
 
         Dim iWkflow As Integer = 1
         Dim iArg As Integer
-        Dim sServer As String = String.Empty
-        Dim sDatabase As String = String.Empty
 
         ' -1 is returned when the argument is neither an integer nor an existing .ftr shortcut.
         iArg = -1
@@ -26,10 +24,8 @@ Module GeneralFunctions
             If rToolShortCut.Exists Then
                 If rToolShortCut.Extension = ".ftr" Then
                     Using shortcutReader As System.IO.StreamReader = rToolShortCut.OpenText
-                        sServer = shortcutReader.ReadLine  'read server name from shortcut abd store it in the profile
-                        UserProfile.Server = sServer
-                        sDatabase = shortcutReader.ReadLine  'read database name from shortcut abd store it in the profile
-                        UserProfile.Database = sDatabase
+                        UserProfile.Server = shortcutReader.ReadLine  'read server name from shortcut abd store it in the profile
+                        UserProfile.Database = shortcutReader.ReadLine  'read database name from shortcut abd store it in the profile
                         ' Server and database are already stored here; a non-numeric third line throws
                         ' to the caller.
                         iWkflow = Convert.ToInt32(shortcutReader.ReadLine)  'read workflow from shortcut abd store it in the profile

@@ -831,8 +831,7 @@ Public Class frmRequest
                 If stbId.Text.IndexOf("ID") >= 0 Then
                     txtID.Text = String.Empty
                 Else
-                    Dim id As Integer = RequestID
-                    txtID.Text = id.ToString
+                    txtID.Text = RequestID.ToString
                 End If
             End If
         End If
@@ -945,9 +944,7 @@ Public Class frmRequest
     ''' Putting the caret at the end and scrolling to it shows the latest appended entries.
     ''' </summary>
     Private Sub ScrollDown()
-        Dim length As Integer = 0
-        length = txtDescription.TextLength
-        txtDescription.Select(length, 1)
+        txtDescription.Select(txtDescription.TextLength, 1)
         txtDescription.ScrollToCaret()
     End Sub
     ''' <summary>
