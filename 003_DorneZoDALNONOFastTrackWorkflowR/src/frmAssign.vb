@@ -55,11 +55,11 @@ Public Class frmAssign
         Dim ex As Exception
         Try
             ' Lines end with CR LF. The user's free text comes last with no trailing break.
-            comment = "Action:  Request Assignement" & Chr(13) & Chr(10)
-            comment = comment & "Date: " & Now.ToString & Chr(13) & Chr(10)
+            comment = "Action:  Request Assignement" & vbCrLf
+            comment = comment & "Date: " & Now.ToString & vbCrLf
             ' This is the Windows logon name of whoever runs the dialog.
-            comment = comment & "Current Assignee: " & Environment.UserName & Chr(13) & Chr(10)
-            comment = comment & "New Assignee: " & Me.ComboAssignee.Text & Chr(13) & Chr(10)
+            comment = comment & "Current Assignee: " & Environment.UserName & vbCrLf
+            comment = comment & "New Assignee: " & Me.ComboAssignee.Text & vbCrLf
             comment = comment & Me.TextComment.Text
             cancel = False
         Catch ex
