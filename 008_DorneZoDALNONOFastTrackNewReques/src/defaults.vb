@@ -61,7 +61,7 @@ Module defaults
     Public Sub SaveDefaults(ByVal project As String, ByVal component As String, ByVal phase As String, ByVal platform As String, ByVal type As String, ByVal severity As String)
         Dim defaultsPath = System.Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
         Dim directory As DirectoryInfo
-        Dim dirInfo As FileInfo
+        Dim fInfo As FileInfo
         Dim defaults As String = String.Empty
         Dim formatter As BinaryFormatter
         Dim fStream As FileStream
@@ -85,10 +85,10 @@ Module defaults
             NewRequest.type = type
             NewRequest.severity = severity
 
-            dirInfo = New FileInfo(defaults)
+            fInfo = New FileInfo(defaults)
 
             ' Truncate needs an existing file, so a missing one is made with Create instead.
-            If dirInfo.Exists = True Then
+            If fInfo.Exists = True Then
                 fStream = New FileStream(defaults, FileMode.Truncate)
                 formatter = New BinaryFormatter()
                 formatter.Serialize(fStream, NewRequest)

@@ -26,7 +26,7 @@ Public Class frmAttachments
         delclare.DalnonoLib.SelectHelpNameSpace("cms.chm", HlpDALNONO, Application.StartupPath, delclare.IsoName)
     End Sub
 
-    Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         If Me.ListView1.Items.Count > 0 Then
             cancel = False
         Else

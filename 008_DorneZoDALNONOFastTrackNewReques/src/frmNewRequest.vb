@@ -53,33 +53,33 @@ Public Class frmNewRequest
     ''' failure reaches the caller as a new exception carrying only the message.
     ''' </summary>
     Private Sub DoUpdate()
-        Dim AssignTo As String = String.Empty
-        Dim UserEmail As String = String.Empty
-        Dim AssignBy As String = String.Empty
-        Dim mysql As String
+        Dim InitialState As String = String.Empty
+        Dim Assignee As String = String.Empty
+        Dim AssigneeEmail As String = String.Empty
+        Dim fullDescription As String
         Dim RequestNumber As Integer = 0
         Cursor.Current = Cursors.WaitCursor
         Try
-            ' AssignTo, UserEmail and AssignBy start empty and are filled only by get_initial
-            ' for the chosen type.
-            Call DalnonoProj.get_initial(combotype.Text, AssignTo, UserEmail, AssignBy, Environment.UserName, "")
+            ' InitialState, Assignee and AssigneeEmail start empty and are filled only by
+            ' get_initial for the chosen type.
+            Call DalnonoProj.get_initial(combotype.Text, InitialState, Assignee, AssigneeEmail, Environment.UserName, "")
             Try
-                mysql = String.Empty
+                fullDescription = String.Empty
                 ' The description is rebuilt as five header lines, each a localized label and
                 ' a value (two fixed captions, the current time, the user name, then a label
                 ' alone), followed by the user's text. It is written back into the text box so
                 ' that SaveValues and SaveRequests both receive the headed version.
-                mysql = mysql & ResTxt.GetString("0114") & " " & "Create New Request" & vbNewLine
-                mysql = mysql & ResTxt.GetString("0159") & " " & "New Request" & vbNewLine
-                mysql = mysql & ResTxt.GetString("0028") & " " & Now.ToString & vbNewLine
-                mysql = mysql & ResTxt.GetString("0053") & " " & Environment.UserName & vbNewLine
-                mysql = mysql & ResTxt.GetString("0057") & " " & vbNewLine
-                mysql = mysql & requestdescription.Text & vbNewLine
-                requestdescription.Text = mysql
-                Call SaveValues(UserEmail, AssignTo)
+                fullDescription = fullDescription & ResTxt.GetString("0114") & " " & "Create New Request" & vbNewLine
+                fullDescription = fullDescription & ResTxt.GetString("0159") & " " & "New Request" & vbNewLine
+                fullDescription = fullDescription & ResTxt.GetString("0028") & " " & Now.ToString & vbNewLine
+                fullDescription = fullDescription & ResTxt.GetString("0053") & " " & Environment.UserName & vbNewLine
+                fullDescription = fullDescription & ResTxt.GetString("0057") & " " & vbNewLine
+                fullDescription = fullDescription & requestdescription.Text & vbNewLine
+                requestdescription.Text = fullDescription
+                Call SaveValues(Assignee, InitialState)
                 ' RequestNumber keys the attachment copy and the notification below; a failure
                 ' in this block is shown and then rethrown, so neither of them runs.
-                RequestNumber = DalnonoRequests.SaveRequests(ComboProject.Text, combocomponent.Text, UserEmail, combophase.Text, comboseverity.Text, comboplatform.Text, Now, requesttitle.Text, combotype.Text, String.Empty, requestdescription.Text, AssignTo, Attachment, Environment.UserName)
+                RequestNumber = DalnonoRequests.SaveRequests(ComboProject.Text, combocomponent.Text, Assignee, combophase.Text, comboseverity.Text, comboplatform.Text, Now, requesttitle.Text, combotype.Text, String.Empty, requestdescription.Text, InitialState, Attachment, Environment.UserName)
             Catch ex As Exception
                 MessageBox.Show(ex.Source & ex.TargetSite.Name & " " & ex.Message, Application.ProductName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
                 Throw New Exception(ResTxt.GetString("ERR1003") & ControlChars.CrLf & ex.Message)
@@ -111,12 +111,11 @@ Public Class frmNewRequest
                 Finally
                 End Try
             End If
-            ' Mail is sent only when both the assigner from get_initial and the project's user
-            ' e-mail are non-blank; this tests DalnonoProj.UserEmail, not the local UserEmail
-            ' filled by get_initial.
-            If Not AssignBy.Trim = String.Empty And Not DalnonoProj.UserEmail.Trim = String.Empty Then
+            ' Mail is sent only when both the assignee's e-mail from get_initial and the
+            ' project's user e-mail are non-blank.
+            If Not AssigneeEmail.Trim = String.Empty And Not DalnonoProj.UserEmail.Trim = String.Empty Then
                 Try
-                    DalnonoLib.Notify(ComboProject.Text, DalnonoProj.UserEmail, requesttitle.Text, UserProfile.Database, RequestNumber, AssignBy, DalnonoProj.SMTP)
+                    DalnonoLib.Notify(ComboProject.Text, DalnonoProj.UserEmail, requesttitle.Text, UserProfile.Database, RequestNumber, AssigneeEmail, DalnonoProj.SMTP)
                 Catch ex As Exception
                     Throw New Exception(ex.Message)
                 Finally
