@@ -94,11 +94,9 @@ Public Class frmNewRequest
             ' so this test depends on SaveValues having run first.
             If NewRequest.attachment = 1 Then
                 Try
-                    Dim rows As Integer
-                    rows = AttachmentForm.ListView1.Items.Count
                     ' With three list items the array is sized 0 to 2; column 1 of each item
                     ' holds the file passed to CopyAttachment.
-                    ReDim Attachments(rows - 1)
+                    ReDim Attachments(AttachmentForm.ListView1.Items.Count - 1)
                     Dim row As Integer = 0
                     Dim ListItm As ListViewItem
                     For Each ListItm In AttachmentForm.ListView1.Items
