@@ -616,9 +616,9 @@ Public Class frmNewRequest
                 DalnonoLib.RegistryRead(Me.Height, Application.ProductName, "Height", Me.Height)
                 DalnonoLib.RegistryRead(myInt, Application.ProductName, "WindowState", 0)
                 Select Case myInt
-                    Case 0 : Me.WindowState = FormWindowState.Normal
-                    Case 1 : Me.WindowState = FormWindowState.Minimized
-                    Case 2 : Me.WindowState = FormWindowState.Maximized
+                    Case FormWindowState.Normal : Me.WindowState = FormWindowState.Normal
+                    Case FormWindowState.Minimized : Me.WindowState = FormWindowState.Minimized
+                    Case FormWindowState.Maximized : Me.WindowState = FormWindowState.Maximized
                 End Select
             End If
         Catch
