@@ -560,7 +560,7 @@ Public Class frmRequest
         End Try
     End Sub
 
-    Private Sub EnableForm(ByVal CurrentState As String, ByVal CurrnetAssignee As String)
+    Private Sub EnableForm(ByVal CurrentState As String, ByVal CurrentAssignee As String)
         'used when opening the form for the first time.
         Try
             'the request is closed, disable editing the request
@@ -593,7 +593,7 @@ Public Class frmRequest
                 Exit Sub
             End If
             'the request has a left over assignee, disable editing
-            If Not Environment.UserName = CurrnetAssignee Then
+            If Not Environment.UserName = CurrentAssignee Then
                 Call EnableAll(False)
                 ErrorProvider1.SetError(cmdAccept, "You may not modify a request that is not assigned to you.")
                 ErrorProvider1.SetIconAlignment(cmdAccept, ErrorIconAlignment.MiddleLeft)
