@@ -59,7 +59,6 @@ Public Class frmRequest
         Dim info As FileInfo
         Dim attachcount As Integer
         Dim strAttachments As String
-        Dim existing As String
         Try
             attachcount = 0
             attach = String.Empty
@@ -69,10 +68,8 @@ Public Class frmRequest
             If Directory.Exists(attach) Then
                 files = Directory.GetFiles(attach)
                 cmdBrowse.Enabled = True
-                existing = String.Empty
                 For Each tmp In files
-                    existing = tmp
-                    info = New FileInfo(existing)
+                    info = New FileInfo(tmp)
                     ' Each name is added with a leading space, so files a.txt and b.doc give "
                     ' a.txt b.doc".
                     strAttachments = strAttachments & " " & info.Name
@@ -357,7 +354,6 @@ Public Class frmRequest
     ''' closed in every case.
     ''' </summary>
     Private Function GetProject(ByVal id As Integer) As String
-        Dim strProject As String
         Dim holdconn As New OleDbConnection
         Dim holdcmd As New OleDbCommand
         Try
@@ -366,8 +362,7 @@ Public Class frmRequest
             holdcmd.CommandText = "select project from tbl_change where id = " & id.ToString
             holdcmd.CommandType = CommandType.Text
             holdconn.Open()
-            strProject = holdcmd.ExecuteScalar
-            Return strProject
+            Return holdcmd.ExecuteScalar
         Catch ex As Exception
             MessageBox.Show(MethodInfo.GetCurrentMethod.Name & ": " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
@@ -392,17 +387,13 @@ Public Class frmRequest
             'open the file
             Dim fileinfo As FileInfo
             Dim inputfile As StreamReader
-            Dim server As String
-            Dim database As String
             'check extension
             fileinfo = New FileInfo(argument)
             If fileinfo.Extension = ".ftr" Then
                 inputfile = fileinfo.OpenText
                 Using inputfile
-                    server = inputfile.ReadLine
-                    UserProfile.Server = server
-                    database = inputfile.ReadLine
-                    UserProfile.Database = database
+                    UserProfile.Server = inputfile.ReadLine
+                    UserProfile.Database = inputfile.ReadLine
                     ' This runs inside the Catch block, so a non-numeric third line escapes to
                     ' frmRequest_Load. Its handler then disables the form.
                     intRequestID = Convert.ToInt32(inputfile.ReadLine)
@@ -551,9 +542,7 @@ Public Class frmRequest
     ''' </summary>
     Private Sub ScrollDown()
         Try
-            Dim i As Integer
-            i = txtdescription.TextLength
-            txtdescription.Select(i, 1)
+            txtdescription.Select(txtdescription.TextLength, 1)
             txtdescription.ScrollToCaret()
         Catch ex As Exception
             MessageBox.Show(MethodInfo.GetCurrentMethod.Name & ": " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
