@@ -1089,11 +1089,11 @@ Public Class frmRequest
                 DalnonoLib.RegistryRead(state, Application.ProductName, "WindowState", 0)
                 ' Stored values other than 0, 1 and 2 leave the window state as designed.
                 Select Case state
-                    Case 0
+                    Case FormWindowState.Normal
                         Me.WindowState = FormWindowState.Normal
-                    Case 1
+                    Case FormWindowState.Minimized
                         Me.WindowState = FormWindowState.Minimized
-                    Case 2
+                    Case FormWindowState.Maximized
                         Me.WindowState = FormWindowState.Maximized
                 End Select
             End If
