@@ -202,7 +202,7 @@ Public Class frmNewRequest
     ''' Accept is enabled only when both title and description hold non-whitespace text. The
     ''' error marks sit on the labels next to the boxes.
     ''' </summary>
-    Private Sub Field_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles comboseverity.SelectedIndexChanged, combotype.SelectedIndexChanged, comboplatform.SelectedIndexChanged, comboplatform.SelectedIndexChanged, combophase.SelectedIndexChanged, combocomponent.SelectedIndexChanged, requesttitle.TextChanged, requestdescription.TextChanged
+    Private Sub Field_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles comboseverity.SelectedIndexChanged, combotype.SelectedIndexChanged, comboplatform.SelectedIndexChanged, combophase.SelectedIndexChanged, combocomponent.SelectedIndexChanged, requesttitle.TextChanged, requestdescription.TextChanged
         IsDirty = True
 
         If Not requesttitle.Text.Trim = String.Empty Then
