@@ -6,8 +6,6 @@ Module GeneralFunctions
 
         Dim iWkflow As Integer = 1
         Dim iArg As Integer
-        Dim sServer As String = String.Empty
-        Dim sDatabase As String = String.Empty
 
         ' -1 is returned when the argument is neither an integer nor an existing .ftr shortcut.
         iArg = -1
@@ -25,14 +23,12 @@ Module GeneralFunctions
 
             If rToolShortCut.Exists Then
                 If rToolShortCut.Extension = ".ftr" Then
-                    Using txtRegIn As System.IO.StreamReader = rToolShortCut.OpenText
-                        sServer = txtRegIn.ReadLine  'read server name from shortcut abd store it in the profile
-                        UserProfile.Server = sServer
-                        sDatabase = txtRegIn.ReadLine  'read database name from shortcut abd store it in the profile
-                        UserProfile.Database = sDatabase
+                    Using shortcutReader As System.IO.StreamReader = rToolShortCut.OpenText
+                        UserProfile.Server = shortcutReader.ReadLine  'read server name from shortcut abd store it in the profile
+                        UserProfile.Database = shortcutReader.ReadLine  'read database name from shortcut abd store it in the profile
                         ' Server and database are already stored here; a non-numeric third line throws
                         ' to the caller.
-                        iWkflow = Convert.ToInt32(txtRegIn.ReadLine)  'read workflow from shortcut abd store it in the profile
+                        iWkflow = Convert.ToInt32(shortcutReader.ReadLine)  'read workflow from shortcut abd store it in the profile
                         iArg = iWkflow
                         Exit Try
                     End Using

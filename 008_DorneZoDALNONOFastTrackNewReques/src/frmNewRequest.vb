@@ -53,33 +53,33 @@ Public Class frmNewRequest
     ''' failure reaches the caller as a new exception carrying only the message.
     ''' </summary>
     Private Sub DoUpdate()
-        Dim AssignTo As String = String.Empty
-        Dim UserEmail As String = String.Empty
-        Dim AssignBy As String = String.Empty
-        Dim mysql As String
+        Dim InitialState As String = String.Empty
+        Dim Assignee As String = String.Empty
+        Dim AssigneeEmail As String = String.Empty
+        Dim fullDescription As String
         Dim RequestNumber As Integer = 0
         Cursor.Current = Cursors.WaitCursor
         Try
-            ' AssignTo, UserEmail and AssignBy start empty and are filled only by get_initial
-            ' for the chosen type.
-            Call DalnonoProj.get_initial(combotype.Text, AssignTo, UserEmail, AssignBy, Environment.UserName, "")
+            ' InitialState, Assignee and AssigneeEmail start empty and are filled only by
+            ' get_initial for the chosen type.
+            Call DalnonoProj.get_initial(combotype.Text, InitialState, Assignee, AssigneeEmail, Environment.UserName, "")
             Try
-                mysql = String.Empty
+                fullDescription = String.Empty
                 ' The description is rebuilt as five header lines, each a localized label and
                 ' a value (two fixed captions, the current time, the user name, then a label
                 ' alone), followed by the user's text. It is written back into the text box so
                 ' that SaveValues and SaveRequests both receive the headed version.
-                mysql = mysql & ResTxt.GetString("0114") & " " & "Create New Request" & vbNewLine
-                mysql = mysql & ResTxt.GetString("0159") & " " & "New Request" & vbNewLine
-                mysql = mysql & ResTxt.GetString("0028") & " " & Now.ToString & vbNewLine
-                mysql = mysql & ResTxt.GetString("0053") & " " & Environment.UserName & vbNewLine
-                mysql = mysql & ResTxt.GetString("0057") & " " & vbNewLine
-                mysql = mysql & requestdescription.Text & vbNewLine
-                requestdescription.Text = mysql
-                Call SaveValues(UserEmail, AssignTo)
+                fullDescription = fullDescription & ResTxt.GetString("0114") & " " & "Create New Request" & vbNewLine
+                fullDescription = fullDescription & ResTxt.GetString("0159") & " " & "New Request" & vbNewLine
+                fullDescription = fullDescription & ResTxt.GetString("0028") & " " & Now.ToString & vbNewLine
+                fullDescription = fullDescription & ResTxt.GetString("0053") & " " & Environment.UserName & vbNewLine
+                fullDescription = fullDescription & ResTxt.GetString("0057") & " " & vbNewLine
+                fullDescription = fullDescription & requestdescription.Text & vbNewLine
+                requestdescription.Text = fullDescription
+                Call SaveValues(Assignee, InitialState)
                 ' RequestNumber keys the attachment copy and the notification below; a failure
                 ' in this block is shown and then rethrown, so neither of them runs.
-                RequestNumber = DalnonoRequests.SaveRequests(ComboProject.Text, combocomponent.Text, UserEmail, combophase.Text, comboseverity.Text, comboplatform.Text, Now, requesttitle.Text, combotype.Text, String.Empty, requestdescription.Text, AssignTo, Attachment, Environment.UserName)
+                RequestNumber = DalnonoRequests.SaveRequests(ComboProject.Text, combocomponent.Text, Assignee, combophase.Text, comboseverity.Text, comboplatform.Text, Now, requesttitle.Text, combotype.Text, String.Empty, requestdescription.Text, InitialState, Attachment, Environment.UserName)
             Catch ex As Exception
                 MessageBox.Show(ex.Source & ex.TargetSite.Name & " " & ex.Message, Application.ProductName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
                 Throw New Exception(ResTxt.GetString("ERR1003") & ControlChars.CrLf & ex.Message)
@@ -94,11 +94,9 @@ Public Class frmNewRequest
             ' so this test depends on SaveValues having run first.
             If NewRequest.attachment = 1 Then
                 Try
-                    Dim rows As Integer
-                    rows = AttachmentForm.ListView1.Items.Count
                     ' With three list items the array is sized 0 to 2; column 1 of each item
                     ' holds the file passed to CopyAttachment.
-                    ReDim Attachments(rows - 1)
+                    ReDim Attachments(AttachmentForm.ListView1.Items.Count - 1)
                     Dim row As Integer = 0
                     Dim ListItm As ListViewItem
                     For Each ListItm In AttachmentForm.ListView1.Items
@@ -111,12 +109,11 @@ Public Class frmNewRequest
                 Finally
                 End Try
             End If
-            ' Mail is sent only when both the assigner from get_initial and the project's user
-            ' e-mail are non-blank; this tests DalnonoProj.UserEmail, not the local UserEmail
-            ' filled by get_initial.
-            If Not AssignBy.Trim = String.Empty And Not DalnonoProj.UserEmail.Trim = String.Empty Then
+            ' Mail is sent only when both the assignee's e-mail from get_initial and the
+            ' project's user e-mail are non-blank.
+            If Not AssigneeEmail.Trim = String.Empty And Not DalnonoProj.UserEmail.Trim = String.Empty Then
                 Try
-                    DalnonoLib.Notify(ComboProject.Text, DalnonoProj.UserEmail, requesttitle.Text, UserProfile.Database, RequestNumber, AssignBy, DalnonoProj.SMTP)
+                    DalnonoLib.Notify(ComboProject.Text, DalnonoProj.UserEmail, requesttitle.Text, UserProfile.Database, RequestNumber, AssigneeEmail, DalnonoProj.SMTP)
                 Catch ex As Exception
                     Throw New Exception(ex.Message)
                 Finally
@@ -205,7 +202,7 @@ Public Class frmNewRequest
     ''' Accept is enabled only when both title and description hold non-whitespace text. The
     ''' error marks sit on the labels next to the boxes.
     ''' </summary>
-    Private Sub Field_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles comboseverity.SelectedIndexChanged, combotype.SelectedIndexChanged, comboplatform.SelectedIndexChanged, comboplatform.SelectedIndexChanged, combophase.SelectedIndexChanged, combocomponent.SelectedIndexChanged, requesttitle.TextChanged, requestdescription.TextChanged
+    Private Sub Field_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles comboseverity.SelectedIndexChanged, combotype.SelectedIndexChanged, comboplatform.SelectedIndexChanged, combophase.SelectedIndexChanged, combocomponent.SelectedIndexChanged, requesttitle.TextChanged, requestdescription.TextChanged
         IsDirty = True
 
         If Not requesttitle.Text.Trim = String.Empty Then
@@ -619,9 +616,9 @@ Public Class frmNewRequest
                 DalnonoLib.RegistryRead(Me.Height, Application.ProductName, "Height", Me.Height)
                 DalnonoLib.RegistryRead(myInt, Application.ProductName, "WindowState", 0)
                 Select Case myInt
-                    Case 0 : Me.WindowState = FormWindowState.Normal
-                    Case 1 : Me.WindowState = FormWindowState.Minimized
-                    Case 2 : Me.WindowState = FormWindowState.Maximized
+                    Case FormWindowState.Normal : Me.WindowState = FormWindowState.Normal
+                    Case FormWindowState.Minimized : Me.WindowState = FormWindowState.Minimized
+                    Case FormWindowState.Maximized : Me.WindowState = FormWindowState.Maximized
                 End Select
             End If
         Catch
