@@ -336,7 +336,7 @@ Public Class frmcmw
     Private Sub dalnono_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         SaveRegistrySettings()
     End Sub
-    Private Sub menlorveZaPane_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuPreviewPane_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             PreviewPane()
         Catch ex As Exception
@@ -363,7 +363,7 @@ Public Class frmcmw
     ''' <summary>
     ''' Heights of 0 are ignored so that hiding the pane keeps the height to restore.
     ''' </summary>
-    Private Sub Panel1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles PanelPreviewPane.Resize
+    Private Sub PanelPreviewPane_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles PanelPreviewPane.Resize
 
         Try
             If PanelPreviewPane.Height > 0 Then
@@ -794,7 +794,7 @@ Public Class frmcmw
             MessageBox.Show("Cannot start " & p.StartInfo.FileName & ". Please re-install or repair to correct this problem", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
-    Private Sub frmAdministration_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuAdministration.Click
+    Private Sub MenuAdministration_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuAdministration.Click
         RunAdministration()
     End Sub
     Private Sub MenuLibraryIndex_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuLibraryIndex.Click
