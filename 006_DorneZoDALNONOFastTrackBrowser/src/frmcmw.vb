@@ -271,10 +271,10 @@ Public Class frmcmw
     ''' </summary>
     Private Sub GetDescription(ByVal id As Integer)
         Try
-            Dim rdr As DorneZo.General.RequestData.TBL_CHANGERow = DalnonoRequests.Requests.TBL_CHANGE.FindByID(id)
-            Preview.Text = "Title: " & rdr.Title & ControlChars.CrLf
+            Dim row As DorneZo.General.RequestData.TBL_CHANGERow = DalnonoRequests.Requests.TBL_CHANGE.FindByID(id)
+            Preview.Text = "Title: " & row.Title & ControlChars.CrLf
             Preview.Text = Preview.Text & "Description: " & ControlChars.CrLf
-            Preview.Text = Preview.Text & rdr.Description
+            Preview.Text = Preview.Text & row.Description
         Catch ex As Exception
             MessageBox.Show("GetDescription: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -1016,13 +1016,13 @@ Public Class frmcmw
 
             ' When DalnonoLib is Nothing, nothing is read and PreviewPan stays 0.
             If Not DalnonoLib Is Nothing Then
-                Dim temp As Integer = FormWindowState.Minimized
+                Dim savedState As Integer = FormWindowState.Minimized
                 DalnonoLib.RegistryRead(Me.Top, Application.ProductName, "Top", 0)
                 DalnonoLib.RegistryRead(Me.Left, Application.ProductName, "Left", 0)
                 DalnonoLib.RegistryRead(Me.Width, Application.ProductName, "Width", Me.Width)
                 DalnonoLib.RegistryRead(Me.Height, Application.ProductName, "Height", Me.Height)
-                DalnonoLib.RegistryRead(temp, Application.ProductName, "WindowState", 0)
-                Select Case temp
+                DalnonoLib.RegistryRead(savedState, Application.ProductName, "WindowState", 0)
+                Select Case savedState
                     Case FormWindowState.Normal
                         WindowState = FormWindowState.Normal
                     Case FormWindowState.Minimized
