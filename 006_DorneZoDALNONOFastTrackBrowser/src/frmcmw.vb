@@ -385,9 +385,7 @@ Public Class frmcmw
         Static LastProject As String
         UpdateMenu(False)
         Try
-            Dim helpText As String = String.Empty
-            helpText = e.Node.Text + " Filter"
-            dalnonoHelp.SetHelpKeyword(Me, helpText)
+            dalnonoHelp.SetHelpKeyword(Me, e.Node.Text + " Filter")
             ' Nodes under "Type" or directly under the top node act as views even when they have
             ' children.
             If e.Node.Parent IsNot Nothing Then
@@ -706,8 +704,7 @@ Public Class frmcmw
     ''' designer. Separators have no Tag and match no case.
     ''' </summary>
     Private Sub ToolBar1_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
-        Dim strTag As String = CStr(e.Button.Tag)
-        Select Case strTag
+        Select Case CStr(e.Button.Tag)
             Case "Close"
                 Close()
             Case "Preview"
