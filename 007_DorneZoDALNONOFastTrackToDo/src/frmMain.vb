@@ -37,7 +37,7 @@ Public Class frmMain
 	End Sub
 
 	Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-		Dim Icon As System.IO.Stream
+		Dim stream As System.IO.Stream
 
 		Cursor.Current = Cursors.WaitCursor
 		NotifyIcon2 = New NotifyIcon
@@ -76,10 +76,10 @@ Public Class frmMain
         Finally
             ' This runs whatever the outcome above. Both icons must be loaded before
             ' UpdateNotifyIcon. Resource names are the namespace plus the file name.
-            Icon = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("DorneZo.DALNONO.FastTrack.ToDo.Full.ico")
-			delclare.Full = New System.Drawing.Icon(Icon)
-			Icon = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("DorneZo.DALNONO.FastTrack.ToDo.Empty.ico")
-			delclare.Empty = New System.Drawing.Icon(Icon)
+            stream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("DorneZo.DALNONO.FastTrack.ToDo.Full.ico")
+			delclare.Full = New System.Drawing.Icon(stream)
+			stream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("DorneZo.DALNONO.FastTrack.ToDo.Empty.ico")
+			delclare.Empty = New System.Drawing.Icon(stream)
 
             UpdateNotifyIcon()
             NotifyIcon2.Visible = True
@@ -126,8 +126,8 @@ Public Class frmMain
                 MessageBox.Show("Cannot find " & RequestFile, Application.ProductName, _
                     MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
-        Catch ox As System.Exception
-            MessageBox.Show("ToDoList: Cannot start " & p.StartInfo.FileName & vbCrLf & ox.Message, Application.ProductName, _
+        Catch ex As System.Exception
+            MessageBox.Show("ToDoList: Cannot start " & p.StartInfo.FileName & vbCrLf & ex.Message, Application.ProductName, _
                 MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             p = Nothing
@@ -187,10 +187,10 @@ Public Class frmMain
     ''' </summary>
     Private Sub MenuConnection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuConnection.Click
         Try
-			Dim DalnonoConn As New General.frmConnection
+			Dim connectionForm As New General.frmConnection
 
             ' use ShowDialog so we don't process until the form is closed.
-            DalnonoConn.ShowDialog()
+            connectionForm.ShowDialog()
             UserProfile.Refresh()
             If UserProfile.Connection.Trim <> String.Empty Then
                 FormStatus(True)

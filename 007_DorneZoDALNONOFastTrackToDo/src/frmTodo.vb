@@ -28,30 +28,30 @@ Public Class frmTodo
         Catch : End Try
     End Sub
     Public Sub TodoRefresh()
-        Dim oList As ListViewItem
-        Dim resultset As DataRow
+        Dim item As ListViewItem
+        Dim row As DataRow
         Try
             ' With no connection, the list keeps whatever it showed before.
             If UserProfile.Connection = String.Empty Then
                 Exit Sub
             End If
             Call Global.DorneZo.DALNONO.FastTrack.ToDo.Refresh.LoadRequests()
-            UpdateStatuBar()
+            UpdateStatusBar()
             ' The list is cleared only after LoadRequests returns, so a load that throws leaves
             ' the previous rows on screen.
             ListView1.Items.Clear()
-            For Each resultset In TodoList.Tables("tbl_todo").Rows
+            For Each row In TodoList.Tables("tbl_todo").Rows
                 ' Zero padding turns ID 7 into "0007". This text is what gets sorted and what is
                 ' passed to the request editor, so padded IDs of up to four digits sort in numeric
                 ' order.
-                oList = ListView1.Items.Add(Format(resultset.Item(0), "0000"))
-                oList.SubItems.Add(CStr(resultset.Item(1)))
+                item = ListView1.Items.Add(Format(row.Item(0), "0000"))
+                item.SubItems.Add(CStr(row.Item(1)))
             Next
         Catch ex As System.Exception
             MessageBox.Show("ToDoList.TodoRefresh: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
-    Private Sub UpdateStatuBar()
+    Private Sub UpdateStatusBar()
         Dim fi As IO.FileInfo
         Try
             ' A Jet connection points at a database file. The panel shows only the file name
@@ -186,17 +186,17 @@ Public Class frmTodo
     End Sub
 
     Private Sub ReadRegistrySettings()
-        Dim keyLong As Integer
+        Dim savedState As Integer
         Try
             If Not DalnonoLib Is Nothing Then
-                keyLong = FormWindowState.Minimized
+                savedState = FormWindowState.Minimized
                 Call DalnonoLib.RegistryRead(Me.Top, Application.ProductName, "Top", 0)
                 Call DalnonoLib.RegistryRead(Me.Left, Application.ProductName, "Left", 0)
                 Call DalnonoLib.RegistryRead(Me.Width, Application.ProductName, "Width", Me.Width)
                 Call DalnonoLib.RegistryRead(Me.Height, Application.ProductName, "Height", Me.Height)
                 ' A missing WindowState key falls back to 0, which is FormWindowState.Normal.
-                Call DalnonoLib.RegistryRead(keyLong, Application.ProductName, "WindowState", 0)
-                Select Case keyLong
+                Call DalnonoLib.RegistryRead(savedState, Application.ProductName, "WindowState", 0)
+                Select Case savedState
                     Case FormWindowState.Normal
                         Me.WindowState = CType(FormWindowState.Normal, FormWindowState)
                     Case FormWindowState.Maximized
