@@ -11,8 +11,7 @@ Public Class frmMain
     ''' </summary>
     <STAThread()> _
     Shared Sub Main()
-        Dim mainForm As New frmMain
-        Windows.Forms.Application.Run(mainForm)
+        Windows.Forms.Application.Run(New frmMain)
     End Sub
     ''' <summary>
     ''' Errors here are shown in a message box rather than thrown, so Run still starts with a partly

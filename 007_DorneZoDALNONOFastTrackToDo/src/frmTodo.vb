@@ -75,7 +75,6 @@ Public Class frmTodo
         Dim fi As IO.FileInfo
         Dim oItem As ListViewItem
         Dim p As Process
-        Dim requestNo As String = Nothing
         Dim sProcess As String = Application.StartupPath & "\" & RequestProcess
 
         fi = New IO.FileInfo(sProcess)
@@ -84,10 +83,9 @@ Public Class frmTodo
             Try
                 ' MultiSelect is off, so at most one editor process starts per double-click.
                 For Each oItem In ListView1.SelectedItems
-                    requestNo = oItem.Text
                     p = New Process()
                     p.StartInfo.FileName = sProcess
-                    p.StartInfo.Arguments = requestNo.ToString
+                    p.StartInfo.Arguments = oItem.Text
                     p.EnableRaisingEvents = True
                     AddHandler p.Exited, AddressOf OnProcessExit
                     p.Start()
@@ -198,11 +196,11 @@ Public Class frmTodo
                 Call DalnonoLib.RegistryRead(savedState, Application.ProductName, "WindowState", 0)
                 Select Case savedState
                     Case FormWindowState.Normal
-                        Me.WindowState = CType(FormWindowState.Normal, FormWindowState)
+                        Me.WindowState = FormWindowState.Normal
                     Case FormWindowState.Maximized
-                        Me.WindowState = CType(FormWindowState.Maximized, FormWindowState)
+                        Me.WindowState = FormWindowState.Maximized
                     Case FormWindowState.Minimized
-                        Me.WindowState = CType(FormWindowState.Minimized, FormWindowState)
+                        Me.WindowState = FormWindowState.Minimized
                 End Select
             End If
         Catch : End Try
