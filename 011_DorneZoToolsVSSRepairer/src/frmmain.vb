@@ -150,10 +150,6 @@ Public Class frmMain
     Private Sub Notify()
         Dim message As String
         Dim subject As String
-        Dim email As String
-        Dim errormessage As String
-        errormessage = String.Empty
-        email = txtEmail.Text
         subject = String.Empty
         message = "Analyze for " & datafolder & ControlChars.CrLf
         If DBLocked = True Then
@@ -196,11 +192,9 @@ Public Class frmMain
 
     Private Sub AnalyzeDB()
         Dim argument As String
-        Dim filepath As String
         Dim backupfolder As DirectoryInfo
         Dim myprocess As Process
         argument = String.Empty
-        filepath = String.Empty
         myprocess = New Process
         ' The data folder is quoted so a path with spaces reaches the tool as one argument.
         argument = "-f -c -d -i- -v4  """ & datafolder & """"
@@ -446,7 +440,7 @@ Public Class frmMain
                 ' The registry default 0 overrides the initial 1, so a missing value gives Normal.
                 ' Values outside 0 to 2 leave WindowState as it is.
                 cmwlib.RegistryRead(savedstate, Application.ProductName, "WindowState", 0)
-                Select Case CType(savedstate, FormWindowState)
+                Select Case savedstate
                     Case FormWindowState.Normal
                         Me.WindowState = FormWindowState.Normal
                     Case FormWindowState.Minimized
