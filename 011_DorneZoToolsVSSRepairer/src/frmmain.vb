@@ -434,7 +434,7 @@ Public Class frmMain
             If Not cmwlib Is Nothing Then
                 Dim savedstate As Integer
                 '*** Set on defaults
-                savedstate = 1
+                savedstate = FormWindowState.Minimized
                 cmwlib.RegistryRead(Me.Top, Application.ProductName, "Top", 0)
                 cmwlib.RegistryRead(Me.Left, Application.ProductName, "Left", 0)
                 ' The registry default 0 overrides the initial 1, so a missing value gives Normal.
