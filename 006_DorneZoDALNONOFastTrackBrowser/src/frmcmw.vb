@@ -271,10 +271,10 @@ Public Class frmcmw
     ''' </summary>
     Private Sub GetDescription(ByVal id As Integer)
         Try
-            Dim rdr As DorneZo.General.RequestData.TBL_CHANGERow = DalnonoRequests.Requests.TBL_CHANGE.FindByID(id)
-            Preview.Text = "Title: " & rdr.Title & ControlChars.CrLf
+            Dim row As DorneZo.General.RequestData.TBL_CHANGERow = DalnonoRequests.Requests.TBL_CHANGE.FindByID(id)
+            Preview.Text = "Title: " & row.Title & ControlChars.CrLf
             Preview.Text = Preview.Text & "Description: " & ControlChars.CrLf
-            Preview.Text = Preview.Text & rdr.Description
+            Preview.Text = Preview.Text & row.Description
         Catch ex As Exception
             MessageBox.Show("GetDescription: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -336,7 +336,7 @@ Public Class frmcmw
     Private Sub dalnono_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         SaveRegistrySettings()
     End Sub
-    Private Sub menlorveZaPane_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuPreviewPane_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             PreviewPane()
         Catch ex As Exception
@@ -363,7 +363,7 @@ Public Class frmcmw
     ''' <summary>
     ''' Heights of 0 are ignored so that hiding the pane keeps the height to restore.
     ''' </summary>
-    Private Sub Panel1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles PanelPreviewPane.Resize
+    Private Sub PanelPreviewPane_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles PanelPreviewPane.Resize
 
         Try
             If PanelPreviewPane.Height > 0 Then
@@ -385,9 +385,7 @@ Public Class frmcmw
         Static LastProject As String
         UpdateMenu(False)
         Try
-            Dim helpText As String = String.Empty
-            helpText = e.Node.Text + " Filter"
-            dalnonoHelp.SetHelpKeyword(Me, helpText)
+            dalnonoHelp.SetHelpKeyword(Me, e.Node.Text + " Filter")
             ' Nodes under "Type" or directly under the top node act as views even when they have
             ' children.
             If e.Node.Parent IsNot Nothing Then
@@ -706,8 +704,7 @@ Public Class frmcmw
     ''' designer. Separators have no Tag and match no case.
     ''' </summary>
     Private Sub ToolBar1_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
-        Dim strTag As String = CStr(e.Button.Tag)
-        Select Case strTag
+        Select Case CStr(e.Button.Tag)
             Case "Close"
                 Close()
             Case "Preview"
@@ -794,7 +791,7 @@ Public Class frmcmw
             MessageBox.Show("Cannot start " & p.StartInfo.FileName & ". Please re-install or repair to correct this problem", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
-    Private Sub frmAdministration_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuAdministration.Click
+    Private Sub MenuAdministration_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuAdministration.Click
         RunAdministration()
     End Sub
     Private Sub MenuLibraryIndex_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuLibraryIndex.Click
@@ -1016,13 +1013,13 @@ Public Class frmcmw
 
             ' When DalnonoLib is Nothing, nothing is read and PreviewPan stays 0.
             If Not DalnonoLib Is Nothing Then
-                Dim temp As Integer = FormWindowState.Minimized
+                Dim savedState As Integer = FormWindowState.Minimized
                 DalnonoLib.RegistryRead(Me.Top, Application.ProductName, "Top", 0)
                 DalnonoLib.RegistryRead(Me.Left, Application.ProductName, "Left", 0)
                 DalnonoLib.RegistryRead(Me.Width, Application.ProductName, "Width", Me.Width)
                 DalnonoLib.RegistryRead(Me.Height, Application.ProductName, "Height", Me.Height)
-                DalnonoLib.RegistryRead(temp, Application.ProductName, "WindowState", 0)
-                Select Case temp
+                DalnonoLib.RegistryRead(savedState, Application.ProductName, "WindowState", 0)
+                Select Case savedState
                     Case FormWindowState.Normal
                         WindowState = FormWindowState.Normal
                     Case FormWindowState.Minimized
