@@ -12,7 +12,7 @@ Public Class NewRequestTests
         Setup()
         ' The saved defaults live under LocalApplicationData: a fresh one for every test.
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", NewFolder())
-        delclare.NewRequest = New delclare.RequestInfo
+        declares.NewRequest = New declares.RequestInfo
     End Sub
 
     ''' <summary>Project Apollo with its lists and a Bug workflow, the user and an Administrator with e-mail.</summary>
@@ -40,17 +40,17 @@ Public Class NewRequestTests
     Private Function Open(ByVal file As String, ByVal storedProject As String) As frmNewRequest
         UseDatabase(file)
         Dim form As New frmNewRequest
-        delclare.DalnonoLib = New dalnonoLibrary
-        delclare.UserProfile = New dalnonoUserSettings(Application.ProductVersion)
-        delclare.UserProfile.Project = storedProject
+        declares.DalnonoLib = New dalnonoLibrary
+        declares.UserProfile = New dalnonoUserSettings(Application.ProductVersion)
+        declares.UserProfile.Project = storedProject
         LoadDefaults()
-        If delclare.NewRequest.project Is Nothing OrElse delclare.NewRequest.project.Trim = String.Empty Then
-            delclare.NewRequest.project = delclare.UserProfile.Project
+        If declares.NewRequest.project Is Nothing OrElse declares.NewRequest.project.Trim = String.Empty Then
+            declares.NewRequest.project = declares.UserProfile.Project
         Else
-            delclare.UserProfile.Project = delclare.NewRequest.project
+            declares.UserProfile.Project = declares.NewRequest.project
         End If
-        delclare.DalnonoProj = New DALNONOProject(delclare.UserProfile.Project, delclare.UserProfile.Connection, user)
-        delclare.DalnonoRequests = New MaintainRequest(delclare.UserProfile.Project, delclare.UserProfile.Connection)
+        declares.DalnonoProj = New DALNONOProject(declares.UserProfile.Project, declares.UserProfile.Connection, user)
+        declares.DalnonoRequests = New MaintainRequest(declares.UserProfile.Project, declares.UserProfile.Connection)
         Invoke(form, "LoadProject")
         Return form
     End Function
@@ -164,15 +164,15 @@ Public Class NewRequestTests
         form.requesttitle.Text = "Only a title"
         Assert.False(form.cmdaccept.Enabled)
         Assert.Equal(String.Empty, form.ErrorProvider1.GetError(form.title))
-        Assert.Equal(delclare.ResTxt.GetString("descriptionvalidation"), form.ErrorProvider1.GetError(form.description))
-        Assert.Equal(delclare.ResTxt.GetString("cmdacceptvalidation"), form.ErrorProvider1.GetError(form.cmdaccept))
+        Assert.Equal(declares.ResTxt.GetString("descriptionvalidation"), form.ErrorProvider1.GetError(form.description))
+        Assert.Equal(declares.ResTxt.GetString("cmdacceptvalidation"), form.ErrorProvider1.GetError(form.cmdaccept))
         form.requesttitle.Text = " "
         form.requestdescription.Text = "Only a description"
         Assert.False(form.cmdaccept.Enabled)
-        Assert.Equal(delclare.ResTxt.GetString("titlevalidation"), form.ErrorProvider1.GetError(form.title))
+        Assert.Equal(declares.ResTxt.GetString("titlevalidation"), form.ErrorProvider1.GetError(form.title))
         Using answers As New Dialogs(DialogResult.OK)
             Invoke(form, "cmdSave_Click", Nothing, EventArgs.Empty)
-            Assert.Equal({delclare.ResTxt.GetString("titlevalidation")}, answers.Seen)
+            Assert.Equal({declares.ResTxt.GetString("titlevalidation")}, answers.Seen)
         End Using
         Assert.Equal(0, Query(file, "SELECT * FROM TBL_CHANGE").Rows.Count)
         form.requesttitle.Text = "A title"
@@ -235,9 +235,9 @@ Public Class NewRequestTests
         form.combotype.SelectedItem = "Task"
         Using answers As New Dialogs(DialogResult.OK)
             Invoke(form, "MenuSaveDefault_Click", Nothing, EventArgs.Empty)
-            Assert.Equal({delclare.ResTxt.GetString("cmdsetdefaultmessage")}, answers.Seen)
+            Assert.Equal({declares.ResTxt.GetString("cmdsetdefaultmessage")}, answers.Seen)
         End Using
-        delclare.NewRequest = New delclare.RequestInfo
+        declares.NewRequest = New declares.RequestInfo
         Dim again = Open(file, "Default")
         Assert.Equal("Apollo|UI|Test|Windows|Low|Task", String.Join("|", again.ComboProject.Text, again.combocomponent.Text, again.combophase.Text, again.comboplatform.Text, again.comboseverity.Text, again.combotype.Text))
     End Sub

@@ -31,7 +31,7 @@ Public Class frmAssign
         Dim StaffRow As DorneZo.General.StandingData.TBL_STAFFRow
         ' Single quotes are doubled so a project name containing an apostrophe cannot break the
         ' DataTable filter. Staff of the 'Default' project are offered as well.
-        For Each row In delclare.DALNONOProj.standing.TBL_STAFF.Select("Project = '" & Replace(Project, "'", "''") & "' or Project = 'Default'")
+        For Each row In declares.DALNONOProj.standing.TBL_STAFF.Select("Project = '" & Replace(Project, "'", "''") & "' or Project = 'Default'")
             StaffRow = CType(row, DorneZo.General.StandingData.TBL_STAFFRow)
             If StaffRow.Active Then
                 ' A staff Id in both the project and Default would otherwise be listed twice.
@@ -48,7 +48,7 @@ Public Class frmAssign
         Else
             Me.ComboAssignee.Enabled = False
         End If
-        delclare.DalnonoLib.SelectHelpNameSpace("cms.chm", help, Application.StartupPath, delclare.IsoName)
+        declares.DalnonoLib.SelectHelpNameSpace("cms.chm", help, Application.StartupPath, declares.IsoName)
     End Sub
 
     Private Sub cmdAccept_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAccept.Click
@@ -108,10 +108,10 @@ Public Class frmAssign
             Me.Text = "Request Assignment Form"
             Me.lblAssignee.Text = "New Assignee"
             Me.lblAssignmentMessage.Text = "Comment"
-            Me.cmdCancel.Text = delclare.ResTxt.GetString("cmdcancel")
-            Me.cmdAccept.Text = delclare.ResTxt.GetString("cmdaccept")
-            Me.ToolTip1.SetToolTip(cmdCancel, delclare.ResTxt.GetString("0084"))
-            Me.ToolTip1.SetToolTip(cmdAccept, delclare.ResTxt.GetString("0085"))
+            Me.cmdCancel.Text = declares.ResTxt.GetString("cmdcancel")
+            Me.cmdAccept.Text = declares.ResTxt.GetString("cmdaccept")
+            Me.ToolTip1.SetToolTip(cmdCancel, declares.ResTxt.GetString("0084"))
+            Me.ToolTip1.SetToolTip(cmdAccept, declares.ResTxt.GetString("0085"))
 
             Me.lbl_Header_2.Text = "Select the new assignee and provide a comment to explain why the you have reassigned the request."
 
@@ -148,7 +148,7 @@ Public Class frmAssign
         Try
             commentText = Me.TextComment.Text
             ' Changes land only if EditDescription updates commentText in place.
-            delclare.DalnonoLib.EditDescription(commentText)
+            declares.DalnonoLib.EditDescription(commentText)
             Me.TextComment.Text = commentText
         Catch Ex
             MessageBox.Show("FrmAssign.TextCommentClick: " & Ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -23,7 +23,7 @@ Public Class frmAttachments
 
         'Add any initialization after the InitializeComponent() call
 
-        delclare.DalnonoLib.SelectHelpNameSpace("cms.chm", HlpDALNONO, Application.StartupPath, delclare.IsoName)
+        declares.DalnonoLib.SelectHelpNameSpace("cms.chm", HlpDALNONO, Application.StartupPath, declares.IsoName)
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
@@ -60,25 +60,25 @@ Public Class frmAttachments
 
     End Sub
     Private Sub globalize()
-        Me.Text = delclare.ResTxt.GetString("0097")
+        Me.Text = declares.ResTxt.GetString("0097")
         Me.cmdOK.Text = "Accept"
 
-        Me.cmdHelp.Text = delclare.ResTxt.GetString("0013")
+        Me.cmdHelp.Text = declares.ResTxt.GetString("0013")
 
         Me.HlpDALNONO.SetHelpNavigator(Me, System.Windows.Forms.HelpNavigator.KeywordIndex)
         ' Replaces the designer's keyword with the localized one, so F1 opens the right index
         ' entry.
-        Me.HlpDALNONO.SetHelpKeyword(Me, delclare.ResTxt.GetString("0105"))
-        Me.ToolTip1.SetToolTip(Me.ListView1, delclare.ResTxt.GetString("0100"))
-        Me.ToolTip1.SetToolTip(Me.cmdOK, delclare.ResTxt.GetString("0085"))
+        Me.HlpDALNONO.SetHelpKeyword(Me, declares.ResTxt.GetString("0105"))
+        Me.ToolTip1.SetToolTip(Me.ListView1, declares.ResTxt.GetString("0100"))
+        Me.ToolTip1.SetToolTip(Me.cmdOK, declares.ResTxt.GetString("0085"))
 
-        Me.attachtitle.Text = delclare.ResTxt.GetString("0104")
-        Me.ListView1.Columns(0).Text = delclare.ResTxt.GetString("0106")
-        Me.ListView1.Columns(1).Text = delclare.ResTxt.GetString("0107")
-        Me.MenuAdd.Text = delclare.ResTxt.GetString("0098")
-        Me.MenuRemove.Text = delclare.ResTxt.GetString("0099")
-        Me.MenuList.Text = delclare.ResTxt.GetString("0237")
-        Me.MenuDetails.Text = delclare.ResTxt.GetString("0238")
+        Me.attachtitle.Text = declares.ResTxt.GetString("0104")
+        Me.ListView1.Columns(0).Text = declares.ResTxt.GetString("0106")
+        Me.ListView1.Columns(1).Text = declares.ResTxt.GetString("0107")
+        Me.MenuAdd.Text = declares.ResTxt.GetString("0098")
+        Me.MenuRemove.Text = declares.ResTxt.GetString("0099")
+        Me.MenuList.Text = declares.ResTxt.GetString("0237")
+        Me.MenuDetails.Text = declares.ResTxt.GetString("0238")
 
     End Sub
 
@@ -107,7 +107,7 @@ Public Class frmAttachments
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim dialogrtn As Integer
-        dialogrtn = MessageBox.Show(delclare.ResTxt.GetString("cmdcancelmessage"), Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+        dialogrtn = MessageBox.Show(declares.ResTxt.GetString("cmdcancelmessage"), Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
 
         If dialogrtn = DialogResult.Yes Then
             ListView1.Clear()

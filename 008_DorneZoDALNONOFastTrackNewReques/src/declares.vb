@@ -3,7 +3,7 @@ Imports System.Data.OleDb
 Imports System.Resources
 Imports DorneZo.General
 
-Module delclare
+Module declares
     Public DalnonoConn As OleDbConnection = New OleDbConnection
     Public IsoName As String = String.Empty
 

@@ -1,4 +1,4 @@
-Module delclare
+Module declares
 
     Public DalnonoRequests As DorneZo.General.MaintainRequest
 
