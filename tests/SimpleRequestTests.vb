@@ -52,7 +52,7 @@ Public Class SimpleRequestTests
         Dim id As Integer = 0
         If argument IsNot Nothing Then id = CInt(Invoke(form, "ParseArgument", argument))
         SetField(form, "RequestID", id)
-        delclare.DalnonoProject = New DALNONOProject(UserProfile.Project, UserProfile.Connection, user)
+        declares.DalnonoProject = New DALNONOProject(UserProfile.Project, UserProfile.Connection, user)
         DalnonoRequests = New MaintainRequest(UserProfile.Project, UserProfile.Connection)
         Invoke(form, "localize")
         If argument Is Nothing OrElse Not CBool(Invoke(form, "BuildForm", id)) Then

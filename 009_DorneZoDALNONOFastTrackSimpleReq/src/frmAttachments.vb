@@ -49,26 +49,26 @@ Public Class frmAttachments
         Try
 
 
-            Text = delclare.ResTxt.GetString("0097")
-            cmdOK.Text = delclare.ResTxt.GetString("cmdaccept")
-            cmdHelp.Text = delclare.ResTxt.GetString("0013")
+            Text = declares.ResTxt.GetString("0097")
+            cmdOK.Text = declares.ResTxt.GetString("cmdaccept")
+            cmdHelp.Text = declares.ResTxt.GetString("0013")
             ' Replaces the designer's English help keyword with the localized one.
             dalnonoHelp.SetHelpNavigator(Me, System.Windows.Forms.HelpNavigator.KeywordIndex)
-            dalnonoHelp.SetHelpKeyword(Me, delclare.ResTxt.GetString("0105"))
+            dalnonoHelp.SetHelpKeyword(Me, declares.ResTxt.GetString("0105"))
 
-            ToolTip1.SetToolTip(ListView1, delclare.ResTxt.GetString("0100"))
-            ToolTip1.SetToolTip(cmdOK, delclare.ResTxt.GetString("0085"))
+            ToolTip1.SetToolTip(ListView1, declares.ResTxt.GetString("0100"))
+            ToolTip1.SetToolTip(cmdOK, declares.ResTxt.GetString("0085"))
 
-            lbl_header_2.Text = delclare.ResTxt.GetString("0104")
+            lbl_header_2.Text = declares.ResTxt.GetString("0104")
 
-            ListView1.Columns(0).Text = delclare.ResTxt.GetString("0106")
-            ListView1.Columns(1).Text = delclare.ResTxt.GetString("0107")
+            ListView1.Columns(0).Text = declares.ResTxt.GetString("0106")
+            ListView1.Columns(1).Text = declares.ResTxt.GetString("0107")
 
-            MenuAdd.Text = delclare.ResTxt.GetString("0098")
-            MenuRemove.Text = delclare.ResTxt.GetString("0099")
+            MenuAdd.Text = declares.ResTxt.GetString("0098")
+            MenuRemove.Text = declares.ResTxt.GetString("0099")
 
-            MenuList.Text = delclare.ResTxt.GetString("0237")
-            MenuDetails.Text = delclare.ResTxt.GetString("0238")
+            MenuList.Text = declares.ResTxt.GetString("0237")
+            MenuDetails.Text = declares.ResTxt.GetString("0238")
         Catch ex As Exception
             MessageBox.Show(System.Reflection.MethodInfo.GetCurrentMethod.Name + ": " + ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -189,7 +189,7 @@ Public Class frmAttachments
 
         Try
             ' Runs at Load, after the constructor has already set the help keyword.
-            delclare.DalnonoLib.SelectHelpNameSpace("cms.chm", dalnonoHelp, Application.StartupPath, delclare.IsoName)
+            declares.DalnonoLib.SelectHelpNameSpace("cms.chm", dalnonoHelp, Application.StartupPath, declares.IsoName)
         Catch ex As Exception
 
             MessageBox.Show(System.Reflection.MethodInfo.GetCurrentMethod.Name + ": " + ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -7,7 +7,7 @@ Imports DorneZo.General.DALNONOProject
 ''' <summary>
 ''' Module members are program-wide: one shared copy each.
 ''' </summary>
-Module delclare
+Module declares
 	Public DalnonoRequests As DorneZo.General.MaintainRequest
 	Public UserProfile As dalnonoUserSettings
 	Public DalnonoLib As dalnonoLibrary
