@@ -19,7 +19,7 @@ Public Class frmRequestReport
     Private Sub frmRequestReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
-            Request.SetDataSource(delclare.DalnonoRequests.Requests)
+            Request.SetDataSource(declares.DalnonoRequests.Requests)
             ' The selection is appended unquoted after "in", so the caller must pass a Crystal
             ' list literal such as [12,15].
             Request.RecordSelectionFormula = "{TBL_CHANGE.ID} in " & requestSelection
@@ -33,7 +33,7 @@ Public Class frmRequestReport
     End Sub
 
     Private Sub globalize()
-        Text = delclare.ResTxt.GetString("0230")
+        Text = declares.ResTxt.GetString("0230")
     End Sub
 
 End Class

@@ -15,7 +15,7 @@ Friend Module modUserFilters
         rootnode.SelectedImageIndex = 1
         rootnode.ImageIndex = 1
 
-        For Each prow As DorneZo.General.StandingData.TBL_PROJECTRow In delclare.DalnonoProject.standing.TBL_PROJECT.Rows
+        For Each prow As DorneZo.General.StandingData.TBL_PROJECTRow In declares.DalnonoProject.standing.TBL_PROJECT.Rows
             ' Inactive projects get no node at all, so ExpandTree cannot select them.
             If prow.Active Then
                 newnode = rootnode.Nodes.Add(prow.Project)
@@ -24,7 +24,7 @@ Friend Module modUserFilters
                 newnode.ImageIndex = 1
                 newnode.Tag = prow.Project
                 ' Set on each pass, so after the loop it names the last active project.
-                delclare.DalnonoProject.ProjectName = prow.Project
+                declares.DalnonoProject.ProjectName = prow.Project
                 populateproject(newnode, prow.Project)
             End If
         Next prow
@@ -48,7 +48,7 @@ Friend Module modUserFilters
         childnode.Tag = project
 
         Dim foundone As Boolean = False
-        For Each frow As DorneZo.General.StandingData.TBL_STATUSRow In delclare.DalnonoProject.standing.TBL_STATUS.Rows
+        For Each frow As DorneZo.General.StandingData.TBL_STATUSRow In declares.DalnonoProject.standing.TBL_STATUS.Rows
             ' Unlike the other lists, status rows are not filtered on Active.
             If frow.Project = project AndAlso frow.Type = type Then
                 foundone = True
@@ -58,7 +58,7 @@ Friend Module modUserFilters
         Next frow
         ' didn;t find anything for project try for default
         If Not foundone Then
-            For Each frow As DorneZo.General.StandingData.TBL_STATUSRow In delclare.DalnonoProject.standing.TBL_STATUS.Rows
+            For Each frow As DorneZo.General.StandingData.TBL_STATUSRow In declares.DalnonoProject.standing.TBL_STATUS.Rows
                 If frow.Project = "Default" AndAlso frow.Type = type Then
                     foundone = True
                     childnode = newnode.Nodes.Add(frow.Status)
@@ -88,7 +88,7 @@ Friend Module modUserFilters
 
         Dim childnode As System.Windows.Forms.TreeNode
         Dim foundone As Boolean = False
-        For Each crow As DorneZo.General.StandingData.TBL_CHANGE_TYPERow In delclare.DalnonoProject.standing.TBL_CHANGE_TYPE.Select("Project = '" & project.Replace("'", "''") & "' and Active = True")
+        For Each crow As DorneZo.General.StandingData.TBL_CHANGE_TYPERow In declares.DalnonoProject.standing.TBL_CHANGE_TYPE.Select("Project = '" & project.Replace("'", "''") & "' and Active = True")
             foundone = True
             childnode = newnode.Nodes.Add(crow.Type)
             childnode.Tag = project
@@ -102,7 +102,7 @@ Friend Module modUserFilters
         Next crow
         ' didn;t find anything for project try for default
         If Not foundone Then
-            For Each crow As DorneZo.General.StandingData.TBL_CHANGE_TYPERow In delclare.DalnonoProject.standing.TBL_CHANGE_TYPE.Select("Project = 'Default' and Active = True")
+            For Each crow As DorneZo.General.StandingData.TBL_CHANGE_TYPERow In declares.DalnonoProject.standing.TBL_CHANGE_TYPE.Select("Project = 'Default' and Active = True")
                 childnode = newnode.Nodes.Add(crow.Type)
                 childnode.Tag = project
                 childnode.SelectedImageIndex = 0
@@ -120,14 +120,14 @@ Friend Module modUserFilters
         newnode.SelectedImageIndex = 1
         newnode.ImageIndex = 1
         newnode.Tag = project
-        For Each crow As DorneZo.General.StandingData.TBL_RELEASERow In delclare.DalnonoProject.standing.TBL_RELEASE.Select("Project = '" & project.Replace("'", "''") & "' and Active = True")
+        For Each crow As DorneZo.General.StandingData.TBL_RELEASERow In declares.DalnonoProject.standing.TBL_RELEASE.Select("Project = '" & project.Replace("'", "''") & "' and Active = True")
             foundone = True
             childnode = newnode.Nodes.Add(crow.Release)
             childnode.Tag = project
         Next crow
         ' didn;t find anything for project try for default
         If Not foundone Then
-            For Each crow As DorneZo.General.StandingData.TBL_RELEASERow In delclare.DalnonoProject.standing.TBL_RELEASE.Select("Project = 'Default' and Active = True")
+            For Each crow As DorneZo.General.StandingData.TBL_RELEASERow In declares.DalnonoProject.standing.TBL_RELEASE.Select("Project = 'Default' and Active = True")
                 foundone = True
                 childnode = newnode.Nodes.Add(crow.Release)
                 childnode.Tag = project
@@ -140,14 +140,14 @@ Friend Module modUserFilters
         newnode.SelectedImageIndex = 1
         newnode.ImageIndex = 1
         newnode.Tag = project
-        For Each crow As DorneZo.General.StandingData.TBL_SEVERITYRow In delclare.DalnonoProject.standing.TBL_SEVERITY.Select("Project = '" & project.Replace("'", "''") & "' and Active = True")
+        For Each crow As DorneZo.General.StandingData.TBL_SEVERITYRow In declares.DalnonoProject.standing.TBL_SEVERITY.Select("Project = '" & project.Replace("'", "''") & "' and Active = True")
             foundone = True
             childnode = newnode.Nodes.Add(crow.Severity)
             childnode.Tag = project
         Next crow
         ' didn;t find anything for project try for default
         If Not foundone Then
-            For Each crow As DorneZo.General.StandingData.TBL_SEVERITYRow In delclare.DalnonoProject.standing.TBL_SEVERITY.Select("Project = 'Default' and Active = True")
+            For Each crow As DorneZo.General.StandingData.TBL_SEVERITYRow In declares.DalnonoProject.standing.TBL_SEVERITY.Select("Project = 'Default' and Active = True")
                 foundone = True
                 childnode = newnode.Nodes.Add(crow.Severity)
                 childnode.Tag = project
@@ -160,14 +160,14 @@ Friend Module modUserFilters
         newnode.SelectedImageIndex = 1
         newnode.ImageIndex = 1
         newnode.Tag = project
-        For Each crow As DorneZo.General.StandingData.TBL_PHASERow In delclare.DalnonoProject.standing.TBL_PHASE.Select("Project = '" & project.Replace("'", "''") & "' and Active = True")
+        For Each crow As DorneZo.General.StandingData.TBL_PHASERow In declares.DalnonoProject.standing.TBL_PHASE.Select("Project = '" & project.Replace("'", "''") & "' and Active = True")
             foundone = True
             childnode = newnode.Nodes.Add(crow.Phase)
             childnode.Tag = project
         Next crow
         ' didn;t find anything for project try for default
         If Not foundone Then
-            For Each crow As DorneZo.General.StandingData.TBL_PHASERow In delclare.DalnonoProject.standing.TBL_PHASE.Select("Project = 'Default' and Active = True")
+            For Each crow As DorneZo.General.StandingData.TBL_PHASERow In declares.DalnonoProject.standing.TBL_PHASE.Select("Project = 'Default' and Active = True")
                 foundone = True
                 childnode = newnode.Nodes.Add(crow.Phase)
                 childnode.Tag = project
@@ -180,14 +180,14 @@ Friend Module modUserFilters
         newnode.SelectedImageIndex = 1
         newnode.ImageIndex = 1
         newnode.Tag = project
-        For Each C In delclare.DalnonoProject.standing.TBL_COMPONENT.Select("Project = '" & project.Replace("'", "''") & "' and Active = True")
+        For Each C In declares.DalnonoProject.standing.TBL_COMPONENT.Select("Project = '" & project.Replace("'", "''") & "' and Active = True")
             foundone = True
             childnode = newnode.Nodes.Add(C.Component)
             childnode.Tag = project
         Next
         ' didn;t find anything for project try for default
         If Not foundone Then
-            For Each C In delclare.DalnonoProject.standing.TBL_COMPONENT.Select("Project = 'Default' and Active = True")
+            For Each C In declares.DalnonoProject.standing.TBL_COMPONENT.Select("Project = 'Default' and Active = True")
                 foundone = True
                 childnode = newnode.Nodes.Add(C.Component)
                 childnode.Tag = project
@@ -200,14 +200,14 @@ Friend Module modUserFilters
         newnode.SelectedImageIndex = 1
         newnode.ImageIndex = 1
         newnode.Tag = project
-        For Each prow As DorneZo.General.StandingData.TBL_PLATFORMRow In delclare.DalnonoProject.standing.TBL_PLATFORM.Select("Project = '" & project.Replace("'", "''") & "' and Active = True")
+        For Each prow As DorneZo.General.StandingData.TBL_PLATFORMRow In declares.DalnonoProject.standing.TBL_PLATFORM.Select("Project = '" & project.Replace("'", "''") & "' and Active = True")
             foundone = True
             childnode = newnode.Nodes.Add(prow.Platform)
             childnode.Tag = project
         Next prow
         ' didn;t find anything for project try for default
         If Not foundone Then
-            For Each prow As DorneZo.General.StandingData.TBL_PLATFORMRow In delclare.DalnonoProject.standing.TBL_PLATFORM.Select("Project = 'Default' and Active = True")
+            For Each prow As DorneZo.General.StandingData.TBL_PLATFORMRow In declares.DalnonoProject.standing.TBL_PLATFORM.Select("Project = 'Default' and Active = True")
                 foundone = True
                 childnode = newnode.Nodes.Add(prow.Platform)
                 childnode.Tag = project
@@ -224,7 +224,7 @@ Friend Module modUserFilters
     Public Sub ExpandTree(ByVal tree As System.Windows.Forms.TreeView)
         Dim projectNode As System.Windows.Forms.TreeNode
 
-        If delclare.UserProfile.Project.Trim = String.Empty Then
+        If declares.UserProfile.Project.Trim = String.Empty Then
             ' no project selected, select the root
             projectNode = tree.Nodes(0)
             tree.SelectedNode = projectNode
@@ -236,7 +236,7 @@ Friend Module modUserFilters
         For Each newnode As System.Windows.Forms.TreeNode In projectNode.Nodes
             ' Untrimmed comparison: a profile value with surrounding spaces passes the empty check
             ' but matches no project.
-            If newnode.Text = delclare.UserProfile.Project Then
+            If newnode.Text = declares.UserProfile.Project Then
                 projectNode = newnode
                 For Each node As System.Windows.Forms.TreeNode In projectNode.Nodes
                     If node.Text = "Inbox" Then

@@ -3,7 +3,7 @@ Imports DorneZo.General
 ''' <summary>
 ''' Module members are shared by the whole program, with one instance each.
 ''' </summary>
-Module delclare
+Module declares
     Public dalnono_help As New System.Windows.Forms.HelpProvider
     Public dalnonoConn As New System.Data.OleDb.OleDbConnection
 
