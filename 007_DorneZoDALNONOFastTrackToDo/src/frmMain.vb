@@ -76,9 +76,9 @@ Public Class frmMain
             ' This runs whatever the outcome above. Both icons must be loaded before
             ' UpdateNotifyIcon. Resource names are the namespace plus the file name.
             stream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("DorneZo.DALNONO.FastTrack.ToDo.Full.ico")
-			delclare.Full = New System.Drawing.Icon(stream)
+			declares.Full = New System.Drawing.Icon(stream)
 			stream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("DorneZo.DALNONO.FastTrack.ToDo.Empty.ico")
-			delclare.Empty = New System.Drawing.Icon(stream)
+			declares.Empty = New System.Drawing.Icon(stream)
 
             UpdateNotifyIcon()
             NotifyIcon2.Visible = True

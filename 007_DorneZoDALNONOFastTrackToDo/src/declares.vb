@@ -6,7 +6,7 @@ Imports System.Resources
 ''' <summary>
 ''' Application-wide state set up by frmMain_Load.
 ''' </summary>
-Module delclare
+Module declares
     Public DalnonoLib As DorneZo.General.dalnonoLibrary
     Public Full As Icon
     Public Empty As Icon
