@@ -9,7 +9,7 @@ Imports System.Windows.Forms.InputLanguage
 ''' Members are program-wide and need no qualifier; every field but hpDALNONO stays Nothing, Autostart
 ''' zero, until assigned.
 ''' </summary>
-Module Delcare
+Module declares
 #Region " Deklarations "
    Public MainForm As frmMain
    Public SplashForm As frmSplash
