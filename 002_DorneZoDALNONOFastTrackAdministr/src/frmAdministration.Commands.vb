@@ -4,7 +4,6 @@ Imports System.Data.Oledb
 Imports System.Xml
 
 Partial Public Class frmAdministration
-    Inherits System.Windows.Forms.Form
 
 #Region " Private Methods "
 

@@ -1,5 +1,4 @@
 Partial Public Class frmAdministration
-    Inherits System.Windows.Forms.Form
 
 #Region " Windows Form Designer generated code "
 

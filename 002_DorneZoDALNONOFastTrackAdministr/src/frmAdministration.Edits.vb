@@ -5,11 +5,6 @@ Imports DorneZo.General.Configuration
 
 
 Partial Public Class frmAdministration
-	Inherits System.Windows.Forms.Form
-
-#Region " Windows Form Designer generated code "
-
-#End Region
 
 #Region " Edit Label "
    Private Sub ValidateLabel()

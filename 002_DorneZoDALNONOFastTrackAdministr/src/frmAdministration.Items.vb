@@ -1,9 +1,8 @@
 Option Strict Off
 Option Explicit On
 Partial Public Class frmAdministration
-	Inherits System.Windows.Forms.Form
 
-#Region " Private Methods (4) "
+#Region " Private Methods "
 
     Private Sub ItemNew()
         Dim objItem As ListViewItem

@@ -1,9 +1,5 @@
 Imports System.Threading
 Partial Public Class frmAdministration
-    Inherits System.Windows.Forms.Form
-
-#Region " CM Windows Form Designer generated code "
-#End Region
 
 #Region " Operational Methods "
     ''' <summary>

@@ -7,11 +7,6 @@ Imports DorneZo.General.StandingUtility
 Imports System.IO
 
 Partial Public Class frmAdministration
-    Inherits System.Windows.Forms.Form
-
-#Region " Windows Form Designer generated code "
-
-#End Region
 
     Private Sub ClearStanding()
         Dim row As DataRow
