@@ -1,4 +1,3 @@
-Imports DorneZo.DALNONO.Data
 Imports DorneZo.General
 Imports System.Data.Oledb
 Imports System.Xml

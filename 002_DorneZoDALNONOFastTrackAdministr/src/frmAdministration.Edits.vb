@@ -1,7 +1,5 @@
 Imports System.Reflection
 Imports DorneZo.General
-Imports DorneZo.DALNONO.Utility
-Imports DorneZo.General.Configuration
 
 
 Partial Public Class frmAdministration

@@ -1,9 +1,5 @@
 Imports DorneZo.General.StandingData
 Imports DorneZo.General
-Imports DorneZo.General.Utility
-Imports DorneZo.General.Configuration
-Imports DorneZo.General.NewProjectUtility
-Imports DorneZo.General.StandingUtility
 Imports System.IO
 
 Partial Public Class frmAdministration

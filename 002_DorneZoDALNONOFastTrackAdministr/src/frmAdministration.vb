@@ -1,6 +1,5 @@
 Imports System.Data.OleDb
 Imports System.Data.SqlClient
-Imports System.Windows.Forms.form
 Imports System.Resources
 Partial Public Class frmAdministration
     Inherits System.Windows.Forms.Form

@@ -1,5 +1,3 @@
-Imports DorneZo.DalnonoLib
-
 Public Class frmReleaseProperties
     ''' <summary>
     ''' Callers read this after closing; DialogResult ends up Cancel even when changes should be
