@@ -422,7 +422,7 @@ Public Class AdministrationTests
         Dim searched As String = Environment.GetEnvironmentVariable("PATH")
         Environment.SetEnvironmentVariable("PATH", opener & ":" & Path.Combine(RootFolder, "stubs", "bin") & ":" & searched)
         Try
-            For Each handler As String In {"menucmsontheweb_Click", "menucmusingcmw_Click", "menuspport_Click", "menucmstore_Click"}
+            For Each handler As String In {"menucmsontheweb_Click", "menucmusingcmw_Click", "MenuSupport_Click", "menucmstore_Click"}
                 Invoke(form, handler, Nothing, EventArgs.Empty)
             Next
             Dim deadline As Date = Date.Now.AddSeconds(10)

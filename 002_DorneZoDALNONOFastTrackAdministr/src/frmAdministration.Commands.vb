@@ -39,7 +39,7 @@ Partial Public Class frmAdministration
 
     Private Sub EnableCommands(ByVal Status As Boolean)
 
-        Menunew.Enabled = Status
+        MenuNew.Enabled = Status
         MenuNewEntry.Enabled = Status
         MenuDel.Enabled = Status
         MenuDelete.Enabled = Status
@@ -161,7 +161,7 @@ Partial Public Class frmAdministration
             MenuProperties.Enabled = status
             MenuCommit.Enabled = status
             MenuSave.Enabled = status
-            Menunew.Enabled = status
+            MenuNew.Enabled = status
             MenuRen.Enabled = status
             MenuDel.Enabled = status
             MenuPro.Enabled = status
@@ -343,7 +343,7 @@ Partial Public Class frmAdministration
         End If
     End Sub
 
-    Private Sub menuEdirWorkflow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menuEditWorkflow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim workflow As New frmWorkflow
         workflow.ShowDialog()
         workflow = Nothing
@@ -403,7 +403,7 @@ Partial Public Class frmAdministration
 
     End Sub
 
-    Private Sub menuspport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuspport.Click
+    Private Sub MenuSupport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuSupport.Click
 
         DalnonoLib.Support()
 
@@ -443,7 +443,7 @@ Partial Public Class frmAdministration
         ServerDetails.Dispose()
     End Sub
 
-    Private Sub Menunew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menunew.Click
+    Private Sub MenuNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuNew.Click
         ItemNew()
     End Sub
 
@@ -459,7 +459,7 @@ Partial Public Class frmAdministration
         ListView1.View = View.List
     End Sub
 
-    Private Sub MenuArra_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuArra.Click
+    Private Sub MenuArrange_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuArrange.Click
         ListView1.ArrangeIcons(ListViewAlignment.Default)
     End Sub
 

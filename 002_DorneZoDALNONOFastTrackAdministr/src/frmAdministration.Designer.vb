@@ -17,7 +17,7 @@ Partial Public Class frmAdministration
         Me.MenuItem3 = New System.Windows.Forms.MenuItem()
         Me.MenuExit = New System.Windows.Forms.MenuItem()
         Me.MenuEdit = New System.Windows.Forms.MenuItem()
-        Me.Menunew = New System.Windows.Forms.MenuItem()
+        Me.MenuNew = New System.Windows.Forms.MenuItem()
         Me.MenuRen = New System.Windows.Forms.MenuItem()
         Me.MenuDel = New System.Windows.Forms.MenuItem()
         Me.MenuToggle = New System.Windows.Forms.MenuItem()
@@ -30,7 +30,7 @@ Partial Public Class frmAdministration
         Me.MenuList = New System.Windows.Forms.MenuItem()
         Me.MenuDetail = New System.Windows.Forms.MenuItem()
         Me.MenuItem7 = New System.Windows.Forms.MenuItem()
-        Me.MenuArra = New System.Windows.Forms.MenuItem()
+        Me.MenuArrange = New System.Windows.Forms.MenuItem()
         Me.MenuItem10 = New System.Windows.Forms.MenuItem()
         Me.MenuItem13 = New System.Windows.Forms.MenuItem()
         Me.MenuHelp = New System.Windows.Forms.MenuItem()
@@ -38,7 +38,7 @@ Partial Public Class frmAdministration
         Me.MenuItem11 = New System.Windows.Forms.MenuItem()
         Me.menucmsontheweb = New System.Windows.Forms.MenuItem()
         Me.menucmusingcmw = New System.Windows.Forms.MenuItem()
-        Me.menuspport = New System.Windows.Forms.MenuItem()
+        Me.MenuSupport = New System.Windows.Forms.MenuItem()
         Me.menucmstore = New System.Windows.Forms.MenuItem()
         Me.MenuItem12 = New System.Windows.Forms.MenuItem()
         Me.MenuAbout = New System.Windows.Forms.MenuItem()
@@ -185,14 +185,14 @@ Partial Public Class frmAdministration
         'MenuEdit
         '
         Me.MenuEdit.Index = 1
-        Me.MenuEdit.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Menunew, Me.MenuRen, Me.MenuDel, Me.MenuToggle, Me.MenuItem5, Me.MenuPro, Me.MenuItem6, Me.MenuSave})
+        Me.MenuEdit.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuNew, Me.MenuRen, Me.MenuDel, Me.MenuToggle, Me.MenuItem5, Me.MenuPro, Me.MenuItem6, Me.MenuSave})
         Me.MenuEdit.Text = "Edit"
         '
-        'Menunew
+        'MenuNew
         '
-        Me.Menunew.Index = 0
-        Me.Menunew.Shortcut = System.Windows.Forms.Shortcut.CtrlN
-        Me.Menunew.Text = "New"
+        Me.MenuNew.Index = 0
+        Me.MenuNew.Shortcut = System.Windows.Forms.Shortcut.CtrlN
+        Me.MenuNew.Text = "New"
         '
         'MenuRen
         '
@@ -235,7 +235,7 @@ Partial Public Class frmAdministration
         'MenuItem9
         '
         Me.MenuItem9.Index = 2
-        Me.MenuItem9.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuIcon, Me.MenuList, Me.MenuDetail, Me.MenuItem7, Me.MenuArra, Me.MenuItem10, Me.MenuItem13})
+        Me.MenuItem9.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuIcon, Me.MenuList, Me.MenuDetail, Me.MenuItem7, Me.MenuArrange, Me.MenuItem10, Me.MenuItem13})
         Me.MenuItem9.Text = "View"
         '
         'MenuIcon
@@ -258,10 +258,10 @@ Partial Public Class frmAdministration
         Me.MenuItem7.Index = 3
         Me.MenuItem7.Text = "-"
         '
-        'MenuArra
+        'MenuArrange
         '
-        Me.MenuArra.Index = 4
-        Me.MenuArra.Text = "Arrange Icons"
+        Me.MenuArrange.Index = 4
+        Me.MenuArrange.Text = "Arrange Icons"
         '
         'MenuItem10
         '
@@ -277,7 +277,7 @@ Partial Public Class frmAdministration
         'MenuHelp
         '
         Me.MenuHelp.Index = 3
-        Me.MenuHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuContents, Me.MenuItem11, Me.menucmsontheweb, Me.menucmusingcmw, Me.menuspport, Me.menucmstore, Me.MenuItem12, Me.MenuAbout})
+        Me.MenuHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuContents, Me.MenuItem11, Me.menucmsontheweb, Me.menucmusingcmw, Me.MenuSupport, Me.menucmstore, Me.MenuItem12, Me.MenuAbout})
         Me.MenuHelp.Text = "Help"
         '
         'MenuContents
@@ -301,10 +301,10 @@ Partial Public Class frmAdministration
         Me.menucmusingcmw.Index = 3
         Me.menucmusingcmw.Text = "Using DALNONO"
         '
-        'menuspport
+        'MenuSupport
         '
-        Me.menuspport.Index = 4
-        Me.menuspport.Text = "Support"
+        Me.MenuSupport.Index = 4
+        Me.MenuSupport.Text = "Support"
         '
         'menucmstore
         '

@@ -113,7 +113,7 @@ Partial Public Class frmAdministration
     Friend WithEvents OleDbDeleteCommand3 As System.Data.OleDb.OleDbCommand
     Friend WithEvents OleDbInsertCommand4 As System.Data.OleDb.OleDbCommand
     Friend WithEvents ToolBarButton1 As System.Windows.Forms.ToolBarButton
-    Friend WithEvents menuspport As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuSupport As System.Windows.Forms.MenuItem
     Friend WithEvents OleDbUpdateCommand4 As System.Data.OleDb.OleDbCommand
     Friend WithEvents ToolBarButton6 As System.Windows.Forms.ToolBarButton
     Friend WithEvents OleDbDeleteCommand4 As System.Data.OleDb.OleDbCommand
@@ -159,7 +159,7 @@ Partial Public Class frmAdministration
     Friend WithEvents MenuProperties As System.Windows.Forms.MenuItem
     Friend WithEvents Panel3 As System.Windows.Forms.Panel
     Friend WithEvents daSeverity As System.Data.OleDb.OleDbDataAdapter
-    Friend WithEvents Menunew As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuNew As System.Windows.Forms.MenuItem
     Friend WithEvents MenuServerProperties As System.Windows.Forms.MenuItem
     Friend WithEvents MenuRen As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem11 As System.Windows.Forms.MenuItem
@@ -170,7 +170,7 @@ Partial Public Class frmAdministration
     Friend WithEvents MenuItem12 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuList As System.Windows.Forms.MenuItem
     Friend WithEvents MenuDetail As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuArra As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuArrange As System.Windows.Forms.MenuItem
     Friend WithEvents daChangeType As System.Data.OleDb.OleDbDataAdapter
 
 #End Region
