@@ -205,21 +205,21 @@ Partial Public Class frmAdministration
      Next
 
      'deletes
-     Dim HasOne As Boolean = True
+     Dim Removed As Boolean = True
      ' Any row of this project with no list item of the same name is marked deleted. It is
      ' removed from the database only when the adapter's Update runs below.
      For Each folderRow In delclare.DalnonoProjects.Standing.TBL_CHANGE_TYPE.Rows
        If folderRow.Project = CurrentProject Then
          value = folderRow.Type
-         HasOne = True
+         Removed = True
          For Each li In ListView1.Items
            If value = li.Text Then
-             HasOne = False
+             Removed = False
              Exit For
            End If
-           HasOne = True
+           Removed = True
          Next
-         If HasOne Then
+         If Removed Then
            folderRow.Delete()
          End If
        End If
@@ -298,19 +298,19 @@ Partial Public Class frmAdministration
      Next
 
      'deletes
-     Dim HasOne As Boolean
+     Dim Removed As Boolean
      For Each folderRow In delclare.DalnonoProjects.Standing.TBL_STAFF.Rows
        If folderRow.Project = CurrentProject Then
          value = folderRow.Id
-         HasOne = True
+         Removed = True
          For Each li In ListView1.Items
            If value = li.Text Then
-             HasOne = False
+             Removed = False
              Exit For
            End If
-           HasOne = True
+           Removed = True
          Next
-         If HasOne Then
+         If Removed Then
            folderRow.Delete()
          End If
        End If
@@ -383,19 +383,19 @@ Partial Public Class frmAdministration
      Next
 
      'deletes
-     Dim HasOne As Boolean
+     Dim Removed As Boolean
      For Each folderRow In delclare.DalnonoProjects.Standing.TBL_RELEASE.Rows
        If folderRow.Project = CurrentProject Then
          value = folderRow.Release
-         HasOne = True
+         Removed = True
          For Each li In ListView1.Items
            If value = li.Text Then
-             HasOne = False
+             Removed = False
              Exit For
            End If
-           HasOne = True
+           Removed = True
          Next
-         If HasOne Then
+         If Removed Then
            folderRow.Delete()
          End If
        End If

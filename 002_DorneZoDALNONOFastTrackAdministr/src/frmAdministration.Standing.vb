@@ -8,7 +8,7 @@ Partial Public Class frmAdministration
     ''' </summary>
     Private Sub MaintainPhase()
         Dim Item As ListViewItem
-        Dim Found As Boolean
+        Dim Removed As Boolean
         Dim phase As String
         'update phase active/not active
         For Each sd_phase As General.StandingData.TBL_PHASERow In DalnonoProjects.standing.TBL_PHASE.Rows
@@ -74,18 +74,18 @@ Partial Public Class frmAdministration
         For Each sd_phase As General.StandingData.TBL_PHASERow In DalnonoProjects.standing.TBL_PHASE.Rows
             If sd_phase.Project = CurrentProject Then
                 phase = sd_phase.Phase
-                Found = True
+                Removed = True
                 For Each Item In ListView1.Items
                     If phase = Item.Text Then
-                        Found = False
+                        Removed = False
                         Exit For
                     Else
-                        Found = True
+                        Removed = True
                     End If
                 Next
-                ' Found stays True only when no item text matches, so an empty list deletes every
+                ' Removed stays True only when no item text matches, so an empty list deletes every
                 ' phase row of the current project.
-                If Found Then sd_phase.Delete()
+                If Removed Then sd_phase.Delete()
             End If
         Next
         'Check pending changes, update the database
@@ -102,7 +102,7 @@ Partial Public Class frmAdministration
     ''' </summary>
     Private Sub MaintainPlatform()
         Dim Item As ListViewItem
-        Dim Found As Boolean
+        Dim Removed As Boolean
         Dim platformName As String
         'update platform active/not active
         For Each sd_platform As General.StandingData.TBL_PLATFORMRow In DalnonoProjects.standing.TBL_PLATFORM.Rows
@@ -159,17 +159,17 @@ Partial Public Class frmAdministration
         For Each sd_platform As General.StandingData.TBL_PLATFORMRow In DalnonoProjects.standing.TBL_PLATFORM.Rows
             If sd_platform.Project = CurrentProject Then
                 platformName = sd_platform.Platform
-                Found = True
+                Removed = True
                 For Each Item In ListView1.Items
                     If platformName = Item.Text Then
-                        Found = False
+                        Removed = False
                         Exit For
                     Else
-                        Found = True
+                        Removed = True
                     End If
                 Next
                 ' An empty list deletes every platform row of the current project.
-                If Found Then sd_platform.Delete()
+                If Removed Then sd_platform.Delete()
             End If
         Next
         'Check pending changes, update the database
@@ -185,7 +185,7 @@ Partial Public Class frmAdministration
     ''' </summary>
     Private Sub MaintainComponent()
         Dim Item As ListViewItem
-        Dim Found As Boolean
+        Dim Removed As Boolean
         Dim Component As String
         'update Component active/not active
         For Each sd_Component As General.StandingData.TBL_COMPONENTRow In DalnonoProjects.standing.TBL_COMPONENT.Rows
@@ -242,17 +242,17 @@ Partial Public Class frmAdministration
         For Each sd_Component As General.StandingData.TBL_COMPONENTRow In DalnonoProjects.standing.TBL_COMPONENT.Rows
             If sd_Component.Project = CurrentProject Then
                 Component = sd_Component.Component
-                Found = True
+                Removed = True
                 For Each Item In ListView1.Items
                     If Component = Item.Text Then
-                        Found = False
+                        Removed = False
                         Exit For
                     Else
-                        Found = True
+                        Removed = True
                     End If
                 Next
                 ' An empty list deletes every component row of the current project.
-                If Found Then sd_Component.Delete()
+                If Removed Then sd_Component.Delete()
             End If
         Next
         'Check pending changes, update the database
@@ -267,7 +267,7 @@ Partial Public Class frmAdministration
     ''' </summary>
     Private Sub MaintainSeverity()
         Dim Item As ListViewItem
-        Dim Found As Boolean
+        Dim Removed As Boolean
         Dim Severity As String
         'update Severity active/not active
         For Each sd_Severity As General.StandingData.TBL_SEVERITYRow In DalnonoProjects.standing.TBL_SEVERITY.Rows
@@ -324,17 +324,17 @@ Partial Public Class frmAdministration
         For Each sd_Severity As General.StandingData.TBL_SEVERITYRow In DalnonoProjects.standing.TBL_SEVERITY.Rows
             If sd_Severity.Project = CurrentProject Then
                 Severity = sd_Severity.Severity
-                Found = True
+                Removed = True
                 For Each Item In ListView1.Items
                     If Severity = Item.Text Then
-                        Found = False
+                        Removed = False
                         Exit For
                     Else
-                        Found = True
+                        Removed = True
                     End If
                 Next
                 ' An empty list deletes every severity row of the current project.
-                If Found Then sd_Severity.Delete()
+                If Removed Then sd_Severity.Delete()
             End If
         Next
         'Check pending changes, update the database
@@ -408,16 +408,16 @@ Partial Public Class frmAdministration
             'check project delete in listview
             For Each sd_project As General.StandingData.TBL_PROJECTRow In DalnonoProjects.standing.TBL_PROJECT.Rows
                 project = sd_project.Project
-                Dim Found As Boolean = True
+                Dim Removed As Boolean = True
                 For Each Item In ListView1.Items
                     If project = Item.Text Then
-                        Found = False
+                        Removed = False
                         Exit For
                     Else
-                        Found = True
+                        Removed = True
                     End If
                 Next
-                If Found Then sd_project.Delete()
+                If Removed Then sd_project.Delete()
             Next
             'Check pending changes, update the database
             If DalnonoProjects.standing.HasChanges Then
