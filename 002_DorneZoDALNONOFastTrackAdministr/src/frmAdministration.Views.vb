@@ -384,10 +384,10 @@ Partial Public Class frmAdministration
     End Sub
 
     Private Sub LoadTree()
-        Dim _initialuser As TreeNode
-        Dim _initialproject As TreeNode
-        Dim _projectroot As TBL_PROJECTRow
+        Dim _attributenode As TreeNode
         Dim _projectnode As TreeNode
+        Dim _projectrow As TBL_PROJECTRow
+        Dim _databasenode As TreeNode
         Dim databasefile As String
         Dim fi As FileInfo
         Try
@@ -402,37 +402,37 @@ Partial Public Class frmAdministration
             Else
                 databasefile = UserProfile.Database
             End If
-            _projectnode = TreeView1.Nodes.Add(databasefile)
-            _projectnode.ImageIndex = 0
-            _projectnode.SelectedImageIndex = 0
-            For Each _projectroot In DalnonoProjects.standing.TBL_PROJECT.Rows
-                _initialproject = _projectnode.Nodes.Add(_projectroot.Project)
-                _initialproject.ImageIndex = 1
-                _initialproject.SelectedImageIndex = 2
+            _databasenode = TreeView1.Nodes.Add(databasefile)
+            _databasenode.ImageIndex = 0
+            _databasenode.SelectedImageIndex = 0
+            For Each _projectrow In DalnonoProjects.standing.TBL_PROJECT.Rows
+                _projectnode = _databasenode.Nodes.Add(_projectrow.Project)
+                _projectnode.ImageIndex = 1
+                _projectnode.SelectedImageIndex = 2
                 ' These child node texts are used as view names and must match the Case labels
                 ' in Reload and SetIcon exactly. ExpandTree also looks them up by text, so
                 ' renaming one here breaks loading and reselection for that attribute.
-                _initialuser = _initialproject.Nodes.Add("User")
-                _initialuser.ImageIndex = 3
-                _initialuser.SelectedImageIndex = 3
-                _initialuser = _initialproject.Nodes.Add("Severity")
-                _initialuser.ImageIndex = 4
-                _initialuser.SelectedImageIndex = 4
-                _initialuser = _initialproject.Nodes.Add("Phase")
-                _initialuser.ImageIndex = 5
-                _initialuser.SelectedImageIndex = 5
-                _initialuser = _initialproject.Nodes.Add("Platform")
-                _initialuser.ImageIndex = 6
-                _initialuser.SelectedImageIndex = 6
-                _initialuser = _initialproject.Nodes.Add("Component")
-                _initialuser.ImageIndex = 7
-                _initialuser.SelectedImageIndex = 7
-                _initialuser = _initialproject.Nodes.Add("Release")
-                _initialuser.ImageIndex = 8
-                _initialuser.SelectedImageIndex = 8
-                _initialuser = _initialproject.Nodes.Add("Request Type")
-                _initialuser.ImageIndex = 9
-                _initialuser.SelectedImageIndex = 9
+                _attributenode = _projectnode.Nodes.Add("User")
+                _attributenode.ImageIndex = 3
+                _attributenode.SelectedImageIndex = 3
+                _attributenode = _projectnode.Nodes.Add("Severity")
+                _attributenode.ImageIndex = 4
+                _attributenode.SelectedImageIndex = 4
+                _attributenode = _projectnode.Nodes.Add("Phase")
+                _attributenode.ImageIndex = 5
+                _attributenode.SelectedImageIndex = 5
+                _attributenode = _projectnode.Nodes.Add("Platform")
+                _attributenode.ImageIndex = 6
+                _attributenode.SelectedImageIndex = 6
+                _attributenode = _projectnode.Nodes.Add("Component")
+                _attributenode.ImageIndex = 7
+                _attributenode.SelectedImageIndex = 7
+                _attributenode = _projectnode.Nodes.Add("Release")
+                _attributenode.ImageIndex = 8
+                _attributenode.SelectedImageIndex = 8
+                _attributenode = _projectnode.Nodes.Add("Request Type")
+                _attributenode.ImageIndex = 9
+                _attributenode.SelectedImageIndex = 9
             Next
         Catch ex As Exception
             Throw (New Exception(ex.Message))

@@ -18,7 +18,7 @@ Public Class frmReleaseProperties
     ''' <summary>
     ''' Escape also lands here, since cmdClose is the CancelButton.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
+    Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         'if the field is saved then close the display otherwise ask them if they want to save it
         If cmdApply.Enabled Then
             Dim Msg As Integer
@@ -39,7 +39,7 @@ Public Class frmReleaseProperties
         Me.Close()
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdApply.Click
+    Private Sub cmdApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdApply.Click
         Saved = True
         Me.Close()
     End Sub
