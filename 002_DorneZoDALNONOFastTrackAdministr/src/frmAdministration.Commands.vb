@@ -257,7 +257,6 @@ Partial Public Class frmAdministration
                 MessageBox.Show("Default project may not be renamed.  Please select another project and try again.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Else
                 item.BeginEdit()
-                Dim viewname As String = item.Text
             End If
         Next
 
@@ -497,8 +496,7 @@ Partial Public Class frmAdministration
     ''' the last sub-item. Any text other than "Active" counts as inactive and becomes "Active".
     ''' </summary>
     Private Sub DoToggle(ByVal item As ListViewItem)
-        Dim imgIndex, colCount As Integer
-        imgIndex = 1
+        Dim colCount As Integer
         colCount = 1
         Try
             colCount = item.SubItems.Count
@@ -507,12 +505,10 @@ Partial Public Class frmAdministration
                 ' The inactive image is assumed to sit directly after the active one in
                 ' the image list. For example, an active item on image 4 moves to image 5,
                 ' and back to 4 when toggled again.
-                imgIndex = item.ImageIndex
-                item.ImageIndex = imgIndex + 1
+                item.ImageIndex += 1
             Else
                 item.SubItems(colCount - 1).Text = "Active"
-                imgIndex = item.ImageIndex
-                item.ImageIndex = imgIndex - 1
+                item.ImageIndex -= 1
             End If
         Catch ex As Exception
             MessageBox.Show(System.Reflection.MethodInfo.GetCurrentMethod.Name & ": " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -639,8 +635,7 @@ Partial Public Class frmAdministration
                     If workflow.Saved Then
                         IsDirty = True
                         SaveStatus(False)
-                        Dim lstItem As ListViewItem = ListView1.SelectedItems(0)
-                        lstItem.BeginEdit()
+                        ListView1.SelectedItems(0).BeginEdit()
                     End If
                     workflow = Nothing
 
@@ -652,8 +647,7 @@ Partial Public Class frmAdministration
                     If EditWindow.saved Then
                         IsDirty = True
                         SaveStatus(False)
-                        Dim lstItem As ListViewItem = ListView1.SelectedItems(0)
-                        lstItem.BeginEdit()
+                        ListView1.SelectedItems(0).BeginEdit()
                         ListView1.SelectedItems(0).Text = EditWindow.Attribute.Text
                     End If
                     EditWindow = Nothing

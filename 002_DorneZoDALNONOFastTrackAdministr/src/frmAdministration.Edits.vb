@@ -151,7 +151,7 @@ Partial Public Class frmAdministration
      For Each folderRow In delclare.DalnonoProjects.Standing.TBL_CHANGE_TYPE.Rows
        If folderRow.Project = CurrentProject Then
          Dim oldType As String = folderRow.Type
-         Dim oldState As Boolean = CBool(folderRow.Active)
+         Dim oldState As Boolean = folderRow.Active
          For Each li In ListView1.Items
            If CType(li.Tag, String) = oldType Then
              ' The flag is written only when the shown status differs from the stored one, so
@@ -243,7 +243,7 @@ Partial Public Class frmAdministration
      For Each folderRow In delclare.DalnonoProjects.Standing.TBL_STAFF.Rows
        If folderRow.Project = CurrentProject Then
          value = folderRow.Id
-         Dim oldState As Boolean = CBool(folderRow.Active)
+         Dim oldState As Boolean = folderRow.Active
          For Each li In ListView1.Items
            If CType(li.Tag, String) = value Then
              ' Name, Role and EMail are copied on every save, whether they changed or not. The
@@ -331,7 +331,7 @@ Partial Public Class frmAdministration
      For Each folderRow In delclare.DalnonoProjects.Standing.TBL_RELEASE.Rows
        If folderRow.Project = CurrentProject Then
          Dim oldRelease As String = folderRow.Release
-         Dim oldState As Boolean = CBool(folderRow.Active)
+         Dim oldState As Boolean = folderRow.Active
          For Each li In ListView1.Items
            If CType(li.Tag, String) = oldRelease Then
              folderRow.Title = li.SubItems(1).Text

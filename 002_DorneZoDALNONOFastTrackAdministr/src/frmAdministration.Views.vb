@@ -389,7 +389,6 @@ Partial Public Class frmAdministration
         Dim _projectrow As TBL_PROJECTRow
         Dim _databasenode As TreeNode
         Dim databasefile As String
-        Dim fi As FileInfo
         Try
             TreeView1.BeginUpdate()
             TreeView1.Nodes.Clear()
@@ -397,8 +396,7 @@ Partial Public Class frmAdministration
             ' ending in "\track.mdb" shows as "track.mdb". Any other connection shows Database
             ' as it stands. The match on "Jet" is case-sensitive.
             If UserProfile.Connection.IndexOf("Jet") >= 0 Then
-                fi = New FileInfo(UserProfile.Database)
-                databasefile = fi.Name
+                databasefile = New FileInfo(UserProfile.Database).Name
             Else
                 databasefile = UserProfile.Database
             End If
