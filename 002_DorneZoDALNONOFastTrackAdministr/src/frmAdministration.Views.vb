@@ -346,15 +346,15 @@ Partial Public Class frmAdministration
             ListView1.Columns.Add("Attribute", 150, HorizontalAlignment.Left)
             Dim _item As Windows.Forms.ListViewItem
             _item = ListView1.Items.Add("User")
-            _item.ImageIndex = 1
+            _item.ImageIndex = USER
             _item = ListView1.Items.Add("Severity")
-            _item.ImageIndex = 3
+            _item.ImageIndex = SEVERITY
             _item = ListView1.Items.Add("Phase")
-            _item.ImageIndex = 5
+            _item.ImageIndex = PHASE
             _item = ListView1.Items.Add("Platform")
-            _item.ImageIndex = 7
+            _item.ImageIndex = PLATFORM
             _item = ListView1.Items.Add("Component")
-            _item.ImageIndex = 9
+            _item.ImageIndex = COMPONENT
             _item = ListView1.Items.Add("Release")
             _item.ImageIndex = RELEASE
             _item = ListView1.Items.Add("Request Type")
@@ -522,15 +522,15 @@ Partial Public Class frmAdministration
     Private Sub SetIcon(ByVal item As ListViewItem, ByVal viewname As String, ByVal offset As Integer)
         Select Case viewname
             Case "Severity"
-                item.ImageIndex = 3 + offset
+                item.ImageIndex = SEVERITY + offset
             Case "User"
-                item.ImageIndex = 1 + offset
+                item.ImageIndex = USER + offset
             Case "Component"
-                item.ImageIndex = 9 + offset
+                item.ImageIndex = COMPONENT + offset
             Case "Platform"
-                item.ImageIndex = 7 + offset
+                item.ImageIndex = PLATFORM + offset
             Case "Phase"
-                item.ImageIndex = 5 + offset
+                item.ImageIndex = PHASE + offset
             Case "Release"
                 item.ImageIndex = RELEASE + offset
             Case "Project"
