@@ -6,11 +6,9 @@ Partial Public Class frmAdministration
 
     Private Sub ItemNew()
         Dim objItem As ListViewItem
-        Dim strName As String = String.Empty
 
         Try
-            strName = GetName(CurrentView)
-            objItem = ListView1.Items.Add(strName)
+            objItem = ListView1.Items.Add(GetName(CurrentView))
 
             ' User items get a copy of the name, "User", an empty value and a status. Release
             ' items get a copy of the name and a status. Other views get only a status. Every new
