@@ -1,17 +1,8 @@
 Imports DorneZo.General.StandingData
 Imports DorneZo.General
-Imports DorneZo.General.Utility
-Imports DorneZo.General.Configuration
-Imports DorneZo.General.NewProjectUtility
-Imports DorneZo.General.StandingUtility
 Imports System.IO
 
 Partial Public Class frmAdministration
-    Inherits System.Windows.Forms.Form
-
-#Region " Windows Form Designer generated code "
-
-#End Region
 
     Private Sub ClearStanding()
         Dim row As DataRow
@@ -355,15 +346,15 @@ Partial Public Class frmAdministration
             ListView1.Columns.Add("Attribute", 150, HorizontalAlignment.Left)
             Dim _item As Windows.Forms.ListViewItem
             _item = ListView1.Items.Add("User")
-            _item.ImageIndex = 1
+            _item.ImageIndex = USER
             _item = ListView1.Items.Add("Severity")
-            _item.ImageIndex = 3
+            _item.ImageIndex = SEVERITY
             _item = ListView1.Items.Add("Phase")
-            _item.ImageIndex = 5
+            _item.ImageIndex = PHASE
             _item = ListView1.Items.Add("Platform")
-            _item.ImageIndex = 7
+            _item.ImageIndex = PLATFORM
             _item = ListView1.Items.Add("Component")
-            _item.ImageIndex = 9
+            _item.ImageIndex = COMPONENT
             _item = ListView1.Items.Add("Release")
             _item.ImageIndex = RELEASE
             _item = ListView1.Items.Add("Request Type")
@@ -393,12 +384,11 @@ Partial Public Class frmAdministration
     End Sub
 
     Private Sub LoadTree()
-        Dim _initialuser As TreeNode
-        Dim _initialproject As TreeNode
-        Dim _projectroot As TBL_PROJECTRow
+        Dim _attributenode As TreeNode
         Dim _projectnode As TreeNode
+        Dim _projectrow As TBL_PROJECTRow
+        Dim _databasenode As TreeNode
         Dim databasefile As String
-        Dim fi As FileInfo
         Try
             TreeView1.BeginUpdate()
             TreeView1.Nodes.Clear()
@@ -406,42 +396,41 @@ Partial Public Class frmAdministration
             ' ending in "\track.mdb" shows as "track.mdb". Any other connection shows Database
             ' as it stands. The match on "Jet" is case-sensitive.
             If UserProfile.Connection.IndexOf("Jet") >= 0 Then
-                fi = New FileInfo(UserProfile.Database)
-                databasefile = fi.Name
+                databasefile = New FileInfo(UserProfile.Database).Name
             Else
                 databasefile = UserProfile.Database
             End If
-            _projectnode = TreeView1.Nodes.Add(databasefile)
-            _projectnode.ImageIndex = 0
-            _projectnode.SelectedImageIndex = 0
-            For Each _projectroot In DalnonoProjects.standing.TBL_PROJECT.Rows
-                _initialproject = _projectnode.Nodes.Add(_projectroot.Project)
-                _initialproject.ImageIndex = 1
-                _initialproject.SelectedImageIndex = 2
+            _databasenode = TreeView1.Nodes.Add(databasefile)
+            _databasenode.ImageIndex = 0
+            _databasenode.SelectedImageIndex = 0
+            For Each _projectrow In DalnonoProjects.standing.TBL_PROJECT.Rows
+                _projectnode = _databasenode.Nodes.Add(_projectrow.Project)
+                _projectnode.ImageIndex = 1
+                _projectnode.SelectedImageIndex = 2
                 ' These child node texts are used as view names and must match the Case labels
                 ' in Reload and SetIcon exactly. ExpandTree also looks them up by text, so
                 ' renaming one here breaks loading and reselection for that attribute.
-                _initialuser = _initialproject.Nodes.Add("User")
-                _initialuser.ImageIndex = 3
-                _initialuser.SelectedImageIndex = 3
-                _initialuser = _initialproject.Nodes.Add("Severity")
-                _initialuser.ImageIndex = 4
-                _initialuser.SelectedImageIndex = 4
-                _initialuser = _initialproject.Nodes.Add("Phase")
-                _initialuser.ImageIndex = 5
-                _initialuser.SelectedImageIndex = 5
-                _initialuser = _initialproject.Nodes.Add("Platform")
-                _initialuser.ImageIndex = 6
-                _initialuser.SelectedImageIndex = 6
-                _initialuser = _initialproject.Nodes.Add("Component")
-                _initialuser.ImageIndex = 7
-                _initialuser.SelectedImageIndex = 7
-                _initialuser = _initialproject.Nodes.Add("Release")
-                _initialuser.ImageIndex = 8
-                _initialuser.SelectedImageIndex = 8
-                _initialuser = _initialproject.Nodes.Add("Request Type")
-                _initialuser.ImageIndex = 9
-                _initialuser.SelectedImageIndex = 9
+                _attributenode = _projectnode.Nodes.Add("User")
+                _attributenode.ImageIndex = 3
+                _attributenode.SelectedImageIndex = 3
+                _attributenode = _projectnode.Nodes.Add("Severity")
+                _attributenode.ImageIndex = 4
+                _attributenode.SelectedImageIndex = 4
+                _attributenode = _projectnode.Nodes.Add("Phase")
+                _attributenode.ImageIndex = 5
+                _attributenode.SelectedImageIndex = 5
+                _attributenode = _projectnode.Nodes.Add("Platform")
+                _attributenode.ImageIndex = 6
+                _attributenode.SelectedImageIndex = 6
+                _attributenode = _projectnode.Nodes.Add("Component")
+                _attributenode.ImageIndex = 7
+                _attributenode.SelectedImageIndex = 7
+                _attributenode = _projectnode.Nodes.Add("Release")
+                _attributenode.ImageIndex = 8
+                _attributenode.SelectedImageIndex = 8
+                _attributenode = _projectnode.Nodes.Add("Request Type")
+                _attributenode.ImageIndex = 9
+                _attributenode.SelectedImageIndex = 9
             Next
         Catch ex As Exception
             Throw (New Exception(ex.Message))
@@ -533,15 +522,15 @@ Partial Public Class frmAdministration
     Private Sub SetIcon(ByVal item As ListViewItem, ByVal viewname As String, ByVal offset As Integer)
         Select Case viewname
             Case "Severity"
-                item.ImageIndex = 3 + offset
+                item.ImageIndex = SEVERITY + offset
             Case "User"
-                item.ImageIndex = 1 + offset
+                item.ImageIndex = USER + offset
             Case "Component"
-                item.ImageIndex = 9 + offset
+                item.ImageIndex = COMPONENT + offset
             Case "Platform"
-                item.ImageIndex = 7 + offset
+                item.ImageIndex = PLATFORM + offset
             Case "Phase"
-                item.ImageIndex = 5 + offset
+                item.ImageIndex = PHASE + offset
             Case "Release"
                 item.ImageIndex = RELEASE + offset
             Case "Project"

@@ -1,10 +1,8 @@
-Imports DorneZo.DALNONO.Data
 Imports DorneZo.General
 Imports System.Data.Oledb
 Imports System.Xml
 
 Partial Public Class frmAdministration
-    Inherits System.Windows.Forms.Form
 
 #Region " Private Methods "
 
@@ -41,7 +39,7 @@ Partial Public Class frmAdministration
 
     Private Sub EnableCommands(ByVal Status As Boolean)
 
-        Menunew.Enabled = Status
+        MenuNew.Enabled = Status
         MenuNewEntry.Enabled = Status
         MenuDel.Enabled = Status
         MenuDelete.Enabled = Status
@@ -163,7 +161,7 @@ Partial Public Class frmAdministration
             MenuProperties.Enabled = status
             MenuCommit.Enabled = status
             MenuSave.Enabled = status
-            Menunew.Enabled = status
+            MenuNew.Enabled = status
             MenuRen.Enabled = status
             MenuDel.Enabled = status
             MenuPro.Enabled = status
@@ -259,7 +257,6 @@ Partial Public Class frmAdministration
                 MessageBox.Show("Default project may not be renamed.  Please select another project and try again.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Else
                 item.BeginEdit()
-                Dim viewname As String = item.Text
             End If
         Next
 
@@ -345,7 +342,7 @@ Partial Public Class frmAdministration
         End If
     End Sub
 
-    Private Sub menuEdirWorkflow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menuEditWorkflow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim workflow As New frmWorkflow
         workflow.ShowDialog()
         workflow = Nothing
@@ -405,7 +402,7 @@ Partial Public Class frmAdministration
 
     End Sub
 
-    Private Sub menuspport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuspport.Click
+    Private Sub MenuSupport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuSupport.Click
 
         DalnonoLib.Support()
 
@@ -445,7 +442,7 @@ Partial Public Class frmAdministration
         ServerDetails.Dispose()
     End Sub
 
-    Private Sub Menunew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menunew.Click
+    Private Sub MenuNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuNew.Click
         ItemNew()
     End Sub
 
@@ -461,7 +458,7 @@ Partial Public Class frmAdministration
         ListView1.View = View.List
     End Sub
 
-    Private Sub MenuArra_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuArra.Click
+    Private Sub MenuArrange_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuArrange.Click
         ListView1.ArrangeIcons(ListViewAlignment.Default)
     End Sub
 
@@ -499,8 +496,7 @@ Partial Public Class frmAdministration
     ''' the last sub-item. Any text other than "Active" counts as inactive and becomes "Active".
     ''' </summary>
     Private Sub DoToggle(ByVal item As ListViewItem)
-        Dim imgIndex, colCount As Integer
-        imgIndex = 1
+        Dim colCount As Integer
         colCount = 1
         Try
             colCount = item.SubItems.Count
@@ -509,12 +505,10 @@ Partial Public Class frmAdministration
                 ' The inactive image is assumed to sit directly after the active one in
                 ' the image list. For example, an active item on image 4 moves to image 5,
                 ' and back to 4 when toggled again.
-                imgIndex = item.ImageIndex
-                item.ImageIndex = imgIndex + 1
+                item.ImageIndex += 1
             Else
                 item.SubItems(colCount - 1).Text = "Active"
-                imgIndex = item.ImageIndex
-                item.ImageIndex = imgIndex - 1
+                item.ImageIndex -= 1
             End If
         Catch ex As Exception
             MessageBox.Show(System.Reflection.MethodInfo.GetCurrentMethod.Name & ": " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -641,8 +635,7 @@ Partial Public Class frmAdministration
                     If workflow.Saved Then
                         IsDirty = True
                         SaveStatus(False)
-                        Dim lstItem As ListViewItem = ListView1.SelectedItems(0)
-                        lstItem.BeginEdit()
+                        ListView1.SelectedItems(0).BeginEdit()
                     End If
                     workflow = Nothing
 
@@ -654,8 +647,7 @@ Partial Public Class frmAdministration
                     If EditWindow.saved Then
                         IsDirty = True
                         SaveStatus(False)
-                        Dim lstItem As ListViewItem = ListView1.SelectedItems(0)
-                        lstItem.BeginEdit()
+                        ListView1.SelectedItems(0).BeginEdit()
                         ListView1.SelectedItems(0).Text = EditWindow.Attribute.Text
                     End If
                     EditWindow = Nothing

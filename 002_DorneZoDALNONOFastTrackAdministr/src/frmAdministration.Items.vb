@@ -1,17 +1,14 @@
 Option Strict Off
 Option Explicit On
 Partial Public Class frmAdministration
-	Inherits System.Windows.Forms.Form
 
-#Region " Private Methods (4) "
+#Region " Private Methods "
 
     Private Sub ItemNew()
         Dim objItem As ListViewItem
-        Dim strName As String = String.Empty
 
         Try
-            strName = GetName(CurrentView)
-            objItem = ListView1.Items.Add(strName)
+            objItem = ListView1.Items.Add(GetName(CurrentView))
 
             ' User items get a copy of the name, "User", an empty value and a status. Release
             ' items get a copy of the name and a status. Other views get only a status. Every new

@@ -1,15 +1,8 @@
 Imports System.Reflection
 Imports DorneZo.General
-Imports DorneZo.DALNONO.Utility
-Imports DorneZo.General.Configuration
 
 
 Partial Public Class frmAdministration
-	Inherits System.Windows.Forms.Form
-
-#Region " Windows Form Designer generated code "
-
-#End Region
 
 #Region " Edit Label "
    Private Sub ValidateLabel()
@@ -158,7 +151,7 @@ Partial Public Class frmAdministration
      For Each folderRow In delclare.DalnonoProjects.Standing.TBL_CHANGE_TYPE.Rows
        If folderRow.Project = CurrentProject Then
          Dim oldType As String = folderRow.Type
-         Dim oldState As Boolean = CBool(folderRow.Active)
+         Dim oldState As Boolean = folderRow.Active
          For Each li In ListView1.Items
            If CType(li.Tag, String) = oldType Then
              ' The flag is written only when the shown status differs from the stored one, so
@@ -212,21 +205,21 @@ Partial Public Class frmAdministration
      Next
 
      'deletes
-     Dim HasOne As Boolean = True
+     Dim Removed As Boolean = True
      ' Any row of this project with no list item of the same name is marked deleted. It is
      ' removed from the database only when the adapter's Update runs below.
      For Each folderRow In delclare.DalnonoProjects.Standing.TBL_CHANGE_TYPE.Rows
        If folderRow.Project = CurrentProject Then
          value = folderRow.Type
-         HasOne = True
+         Removed = True
          For Each li In ListView1.Items
            If value = li.Text Then
-             HasOne = False
+             Removed = False
              Exit For
            End If
-           HasOne = True
+           Removed = True
          Next
-         If HasOne Then
+         If Removed Then
            folderRow.Delete()
          End If
        End If
@@ -250,7 +243,7 @@ Partial Public Class frmAdministration
      For Each folderRow In delclare.DalnonoProjects.Standing.TBL_STAFF.Rows
        If folderRow.Project = CurrentProject Then
          value = folderRow.Id
-         Dim oldState As Boolean = CBool(folderRow.Active)
+         Dim oldState As Boolean = folderRow.Active
          For Each li In ListView1.Items
            If CType(li.Tag, String) = value Then
              ' Name, Role and EMail are copied on every save, whether they changed or not. The
@@ -305,19 +298,19 @@ Partial Public Class frmAdministration
      Next
 
      'deletes
-     Dim HasOne As Boolean
+     Dim Removed As Boolean
      For Each folderRow In delclare.DalnonoProjects.Standing.TBL_STAFF.Rows
        If folderRow.Project = CurrentProject Then
          value = folderRow.Id
-         HasOne = True
+         Removed = True
          For Each li In ListView1.Items
            If value = li.Text Then
-             HasOne = False
+             Removed = False
              Exit For
            End If
-           HasOne = True
+           Removed = True
          Next
-         If HasOne Then
+         If Removed Then
            folderRow.Delete()
          End If
        End If
@@ -338,7 +331,7 @@ Partial Public Class frmAdministration
      For Each folderRow In delclare.DalnonoProjects.Standing.TBL_RELEASE.Rows
        If folderRow.Project = CurrentProject Then
          Dim oldRelease As String = folderRow.Release
-         Dim oldState As Boolean = CBool(folderRow.Active)
+         Dim oldState As Boolean = folderRow.Active
          For Each li In ListView1.Items
            If CType(li.Tag, String) = oldRelease Then
              folderRow.Title = li.SubItems(1).Text
@@ -390,19 +383,19 @@ Partial Public Class frmAdministration
      Next
 
      'deletes
-     Dim HasOne As Boolean
+     Dim Removed As Boolean
      For Each folderRow In delclare.DalnonoProjects.Standing.TBL_RELEASE.Rows
        If folderRow.Project = CurrentProject Then
          value = folderRow.Release
-         HasOne = True
+         Removed = True
          For Each li In ListView1.Items
            If value = li.Text Then
-             HasOne = False
+             Removed = False
              Exit For
            End If
-           HasOne = True
+           Removed = True
          Next
-         If HasOne Then
+         If Removed Then
            folderRow.Delete()
          End If
        End If
