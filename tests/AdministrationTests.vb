@@ -30,18 +30,18 @@ Public Class AdministrationTests
     ''' </summary>
     Private Function Behind(ByVal file As String) As frmAdministration
         UseDatabase(file)
-        delclare.ResTxt = Resources.ResourceManager.CreateFileBasedResourceManager("dalnono", Path.Combine(Application.StartupPath, "Resources"), Nothing)
-        delclare.DalnonoLib = New DorneZo.General.dalnonoLibrary
-        delclare.UserProfile = New DorneZo.General.dalnonoUserSettings(Application.ProductVersion)
+        declares.ResTxt = Resources.ResourceManager.CreateFileBasedResourceManager("dalnono", Path.Combine(Application.StartupPath, "Resources"), Nothing)
+        declares.DalnonoLib = New DorneZo.General.dalnonoLibrary
+        declares.UserProfile = New DorneZo.General.dalnonoUserSettings(Application.ProductVersion)
         form = New frmAdministration
         Dim created As IntPtr() = {form.Handle, form.ListView1.Handle}
-        form.OleDbConnection1.ConnectionString = delclare.UserProfile.Connection
-        delclare.DalnonoProjects = New DorneZo.General.DALNONOProject(delclare.UserProfile.Project, delclare.UserProfile.Connection, user)
+        form.OleDbConnection1.ConnectionString = declares.UserProfile.Connection
+        declares.DalnonoProjects = New DorneZo.General.DALNONOProject(declares.UserProfile.Project, declares.UserProfile.Connection, user)
         Invoke(form, "LoadTree")
         Invoke(form, "ExpandTree")
         form.TreeView1.SelectedNode = form.TreeView1.Nodes(0)
-        delclare.DaWorkflow = form.DaStatus
-        delclare.DalnonoLib.SelectHelpNameSpace("cms.chm", form.hlpcmw, Application.StartupPath, delclare.IsoName)
+        declares.DaWorkflow = form.DaStatus
+        declares.DalnonoLib.SelectHelpNameSpace("cms.chm", form.hlpcmw, Application.StartupPath, declares.IsoName)
         Invoke(form, "FormStatus", True)
         Invoke(form, "UpdateStatusBar")
         Return form
@@ -256,7 +256,7 @@ Public Class AdministrationTests
         End Using
         Assert.True(CBool(Member(editor, "HasChanges")))
         editor.Dispose()
-        Assert.Equal(3, delclare.DalnonoProjects.standing.TBL_STATUS.Rows.Count)
+        Assert.Equal(3, declares.DalnonoProjects.standing.TBL_STATUS.Rows.Count)
         Assert.Equal({"1|Raised", "2|Review", "3|Closed"}, Rows(file, "SELECT Sequence, Status FROM TBL_STATUS ORDER BY Sequence"))
     End Sub
 

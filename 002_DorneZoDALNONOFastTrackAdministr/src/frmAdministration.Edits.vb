@@ -133,7 +133,7 @@ Partial Public Class frmAdministration
 
 #Region " check permissions "
    Private Function HasAdmin(ByVal username As String) As Boolean
-     For Each staffRow As StandingData.TBL_STAFFRow In delclare.DalnonoProjects.Standing.TBL_STAFF.Rows
+     For Each staffRow As StandingData.TBL_STAFFRow In declares.DalnonoProjects.Standing.TBL_STAFF.Rows
        ' A user counts as administrator if any staff row, in any project, has this Id and a Role
        ' of exactly "Administrator".
        If staffRow.Id = username And staffRow.Role = "Administrator" Then
@@ -148,7 +148,7 @@ Partial Public Class frmAdministration
    Private Sub MaintainType()
      Dim li As ListViewItem
      Dim folderRow As StandingData.TBL_CHANGE_TYPERow
-     For Each folderRow In delclare.DalnonoProjects.Standing.TBL_CHANGE_TYPE.Rows
+     For Each folderRow In declares.DalnonoProjects.Standing.TBL_CHANGE_TYPE.Rows
        If folderRow.Project = CurrentProject Then
          Dim oldType As String = folderRow.Type
          Dim oldState As Boolean = folderRow.Active
@@ -174,10 +174,10 @@ Partial Public Class frmAdministration
        ' rename. The row is found by its old key, rekeyed and saved at once. Tag then takes the
        ' new name so the add step finds the row and does not insert a second one.
        If Not li.Text = CType(li.Tag, String) And Not li.Tag Is Nothing Then
-         folderRow = delclare.DalnonoProjects.Standing.TBL_CHANGE_TYPE.FindByProjectType(CurrentProject, CType(li.Tag, String))
+         folderRow = declares.DalnonoProjects.Standing.TBL_CHANGE_TYPE.FindByProjectType(CurrentProject, CType(li.Tag, String))
          If Not folderRow Is Nothing Then
            folderRow.Type = li.Text
-           daChangeType.Update(delclare.DalnonoProjects.Standing.TBL_CHANGE_TYPE)
+           daChangeType.Update(declares.DalnonoProjects.Standing.TBL_CHANGE_TYPE)
            li.Tag = li.Text
          End If
        End If
@@ -188,10 +188,10 @@ Partial Public Class frmAdministration
      Dim value As String
      For Each li In ListView1.Items
        value = li.Text
-       folderRow = delclare.DalnonoProjects.Standing.TBL_CHANGE_TYPE.FindByProjectType(CurrentProject, value)
+       folderRow = declares.DalnonoProjects.Standing.TBL_CHANGE_TYPE.FindByProjectType(CurrentProject, value)
        If folderRow Is Nothing Then      'It doesn't exist so add it
          Dim NewStuff As DataRow
-         NewStuff = delclare.DalnonoProjects.Standing.TBL_CHANGE_TYPE.NewRow
+         NewStuff = declares.DalnonoProjects.Standing.TBL_CHANGE_TYPE.NewRow
          NewStuff("Project") = CurrentProject
          NewStuff("Type") = value
          If li.SubItems(1).Text = "Active" Then
@@ -199,7 +199,7 @@ Partial Public Class frmAdministration
          Else
            NewStuff("Active") = False
          End If
-         delclare.DalnonoProjects.Standing.TBL_CHANGE_TYPE.Rows.Add(NewStuff)
+         declares.DalnonoProjects.Standing.TBL_CHANGE_TYPE.Rows.Add(NewStuff)
          li.Tag = value
        End If
      Next
@@ -208,7 +208,7 @@ Partial Public Class frmAdministration
      Dim Removed As Boolean = True
      ' Any row of this project with no list item of the same name is marked deleted. It is
      ' removed from the database only when the adapter's Update runs below.
-     For Each folderRow In delclare.DalnonoProjects.Standing.TBL_CHANGE_TYPE.Rows
+     For Each folderRow In declares.DalnonoProjects.Standing.TBL_CHANGE_TYPE.Rows
        If folderRow.Project = CurrentProject Then
          value = folderRow.Type
          Removed = True
@@ -227,8 +227,8 @@ Partial Public Class frmAdministration
 
      ' HasChanges covers the whole Standing dataset, so pending changes in other tables also lead
      ' to an Update of this table.
-     If delclare.DalnonoProjects.Standing.HasChanges Then
-       daChangeType.Update(delclare.DalnonoProjects.Standing.TBL_CHANGE_TYPE)
+     If declares.DalnonoProjects.Standing.HasChanges Then
+       daChangeType.Update(declares.DalnonoProjects.Standing.TBL_CHANGE_TYPE)
        ListView1.ArrangeIcons()
      End If
      IsDirty = False
@@ -240,7 +240,7 @@ Partial Public Class frmAdministration
      Dim li As ListViewItem
      Dim folderRow As StandingData.TBL_STAFFRow
      Dim value As String
-     For Each folderRow In delclare.DalnonoProjects.Standing.TBL_STAFF.Rows
+     For Each folderRow In declares.DalnonoProjects.Standing.TBL_STAFF.Rows
        If folderRow.Project = CurrentProject Then
          value = folderRow.Id
          Dim oldState As Boolean = folderRow.Active
@@ -267,10 +267,10 @@ Partial Public Class frmAdministration
      For Each li In ListView1.Items
        ' Same rename step as for change types, keyed on staff Id within the current project.
        If Not li.Text = CType(li.Tag, String) And Not li.Tag Is Nothing Then
-         folderRow = delclare.DalnonoProjects.Standing.TBL_STAFF.FindByProjectId(CurrentProject, CType(li.Tag, String))
+         folderRow = declares.DalnonoProjects.Standing.TBL_STAFF.FindByProjectId(CurrentProject, CType(li.Tag, String))
          If Not folderRow Is Nothing Then
            folderRow.Id = li.Text
-           DaStaff.Update(delclare.DalnonoProjects.Standing.TBL_STAFF)
+           DaStaff.Update(declares.DalnonoProjects.Standing.TBL_STAFF)
            li.Tag = li.Text
          End If
        End If
@@ -278,10 +278,10 @@ Partial Public Class frmAdministration
 
      For Each li In ListView1.Items
        value = li.Text
-       folderRow = delclare.DalnonoProjects.Standing.TBL_STAFF.FindByProjectId(CurrentProject, value)
+       folderRow = declares.DalnonoProjects.Standing.TBL_STAFF.FindByProjectId(CurrentProject, value)
        If folderRow Is Nothing Then      'It doesn't exist so add it
          Dim NewStuff As DataRow
-         NewStuff = delclare.DalnonoProjects.Standing.TBL_STAFF.NewRow
+         NewStuff = declares.DalnonoProjects.Standing.TBL_STAFF.NewRow
          NewStuff("Project") = CurrentProject
          NewStuff("id") = value
          NewStuff("Name") = li.SubItems(1).Text
@@ -292,14 +292,14 @@ Partial Public Class frmAdministration
          Else
            NewStuff("Active") = False
          End If
-         delclare.DalnonoProjects.Standing.TBL_STAFF.Rows.Add(NewStuff)
+         declares.DalnonoProjects.Standing.TBL_STAFF.Rows.Add(NewStuff)
          li.Tag = value
        End If
      Next
 
      'deletes
      Dim Removed As Boolean
-     For Each folderRow In delclare.DalnonoProjects.Standing.TBL_STAFF.Rows
+     For Each folderRow In declares.DalnonoProjects.Standing.TBL_STAFF.Rows
        If folderRow.Project = CurrentProject Then
          value = folderRow.Id
          Removed = True
@@ -316,8 +316,8 @@ Partial Public Class frmAdministration
        End If
      Next
 
-     If delclare.DalnonoProjects.Standing.HasChanges Then
-       DaStaff.Update(delclare.DalnonoProjects.Standing.TBL_STAFF)
+     If declares.DalnonoProjects.Standing.HasChanges Then
+       DaStaff.Update(declares.DalnonoProjects.Standing.TBL_STAFF)
        ListView1.ArrangeIcons()
      End If
      IsDirty = False
@@ -328,7 +328,7 @@ Partial Public Class frmAdministration
    Private Sub MaintainRelease()
      Dim li As ListViewItem
      Dim folderRow As StandingData.TBL_RELEASERow
-     For Each folderRow In delclare.DalnonoProjects.Standing.TBL_RELEASE.Rows
+     For Each folderRow In declares.DalnonoProjects.Standing.TBL_RELEASE.Rows
        If folderRow.Project = CurrentProject Then
          Dim oldRelease As String = folderRow.Release
          Dim oldState As Boolean = folderRow.Active
@@ -351,10 +351,10 @@ Partial Public Class frmAdministration
      For Each li In ListView1.Items
        ' Same rename step as for change types, keyed on release within the current project.
        If Not li.Text = CType(li.Tag, String) And Not li.Tag Is Nothing Then
-         folderRow = delclare.DalnonoProjects.Standing.TBL_RELEASE.FindByProjectRelease(CurrentProject, CType(li.Tag, String))
+         folderRow = declares.DalnonoProjects.Standing.TBL_RELEASE.FindByProjectRelease(CurrentProject, CType(li.Tag, String))
          If Not folderRow Is Nothing Then
            folderRow.Release = li.Text
-           DaRelease.Update(delclare.DalnonoProjects.Standing.TBL_RELEASE)
+           DaRelease.Update(declares.DalnonoProjects.Standing.TBL_RELEASE)
            li.Tag = li.Text
          End If
        End If
@@ -363,10 +363,10 @@ Partial Public Class frmAdministration
      Dim value As String
      For Each li In ListView1.Items
        value = li.Text
-       folderRow = delclare.DalnonoProjects.Standing.TBL_RELEASE.FindByProjectRelease(CurrentProject, value)
+       folderRow = declares.DalnonoProjects.Standing.TBL_RELEASE.FindByProjectRelease(CurrentProject, value)
        If folderRow Is Nothing Then      'It doesn't exist so add it
          Dim NewStuff As DataRow
-         NewStuff = delclare.DalnonoProjects.Standing.TBL_RELEASE.NewRow
+         NewStuff = declares.DalnonoProjects.Standing.TBL_RELEASE.NewRow
          NewStuff("Project") = CurrentProject
          NewStuff("Release") = value
          ' An empty title falls back to the release name, e.g. release "R2" with no title is
@@ -377,14 +377,14 @@ Partial Public Class frmAdministration
          Else
            NewStuff("Active") = False
          End If
-         delclare.DalnonoProjects.Standing.TBL_RELEASE.Rows.Add(NewStuff)
+         declares.DalnonoProjects.Standing.TBL_RELEASE.Rows.Add(NewStuff)
          li.Tag = value
        End If
      Next
 
      'deletes
      Dim Removed As Boolean
-     For Each folderRow In delclare.DalnonoProjects.Standing.TBL_RELEASE.Rows
+     For Each folderRow In declares.DalnonoProjects.Standing.TBL_RELEASE.Rows
        If folderRow.Project = CurrentProject Then
          value = folderRow.Release
          Removed = True
@@ -401,8 +401,8 @@ Partial Public Class frmAdministration
        End If
      Next
 
-     If delclare.DalnonoProjects.Standing.HasChanges Then
-       DaRelease.Update(delclare.DalnonoProjects.Standing.TBL_RELEASE)
+     If declares.DalnonoProjects.Standing.HasChanges Then
+       DaRelease.Update(declares.DalnonoProjects.Standing.TBL_RELEASE)
        ListView1.ArrangeIcons()
      End If
      IsDirty = False

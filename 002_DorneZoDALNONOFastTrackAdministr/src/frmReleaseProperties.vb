@@ -50,7 +50,7 @@ Public Class frmReleaseProperties
         cmdApply.Enabled = False
         cmdClose.Enabled = True
 
-        delclare.DalnonoLib.SelectHelpNameSpace("cms.chm", hlpDALNONO, Application.StartupPath, delclare.IsoName)
+        declares.DalnonoLib.SelectHelpNameSpace("cms.chm", hlpDALNONO, Application.StartupPath, declares.IsoName)
     End Sub
 
     Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged

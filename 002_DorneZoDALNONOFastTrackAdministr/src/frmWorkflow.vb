@@ -88,11 +88,11 @@ Public Class frmWorkflow
     Private Sub frmWorkflow_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim ex As Exception
         Try
-            delclare.DalnonoLib.SelectHelpNameSpace("cms.chm", hlpcmw, Application.StartupPath, delclare.IsoName)
+            declares.DalnonoLib.SelectHelpNameSpace("cms.chm", hlpcmw, Application.StartupPath, declares.IsoName)
             Me.cmdAccept.Enabled = False
             Me.cmdCancel.Enabled = True
 
-            Me.OleDbConnection1.ConnectionString = delclare.UserProfile.Connection
+            Me.OleDbConnection1.ConnectionString = declares.UserProfile.Connection
             OleDbDataAdapter1.Fill(DataSet11)
             LoadWorkflow()
         Catch ex
@@ -107,7 +107,7 @@ Public Class frmWorkflow
             Dim r As DorneZo.General.StandingData.TBL_STATUSRow
             ' Quotes are doubled so a name containing ' stays inside the filter literal, and [, *
             ' and % are bracketed so LIKE matches the whole value as written.
-            s = delclare.DalnonoProjects.standing.TBL_STATUS.Select("project like '" & LikeValue(Me.txtProject.Text) & "' and type like '" & LikeValue(Me.txtType.Text) & "'")
+            s = declares.DalnonoProjects.standing.TBL_STATUS.Select("project like '" & LikeValue(Me.txtProject.Text) & "' and type like '" & LikeValue(Me.txtType.Text) & "'")
             For Each row As Data.DataRow In s
                 r = row
                 lvi = ListView1.Items.Add(Format(r.Sequence, "000"))
@@ -208,24 +208,24 @@ Public Class frmWorkflow
         Dim lvi As ListViewItem
         Dim row As Data.DataRow
         Dim ex As Exception
-        Dim cn As Data.Common.DbConnection = delclare.DaWorkflow.InsertCommand.Connection
+        Dim cn As Data.Common.DbConnection = declares.DaWorkflow.InsertCommand.Connection
         Dim tx As Data.Common.DbTransaction = Nothing
         Try
             'Validate
             If Not validatestates() Then Exit Sub
             cn.Open()
             tx = cn.BeginTransaction()
-            delclare.DaWorkflow.DeleteCommand.Transaction = tx
-            delclare.DaWorkflow.InsertCommand.Transaction = tx
+            declares.DaWorkflow.DeleteCommand.Transaction = tx
+            declares.DaWorkflow.InsertCommand.Transaction = tx
             'Wipe Project/Types ready to be re-inserted
             For Each r As DorneZo.General.StandingData.TBL_STATUSRow In _
-            delclare.DalnonoProjects.standing.TBL_STATUS.Select("project like '" & LikeValue(Me.txtProject.Text) & "' and type like '" & LikeValue(Me.txtType.Text) & "'")
+            declares.DalnonoProjects.standing.TBL_STATUS.Select("project like '" & LikeValue(Me.txtProject.Text) & "' and type like '" & LikeValue(Me.txtType.Text) & "'")
                 r.Delete()
             Next
             Me.CommitChanges()
             'Insert new workflow
             For Each lvi In Me.ListView1.Items
-                row = delclare.DalnonoProjects.standing.TBL_STATUS.NewRow
+                row = declares.DalnonoProjects.standing.TBL_STATUS.NewRow
                 row.Item("Project") = Me.txtProject.Text
                 row.Item("Type") = Me.txtType.Text
                 ' Safe to parse because validatestates has just renumbered every item as 001, 002
@@ -234,7 +234,7 @@ Public Class frmWorkflow
                 row.Item("Status") = lvi.SubItems(1).Text
                 row.Item("Assignee") = lvi.SubItems(2).Text
                 row.Item("Prompt") = lvi.SubItems(3).Text
-                delclare.DalnonoProjects.standing.TBL_STATUS.Rows.Add(row)
+                declares.DalnonoProjects.standing.TBL_STATUS.Rows.Add(row)
             Next
             Me.CommitChanges()
             tx.Commit()
@@ -244,13 +244,13 @@ Public Class frmWorkflow
                 ' The stored rows are kept; the table is read again, since the first commit
                 ' accepted its deletions.
                 tx.Rollback()
-                delclare.DalnonoProjects.standing.TBL_STATUS.Clear()
-                delclare.DaWorkflow.Fill(delclare.DalnonoProjects.standing.TBL_STATUS)
+                declares.DalnonoProjects.standing.TBL_STATUS.Clear()
+                declares.DaWorkflow.Fill(declares.DalnonoProjects.standing.TBL_STATUS)
             End If
             MessageBox.Show("MaintainWorkflow.SaveWorkflow: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            delclare.DaWorkflow.DeleteCommand.Transaction = Nothing
-            delclare.DaWorkflow.InsertCommand.Transaction = Nothing
+            declares.DaWorkflow.DeleteCommand.Transaction = Nothing
+            declares.DaWorkflow.InsertCommand.Transaction = Nothing
             cn.Close()
         End Try
     End Sub
@@ -287,12 +287,12 @@ Public Class frmWorkflow
         Try
             ' A table with errors has every pending change on TBL_STATUS rejected, not only the
             ' changes made by this form.
-            If delclare.DalnonoProjects.standing.HasChanges Then
-                If Not delclare.DalnonoProjects.standing.HasErrors Then
-                    delclare.DaWorkflow.Update(delclare.DalnonoProjects.standing.TBL_STATUS)
+            If declares.DalnonoProjects.standing.HasChanges Then
+                If Not declares.DalnonoProjects.standing.HasErrors Then
+                    declares.DaWorkflow.Update(declares.DalnonoProjects.standing.TBL_STATUS)
                     Me.cmdAccept.Enabled = False
                 Else
-                    delclare.DalnonoProjects.standing.TBL_STATUS.RejectChanges()
+                    declares.DalnonoProjects.standing.TBL_STATUS.RejectChanges()
                     MessageBox.Show("Status table has errors.  Commit changes being aborted.", Application.ProductName, MessageBoxButtons.OK)
                 End If
             End If
@@ -304,8 +304,8 @@ Public Class frmWorkflow
     End Sub
     Private Sub Rejectchanges()
         Try
-            If delclare.DalnonoProjects.standing.HasChanges Then
-                delclare.DalnonoProjects.standing.TBL_STATUS.RejectChanges()
+            If declares.DalnonoProjects.standing.HasChanges Then
+                declares.DalnonoProjects.standing.TBL_STATUS.RejectChanges()
             End If
         Catch ex As Exception
             MessageBox.Show("MaintainWorkflow.RejectChanges: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)

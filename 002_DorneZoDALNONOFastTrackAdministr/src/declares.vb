@@ -5,7 +5,7 @@ Imports DorneZo.General
 ''' <summary>
 ''' Module-wide state shared by the administration forms.
 ''' </summary>
-Module delclare
+Module declares
 #Region " Public prameters "
     Public UserProfile As dalnonoUserSettings
     Public DalnonoLib As dalnonoLibrary
