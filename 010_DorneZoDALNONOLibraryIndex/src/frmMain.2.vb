@@ -1,5 +1,4 @@
 Imports DorneZo.DALNONO
-Imports SourceOffSafeAccess = SourceSafeTypeLib
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form

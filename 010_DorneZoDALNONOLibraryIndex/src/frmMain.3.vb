@@ -1,4 +1,3 @@
-Imports DorneZo.DataAccessLayer
 Imports System.Data.SqlClient
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form

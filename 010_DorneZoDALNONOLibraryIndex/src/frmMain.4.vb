@@ -2,7 +2,6 @@ Imports System.IO
 Imports System.ComponentModel
 Imports System.Reflection
 Imports DorneZo.General
-Imports DorneZo.DALNONO.SourceSafeProxy
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
