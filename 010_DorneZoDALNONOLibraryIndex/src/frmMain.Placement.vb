@@ -4,7 +4,6 @@ Imports System.Windows.Forms
 
 
 Partial Public Class frmMain
-	Inherits System.Windows.Forms.Form
 
 	''' <summary>
 	''' Saves the window placement under the product name. Nothing is written when DalnonoLib is

@@ -1,6 +1,5 @@
 Imports System.Data.SqlClient
 Partial Public Class frmMain
-    Inherits System.Windows.Forms.Form
 
 #Region " Window generated code "
     'NOTE: The following procedure is required by the Windows Form Designer

@@ -4,8 +4,6 @@ Imports System.Reflection
 Imports DorneZo.General
 
 Partial Public Class frmMain
-    Inherits System.Windows.Forms.Form
-
 
     Private Sub do_filter()
         Try
