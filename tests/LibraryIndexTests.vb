@@ -48,7 +48,7 @@ Public Class LibraryIndexTests
             GetType(frmMain).GetField("CmdbInterface", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(form, New LibraryAccess)
             Invoke(form, "do_refresh")
             Invoke(form, "do_first")
-            Invoke(form, "UpdateStatuBar")
+            Invoke(form, "UpdateStatusBar")
             Assert.Empty(answers.Seen)
         End Using
         Return form

@@ -90,7 +90,7 @@ Partial Public Class frmMain
             ' do_refresh rethrows its errors, so a failure here ends in the frmMain.load message.
             do_refresh()
             do_first()
-            UpdateStatuBar()
+            UpdateStatusBar()
         Catch ex As Exception
             MessageBox.Show("frmMain.load: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -666,12 +666,12 @@ Partial Public Class frmMain
 
     Private Sub MenuDALNONOConnection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuDALNONOConnection.Click
         do_cmwconnection()
-        UpdateStatuBar()
+        UpdateStatusBar()
     End Sub
 
 #End Region
 #Region "update Status bar"
-    Private Sub UpdateStatuBar()
+    Private Sub UpdateStatusBar()
         Dim fi As FileInfo
         ' A connection string containing Jet points to a database file, so only the file name is
         ' shown and the full path goes to the tooltip; e.g. Database C:\data\lib.mdb shows as
