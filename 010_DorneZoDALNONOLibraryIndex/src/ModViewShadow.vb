@@ -12,7 +12,7 @@ Module ModViewShadow
             Target = spec
             ' Drops the first character of spec and appends the rest to the shadow root, so
             ' "Xdocs/a.txt" becomes SSShadow & "docs/a.txt". An empty spec throws here.
-            Target = UserProfile.SSShadow & Target.Substring(1, CInt(Len(Target) - 1))
+            Target = UserProfile.SSShadow & Target.Substring(1, Len(Target) - 1)
             Target = Target.Replace("/", "\")
 
             'verify the existence of the file

@@ -19,7 +19,7 @@ Module shadow
 
         ' Builds the same path as ViewShadow: first character dropped, rest appended to SSShadow,
         ' slashes turned into backslashes.
-        originTarget = UserProfile.SSShadow & filename.Substring(1, CInt(Len(filename) - 1))
+        originTarget = UserProfile.SSShadow & filename.Substring(1, Len(filename) - 1)
         originTarget = originTarget.Replace("/", "\")
         SourceFileInfo = New FileInfo(originTarget)
         If SourceFileInfo.Exists Then

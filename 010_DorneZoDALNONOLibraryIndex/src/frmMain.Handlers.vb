@@ -16,8 +16,8 @@ Partial Public Class frmMain
                 Dim sText As String = textFilter.Text.Replace("'", "''")
                 ' Matches rows whose spec, user or comment contains the text anywhere.
                 sFilter = "spec like '%" & sText & "%'"
-                sFilter &= ("" & " OR user like '%" & sText & "%'")
-                sFilter &= ("" & " OR comment like '%" & sText & "%'")
+                sFilter &= " OR user like '%" & sText & "%'"
+                sFilter &= " OR comment like '%" & sText & "%'"
                 textSpec.Focus()
             Else
                 ' An empty RowFilter removes the filter and shows every row again.
@@ -210,13 +210,7 @@ Partial Public Class frmMain
     Private Sub do_OpenSSDatabase()
         Try
 
-            Dim SSDatabaseVal As String
-            Dim coSSUsernameVal As String
-            Dim coSSPasswordVal As String
-            coSSUsernameVal = UserProfile.SSUserName
-            coSSPasswordVal = UserProfile.SSPassword
-            SSDatabaseVal = UserProfile.SSIni
-            Dim form As New frmVSSLogin(ResTxt, coSSUsernameVal, coSSPasswordVal, SSDatabaseVal)
+            Dim form As New frmVSSLogin(ResTxt, UserProfile.SSUserName, UserProfile.SSPassword, UserProfile.SSIni)
             form.ShowDialog()
             UserProfile.SSUserName = form.sUsername
             UserProfile.SSPassword = form.spassword
@@ -361,8 +355,6 @@ Partial Public Class frmMain
     ''' thread: the reload runs on the form's own thread.
     ''' </summary>
     Private Sub OnProcessExit(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim p As Process = CType(sender, Process)
-
         Me.Invoke(New MethodInvoker(AddressOf do_refresh))
     End Sub
 
