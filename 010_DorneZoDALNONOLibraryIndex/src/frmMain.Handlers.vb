@@ -592,17 +592,17 @@ Partial Public Class frmMain
         ' Cases follow the button order in ToolBar1; index 5 and any index above 6 do nothing
         ' here.
         Select Case Me.ToolBar1.Buttons.IndexOf(e.Button)
-            Case 0 'first
+            Case DALNONO_MOVEFIRST
                 do_first()
-            Case 1 'previous
+            Case DALNONO_MOVEPREVIOUS
                 do_previous()
-            Case 2 'next
+            Case DALNONO_MOVENEXT
                 do_next()
-            Case 3 'last
+            Case DALNONO_MOVELAST
                 do_last()
-            Case 4 'refresh
+            Case DALNONO_REFRESH
                 do_refresh()
-            Case 6 'filter
+            Case DALNONO_FILTER
                 do_filter()
         End Select
     End Sub
