@@ -71,11 +71,7 @@ Public Class CachedModifiedByDay
     'If this function returns null, default cache key is used
     Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String Implements ICachedReport.GetCustomizedCacheKey
         ' The request is never read, so every call gives the same result.
-        Dim key As String
-
-        key = Nothing
-
-        Return key
+        Return Nothing
     End Function
 
 End Class

@@ -52,8 +52,7 @@ Imports CrystalDecisions.Shared
 
 	Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
 		' Nothing means no customized cache key is supplied.
-		Dim key As String = Nothing
-		Return key
+		Return Nothing
 	End Function
 
 End Class
