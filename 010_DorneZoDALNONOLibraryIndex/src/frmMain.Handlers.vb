@@ -2,11 +2,8 @@ Imports System.IO
 Imports System.ComponentModel
 Imports System.Reflection
 Imports DorneZo.General
-Imports DorneZo.DALNONO.SourceSafeProxy
 
 Partial Public Class frmMain
-    Inherits System.Windows.Forms.Form
-
 
     Private Sub do_filter()
         Try
@@ -19,8 +16,8 @@ Partial Public Class frmMain
                 Dim sText As String = textFilter.Text.Replace("'", "''")
                 ' Matches rows whose spec, user or comment contains the text anywhere.
                 sFilter = "spec like '%" & sText & "%'"
-                sFilter &= ("" & " OR user like '%" & sText & "%'")
-                sFilter &= ("" & " OR comment like '%" & sText & "%'")
+                sFilter &= " OR user like '%" & sText & "%'"
+                sFilter &= " OR comment like '%" & sText & "%'"
                 textSpec.Focus()
             Else
                 ' An empty RowFilter removes the filter and shows every row again.
@@ -93,7 +90,7 @@ Partial Public Class frmMain
             ' do_refresh rethrows its errors, so a failure here ends in the frmMain.load message.
             do_refresh()
             do_first()
-            UpdateStatuBar()
+            UpdateStatusBar()
         Catch ex As Exception
             MessageBox.Show("frmMain.load: " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -213,13 +210,7 @@ Partial Public Class frmMain
     Private Sub do_OpenSSDatabase()
         Try
 
-            Dim SSDatabaseVal As String
-            Dim coSSUsernameVal As String
-            Dim coSSPasswordVal As String
-            coSSUsernameVal = UserProfile.SSUserName
-            coSSPasswordVal = UserProfile.SSPassword
-            SSDatabaseVal = UserProfile.SSIni
-            Dim form As New frmVSSLogin(ResTxt, coSSUsernameVal, coSSPasswordVal, SSDatabaseVal)
+            Dim form As New frmVSSLogin(ResTxt, UserProfile.SSUserName, UserProfile.SSPassword, UserProfile.SSIni)
             form.ShowDialog()
             UserProfile.SSUserName = form.sUsername
             UserProfile.SSPassword = form.spassword
@@ -364,8 +355,6 @@ Partial Public Class frmMain
     ''' thread: the reload runs on the form's own thread.
     ''' </summary>
     Private Sub OnProcessExit(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim p As Process = CType(sender, Process)
-
         Me.Invoke(New MethodInvoker(AddressOf do_refresh))
     End Sub
 
@@ -603,17 +592,17 @@ Partial Public Class frmMain
         ' Cases follow the button order in ToolBar1; index 5 and any index above 6 do nothing
         ' here.
         Select Case Me.ToolBar1.Buttons.IndexOf(e.Button)
-            Case 0 'first
+            Case DALNONO_MOVEFIRST
                 do_first()
-            Case 1 'previous
+            Case DALNONO_MOVEPREVIOUS
                 do_previous()
-            Case 2 'next
+            Case DALNONO_MOVENEXT
                 do_next()
-            Case 3 'last
+            Case DALNONO_MOVELAST
                 do_last()
-            Case 4 'refresh
+            Case DALNONO_REFRESH
                 do_refresh()
-            Case 6 'filter
+            Case DALNONO_FILTER
                 do_filter()
         End Select
     End Sub
@@ -669,12 +658,12 @@ Partial Public Class frmMain
 
     Private Sub MenuDALNONOConnection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuDALNONOConnection.Click
         do_cmwconnection()
-        UpdateStatuBar()
+        UpdateStatusBar()
     End Sub
 
 #End Region
 #Region "update Status bar"
-    Private Sub UpdateStatuBar()
+    Private Sub UpdateStatusBar()
         Dim fi As FileInfo
         ' A connection string containing Jet points to a database file, so only the file name is
         ' shown and the full path goes to the tooltip; e.g. Database C:\data\lib.mdb shows as
