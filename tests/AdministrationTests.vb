@@ -2,7 +2,7 @@ Imports System.IO
 Imports DorneZo.DALNONO.FastTrack.Administration
 
 ''' <summary>
-''' Part 002, Administration.exe: the tree and list of standing data, its edits and saves, the
+''' Administration.exe: the tree and list of standing data, its edits and saves, the
 ''' properties dialogs, the workflow editor, export and import, and the settings, driven behind
 ''' the licence check on a database made from the schema with the login name as Administrator.
 ''' </summary>

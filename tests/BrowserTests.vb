@@ -2,7 +2,7 @@ Imports System.IO
 Imports DorneZo.DALNONO.FastTrack.Browser
 
 ''' <summary>
-''' Part 006, the Fast Track Browser: the view tree and its filters, the request actions and the
+''' The Fast Track Browser: the view tree and its filters, the request actions and the
 ''' request report, driven behind the licence check on a database made from the schema.
 ''' </summary>
 Public Class BrowserTests

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports DorneZo.General
 
-''' <summary>Part 001's database jobs, on databases made from the schema.</summary>
+''' <summary>DorneZo.General's database jobs, on databases made from the schema.</summary>
 Public Class DataTests
 
     ''' <summary>Two projects, their attributes and staff, and a 3-state workflow in 'Default'.</summary>

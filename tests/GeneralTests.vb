@@ -1,6 +1,6 @@
 Imports DorneZo.General
 
-''' <summary>Part 001: its dialogs, the registration and the stored settings.</summary>
+''' <summary>DorneZo.General: its dialogs, the registration and the stored settings.</summary>
 Public Class GeneralTests
 
     Public Sub New()

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports DorneZo.General
 Imports DorneZo.DALNONO.LibraryIndex
 
-''' <summary>Part 010: the library index, its history search, shadow copies and import, behind the licence check.</summary>
+''' <summary>LibraryIndex.exe: the library index, its history search, shadow copies and import, behind the licence check.</summary>
 Public Class LibraryIndexTests
 
     Private ReadOnly user As String = Environment.UserName

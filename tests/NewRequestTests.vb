@@ -2,7 +2,7 @@ Imports System.IO
 Imports DorneZo.General
 Imports DorneZo.DALNONO.FastTrack.NewRequest
 
-''' <summary>Part 008: entering and saving new requests, driven behind the licence check.</summary>
+''' <summary>NewRequest.exe: entering and saving new requests, driven behind the licence check.</summary>
 Public Class NewRequestTests
 
     Private ReadOnly user As String = Environment.UserName

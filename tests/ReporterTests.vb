@@ -1,7 +1,7 @@
 Imports DorneZo.DALNONO.Reporter
 
 ''' <summary>
-''' Part 004, DALNONOReporter.exe: the main form lists the eight reports and shows the chosen one
+''' DALNONOReporter.exe: the main form lists the eight reports and shows the chosen one
 ''' in the viewer stand-in with the rows it is about, on a database made from the schema.
 ''' </summary>
 Public Class ReporterTests

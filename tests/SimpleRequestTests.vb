@@ -4,7 +4,7 @@ Imports DorneZo.General
 Imports DorneZo.DALNONO.FastTrack.SimpleRequest
 
 ''' <summary>
-''' Part 009: frmRequest driven behind the licence check, on a database whose project Apollo has a
+''' SimpleRequest.exe: frmRequest driven behind the licence check, on a database whose project Apollo has a
 ''' Bug workflow Open, Fixed, Closed and requests 1 (this user's, Open), 2 (someone else's, Open)
 ''' and 3 (Closed).
 ''' </summary>

@@ -2,7 +2,7 @@ Imports System.IO
 Imports DorneZo.DALNONO.FastTrack.ToDo
 
 ''' <summary>
-''' Part 007, ToDo.exe: the tray poll, the to-do list and the tray commands, driven behind the
+''' ToDo.exe: the tray poll, the to-do list and the tray commands, driven behind the
 ''' licence check on a database made from the schema.
 ''' </summary>
 Public Class ToDoTests

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports DorneZo.DALNONO.VSSLoader
 
-''' <summary>Part 005: VSSLoader fills the library tables from a stand-in SourceSafe database.</summary>
+''' <summary>VSSLoader fills the library tables from a stand-in SourceSafe database.</summary>
 Public Class VSSLoaderTests
 
     Public Sub New()

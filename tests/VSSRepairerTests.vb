@@ -1,7 +1,7 @@
 Imports System.IO
 Imports DorneZo.Tools.VSS_Repairer
 
-''' <summary>Part 011: configure, analyze and repair, view the log, unattended run, trial check.</summary>
+''' <summary>VSSRepairer.exe: configure, analyze and repair, view the log, unattended run, trial check.</summary>
 Public Class VSSRepairerTests
 
     Private ReadOnly events As String = NewFolder()

@@ -1,7 +1,7 @@
 Imports DorneZo.DALNONO.FastTrack.WorkflowRequest
 
 ''' <summary>
-''' Part 003: frmRequest and frmAssign driven behind the licence check, on a database whose 'Bug'
+''' WorkflowRequest.exe: frmRequest and frmAssign driven behind the licence check, on a database whose 'Bug'
 ''' workflow runs Raised (auto-assigned to tester, with a prompt), Review, Closed.
 ''' </summary>
 Public Class WorkflowRequestTests
