@@ -157,6 +157,22 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
+    Public Sub LeavingTheProjectListWithAChangeAnsweredYesSavesItAndShowsNoError()
+        Dim file As String = NewRepository("INSERT INTO TBL_PROJECT VALUES ('Apollo', 1), ('Zeta', 1)")
+        Behind(file)
+        Choose("Zeta")
+        Invoke(form, "MenuToggleStatus_Click", Nothing, EventArgs.Empty)
+        Assert.Equal("Update(s) Pending", form.stbStatus.Text)
+        Using answers As New Dialogs(DialogResult.Yes, DialogResult.OK)
+            SelectView("Apollo")
+            Assert.Equal({"Do you wish to save changes made in this view?"}, answers.Seen)
+        End Using
+        Assert.Equal({"Zeta|False"}, Rows(file, "SELECT Project, Active FROM TBL_PROJECT WHERE Project = 'Zeta'"))
+        Assert.Equal({"Apollo", "Default", "Zeta"}, Projects.OrderBy(Function(name) name).ToArray)
+        Assert.Equal(Projects.Length, Listed.Length)
+    End Sub
+
+    <Fact>
     Public Sub PropertiesDialogsEditTheSelectedUserReleaseAndEntryAndOpenTheWorkflow()
         Dim file As String = NewRepository("INSERT INTO TBL_RELEASE VALUES ('Default', 'R1', 'First', 1)", "INSERT INTO TBL_PLATFORM VALUES ('Default', 'Linux', 1)", "INSERT INTO TBL_CHANGE_TYPE VALUES ('Default', 'Bug', 1)")
         Behind(file)

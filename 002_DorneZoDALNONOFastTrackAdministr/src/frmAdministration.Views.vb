@@ -477,21 +477,22 @@ Partial Public Class frmAdministration
         stbStatus.Text = String.Empty
         Try
             Cursor.Current = Cursors.WaitCursor
-            If TreeView1.SelectedNode Is Nothing Then TreeView1.SelectedNode = TreeView1.Nodes(0)
+            ' Saving the project list rebuilds the tree, so the clicked node may no longer be in it.
+            If TreeView1.SelectedNode Is Nothing OrElse TreeView1.SelectedNode.TreeView Is Nothing Then TreeView1.SelectedNode = TreeView1.Nodes(0)
             CurrentView = TreeView1.SelectedNode.Text
             ' The tree has three levels. The root lists the projects, a project node lists its
             ' attributes, and an attribute node lists that attribute's entries for the parent
             ' project.
-            If e.Node.FullPath = TreeView1.Nodes(0).FullPath Then
+            If TreeView1.SelectedNode.FullPath = TreeView1.Nodes(0).FullPath Then
                 Reload("Project")
                 UpdateMenu("Repository")
                 EnableMenus(True)
             Else
                 ' A project node has no entries of its own. It sets UserProfile.Project and
                 ' shows the fixed attribute list, so this branch never leaves the list empty.
-                If e.Node.Parent.FullPath = TreeView1.Nodes(0).FullPath Then
+                If TreeView1.SelectedNode.Parent.FullPath = TreeView1.Nodes(0).FullPath Then
                     hlpcmw.SetHelpKeyword(Me, "Maintain Project Attributes")
-                    UserProfile.Project = e.Node.Text
+                    UserProfile.Project = TreeView1.SelectedNode.Text
                     LoadAttributes()
                     EnableMenus(False)
                 Else
